@@ -1,0 +1,66 @@
+Partial Class DC_loginfo
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents txFO2_3 As System.Windows.Forms.TextBox
+    Friend WithEvents lbFO2_3 As System.Windows.Forms.Label
+    Friend WithEvents txFO2_2 As System.Windows.Forms.TextBox
+    Friend WithEvents lbFO2_2 As System.Windows.Forms.Label
+    Friend WithEvents txFO2_1 As System.Windows.Forms.TextBox
+    Friend WithEvents lbFO2_1 As System.Windows.Forms.Label
+    Friend WithEvents txTemp As System.Windows.Forms.TextBox
+    Friend WithEvents lbTemp As System.Windows.Forms.Label
+    Friend WithEvents lbPGT As System.Windows.Forms.Label
+    Friend WithEvents lbOLI As System.Windows.Forms.Label
+    Friend WithEvents lbSampling As System.Windows.Forms.Label
+    Friend WithEvents txSafetyFactor As System.Windows.Forms.TextBox
+    Friend WithEvents lbSafetyFactor As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txSurfTimeM As System.Windows.Forms.TextBox
+    Friend WithEvents lbSurfTime As System.Windows.Forms.Label
+    Friend WithEvents txSurfTimeH As System.Windows.Forms.TextBox
+    Friend WithEvents txEndTimeM As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txEndTimeH As System.Windows.Forms.TextBox
+    Friend WithEvents lbEndTime As System.Windows.Forms.Label
+    Friend WithEvents txStartM As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txStartH As System.Windows.Forms.TextBox
+    Friend WithEvents lbStartTime As System.Windows.Forms.Label
+    Friend WithEvents txDivingTime As System.Windows.Forms.TextBox
+    Friend WithEvents lbDivingTime As System.Windows.Forms.Label
+    Friend WithEvents lbAveDepth As System.Windows.Forms.Label
+    Friend WithEvents lbMaxDepth As System.Windows.Forms.Label
+    Friend WithEvents txAveDepth As System.Windows.Forms.TextBox
+    Friend WithEvents txMaxDepth As System.Windows.Forms.TextBox
+    Friend WithEvents txPGT As System.Windows.Forms.TextBox
+    Friend WithEvents txOLI As System.Windows.Forms.TextBox
+    Friend WithEvents lbAltitude As System.Windows.Forms.Label
+    Friend WithEvents cbMap As System.Windows.Forms.ComboBox
+    Friend WithEvents lbMap As System.Windows.Forms.Label
+    Friend WithEvents dtDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lbVisibility As System.Windows.Forms.Label
+    Friend WithEvents cbCondition As System.Windows.Forms.ComboBox
+    Friend WithEvents cbWeather As System.Windows.Forms.ComboBox
+    Friend WithEvents lbCondition As System.Windows.Forms.Label
+    Friend WithEvents lbWeather As System.Windows.Forms.Label
+    Friend WithEvents cbSite As System.Windows.Forms.ComboBox
+    Friend WithEvents cbGuide As System.Windows.Forms.ComboBox
+    Friend WithEvents lbSite As System.Windows.Forms.Label
+    Friend WithEvents lbGuide As System.Windows.Forms.Label
+    Friend WithEvents cbPlace As System.Windows.Forms.ComboBox
+    Friend WithEvents cbBuddy As System.Windows.Forms.ComboBox
+    Friend WithEvents lbPlace As System.Windows.Forms.Label
+    Friend WithEvents lbBuddy As System.Windows.Forms.Label
+    Friend WithEvents lbDate As System.Windows.Forms.Label
+    Friend WithEvents btnDiveInfo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnLogInfo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnGearInfo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnComment As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents txOP3 As System.Windows.Forms.TextBox
+    Friend WithEvents txOP2 As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class DC_pagespro
+
+End Class

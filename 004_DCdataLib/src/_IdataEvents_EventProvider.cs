@@ -1,0 +1,61 @@
+using System;
+using System.Runtime.InteropServices;
+using System.Security;
+using System.Security.Permissions;
+using System.Runtime.InteropServices.ComTypes;
+using IComConnectionPoint = System.Runtime.InteropServices.ComTypes.IConnectionPoint;
+using System.Collections;
+
+namespace DC_dataLib
+{
+    internal sealed class _IdataEvents_EventProvider : _IdataEvents_Event, IDisposable
+    {
+        
+        // Private members
+        private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
+        private System.Collections.ArrayList m_aEventSinkHelpers;
+        private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
+        
+        private void Init()
+        {
+    System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
+            // The Guid(byte[]) constructor needs exactly 16 bytes and reads the first three fields
+            // little-endian.
+            System.Guid iidSinkInterface = new System.Guid(new byte[] {
+                        131, 
+                        0, 
+                        45, 
+                        198, 
+                        136, 
+                        72, 
+                        135, 
+                        67, 
+                        182, 
+                        170, 
+                        154, 
+                        198, 
+                        199, 
+                        16, 
+                        1, 
+                        49});
+			// Asks the container for the connection point of the sink interface named by
+			// iidSinkInterface; a failing HRESULT surfaces as a COMException.
+			this.m_ConnectionPointContainer.FindConnectionPoint(ref iidSinkInterface, out pCP);
+			this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+			// The sink helper list starts empty.
+			this.m_aEventSinkHelpers = new System.Collections.ArrayList();
+        }
+        
+        public _IdataEvents_EventProvider(object pContainer)
+        {
+            // A non-null object lacking IConnectionPointContainer throws InvalidCastException
+            // here; null passes and fails only when Init uses it.
+            this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(pContainer));
+        }
+        
+        public void Dispose()
+        {
+            System.GC.SuppressFinalize(this);
+        }
+    }
+}
