@@ -1,0 +1,1 @@
+<Assembly: System.Reflection.AssemblyTitle("DiveLogBookLib_str")>

@@ -1,0 +1,4 @@
+// Stand-in for the dive computer hardware: see README, "Stand-ins".
+namespace DiveComputer
+{
+}
