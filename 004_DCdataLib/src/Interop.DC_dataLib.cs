@@ -2,8 +2,10 @@
 
 namespace DC_dataLib
 {
+    using System.Linq;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
+    using DC_typesLib;
 
     /// <summary>
     /// _IdataEvents_SinkHelper
@@ -30,31 +32,78 @@ namespace DC_dataLib
     /// <summary>
     /// GarbageClass
     /// </summary>
-    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("4E125FA6-01DE-43C0-92C8-39ED395BE3A8")]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("4E125FA6-01DE-43C0-92C8-39ED395BE3A8")]
     public class GarbageClass : IGarbage, Garbage
     {
+        private readonly dataClass m_data;
+
         /// <summary>
-        /// InternalCall with extern tells the runtime to forward the call through COM to the native
-        /// coclass. These members have no managed body and must stay in step with the interface
-        /// DispIds.
+        /// A bin created on its own is the recycle bin of the current data folder.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        public GarbageClass() : this(new dataClass())
+        {
+        }
+
+        internal GarbageClass(dataClass data)
+        {
+            m_data = data;
+        }
+
+        /// <summary>
+        /// These members must stay in step with the interface DispIds.
+        /// </summary>
+        [DispId(1)]
+        public virtual int ItemCount
+        {
+            get { return m_data.Bin(bin => bin.Count); }
+        }
+
+        [DispId(2)]
+        public virtual object Item([In] uint lIndex)
+        {
+            return m_data.Bin(bin => dataClass.Info(bin[(int)lIndex]));
+        }
+
         [DispId(3)]
-        public virtual extern void Clear();
+        public virtual void Clear()
+        {
+            m_data.Bin(bin => m_data.Purge(bin.ToArray()));
+        }
         /// <summary>
         /// The index is unsigned, so a negative managed value cannot be passed without an explicit
         /// cast.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(4)]
-        public virtual extern void Delete([In] uint lIndex);
+        public virtual void Delete([In] uint lIndex)
+        {
+            m_data.Bin(bin => m_data.Purge(bin[(int)lIndex]));
+        }
         /// <summary>
-        /// Returns a uint produced by the native side; what it stands for is defined there, so
-        /// callers should not assume it equals the index passed in.
+        /// Returns the log's new index in the log list, which is not the bin index passed in.
+        /// A log with the same start already in the list gives -132.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(5)]
-        public virtual extern uint Restore([In] uint lIndex);
+        public virtual uint Restore([In] uint lIndex)
+        {
+            return m_data.Bin(bin => m_data.Restore(bin[(int)lIndex]));
+        }
+    }
+
+    /// <summary>
+    /// GarbageItemClass: one entry of the recycle bin, known by its data file name.
+    /// </summary>
+    [ClassInterface(ClassInterfaceType.None)]
+    public class GarbageItemClass : IGarbageItem, GarbageItem
+    {
+        public virtual string FileName { get; set; }
+    }
+
+    /// <summary>
+    /// IGarbageItem
+    /// </summary>
+    public interface IGarbageItem
+    {
+        string FileName { get; }
     }
 
     /// <summary>
@@ -64,9 +113,14 @@ namespace DC_dataLib
     public interface IGarbage
     {
         /// <summary>
-        /// The DispIds start at 3 and must match the native type library exactly. Late-bound
-        /// callers dispatch by these numbers, not by name.
+        /// Late-bound callers dispatch by these numbers, not by name.
         /// </summary>
+        [DispId(1)]
+        int ItemCount { get; }
+
+        [DispId(2)]
+        object Item([In] uint lIndex);
+
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(3)]
         void Clear();
@@ -84,29 +138,27 @@ namespace DC_dataLib
     [ComImport, Guid("A0887075-FB94-481B-B3D0-0A32BE7B2274"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface ISimulate
     {
-        /// <summary>
-        /// SpecialName with the get_ prefix makes this an indexed property getter in the type
-        /// library. The BStr marshalling frees the native string after it is copied.
-        /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        [SpecialName]
-        [DispId(3)]
-        [return: MarshalAs(UnmanagedType.BStr)]
-        string get_FileName([In] int lIndex);
+        [DispId(1)]
+        int ItemCount { get; }
+
+        [DispId(2)]
+        string Name([In] int lIndex);
 
         /// <summary>
-        /// Returns an IDispatch object; callers receive it as object and must cast or late-bind it
-        /// to use it.
+        /// A method, so that VB can call it as FileName(n).
+        /// </summary>
+        [DispId(3)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string FileName([In] int lIndex);
+
+        /// <summary>
+        /// Returns the plan as object; callers cast it to use it.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(4)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object Open([In] int lIndex);
 
-        /// <summary>
-        /// Both strings travel as BSTRs. A null managed string is marshalled as a null BSTR, which
-        /// the native side must handle.
-        /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(5)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
@@ -145,8 +197,8 @@ namespace DC_dataLib
     public interface Idata
     {
         /// <summary>
-        /// The DispIds in this interface skip 12 to 17 and 22. Adding members must not reuse these
-        /// numbers, or late-bound calls will reach the wrong method.
+        /// The DispIds in this interface skip 22. Adding members must not reuse the numbers in
+        /// use, or late-bound calls will reach the wrong method.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1)]
@@ -158,8 +210,7 @@ namespace DC_dataLib
         void RemoveDataFile([In] uint lIndex);
 
         /// <summary>
-        /// The out parameter is marshalled as a VARIANT (UnmanagedType.Struct), so the managed side
-        /// receives a boxed value, typically an array, and must inspect its runtime type.
+        /// The out parameter receives an int array of list indices, -1 for a record not imported.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(3)]
@@ -205,9 +256,27 @@ namespace DC_dataLib
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object GetPrintTemplate([In, MarshalAs(UnmanagedType.BStr)] string bstrCulture);
 
+        [DispId(12)]
+        string PlugInFolder { get; }
+
+        [DispId(13)]
+        uint DataFileCount { get; }
+
+        [DispId(14)]
+        object LogInfo(int Index);
+
+        [DispId(15)]
+        string DefaultDataFolder { get; }
+
+        [DispId(16)]
+        string DataFolder { get; set; }
+
+        [DispId(17)]
+        uint NextDiveNo { get; set; }
+
         /// <summary>
-        /// Returns a uint from the native save; it has the same unsigned type as the ulIndex taken
-        /// by UpdateLogData.
+        /// Returns the list index of the saved log; it has the same unsigned type as the ulIndex
+        /// taken by UpdateLogData.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(18)]
@@ -230,10 +299,6 @@ namespace DC_dataLib
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object GetDataFileObjectAt([In] uint lIndex);
 
-        /// <summary>
-        /// The bool parameter uses default interop marshalling. Changing it to VARIANT_BOOL, or the
-        /// reverse, changes the native signature.
-        /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(24)]
         void MakePrintForm([In, MarshalAs(UnmanagedType.BStr)] string bstrTemplate, [In, MarshalAs(UnmanagedType.BStr)] string bstrPrintForm, [In] int lNo, [In] bool bMapPrint, [In, MarshalAs(UnmanagedType.IDispatch)] object pDspLogData);
@@ -280,12 +345,12 @@ namespace DC_dataLib
         int FindPrevDiveIndex([In] int idxCurLogData, [In] bool ExceptFree);
 
         /// <summary>
-        /// The out parameters are interleaved with the inputs (lDesat sits between two outputs).
-        /// The COM call is positional, so the order must be kept.
+        /// The outputs are interleaved with the inputs (lDesat sits between the previous index,
+        /// an input that is looked up when negative, and two outputs). The order must be kept.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(32)]
-        void GetSurfTime([In] int lLogListIndex, out int plPreLogListIndex, [In] int lDesat, out int plSurfaceHour, out int plSurfaceMinute);
+        void GetSurfTime([In] int lLogListIndex, ref int plPreLogListIndex, [In] int lDesat, out int plSurfaceHour, out int plSurfaceMinute);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(33)]
@@ -320,49 +385,102 @@ namespace DC_dataLib
     /// <summary>
     /// SimulateClass
     /// </summary>
-    [ComImport, Guid("0FDEFFD1-E4C6-43CB-BA99-1A14BFEBBB16"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    [Guid("0FDEFFD1-E4C6-43CB-BA99-1A14BFEBBB16"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class SimulateClass : ISimulate, Simulate
     {
+        private readonly dataClass m_data;
+
+        /// <summary>
+        /// Plans created on their own are the stored plans of the current data folder.
+        /// </summary>
+        public SimulateClass() : this(new dataClass())
+        {
+        }
+
+        internal SimulateClass(dataClass data)
+        {
+            m_data = data;
+        }
+
         /// <summary>
         /// This mirrors ISimulate member for member. The DispIds and signatures in both
         /// declarations must change together.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        [SpecialName]
+        [DispId(1)]
+        public virtual int ItemCount
+        {
+            get { return m_data.Plans(plans => plans.Count); }
+        }
+
+        [DispId(2)]
+        public virtual string Name([In] int lIndex)
+        {
+            return m_data.Plans(plans => plans[lIndex].Value.Name);
+        }
+
         [DispId(3)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string get_FileName([In] int lIndex);
+        public virtual string FileName([In] int lIndex)
+        {
+            return m_data.Plans(plans => plans[lIndex].Key);
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>
+        /// Returns the stored plan; a plan of a model without a descriptor gives -134.
+        /// </summary>
         [DispId(4)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
-        public virtual extern object Open([In] int lIndex);
+        public virtual object Open([In] int lIndex)
+        {
+            return m_data.Plans(plans => dataClass.Supported(plans[lIndex].Value));
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(5)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
-        public virtual extern object NewData([In, MarshalAs(UnmanagedType.BStr)] string Name, [In, MarshalAs(UnmanagedType.BStr)] string ModelName);
+        public virtual object NewData([In, MarshalAs(UnmanagedType.BStr)] string Name, [In, MarshalAs(UnmanagedType.BStr)] string ModelName)
+        {
+            SimulationListClass plan = new SimulationListClass();
+            plan.Name = Name;
+            plan.ModelName = ModelName;
+            return dataClass.Supported(plan);
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(6)]
-        public virtual extern void Save([In, MarshalAs(UnmanagedType.IDispatch)] object pObject);
+        public virtual void Save([In, MarshalAs(UnmanagedType.IDispatch)] object pObject)
+        {
+            m_data.Plans(plans => m_data.SavePlan(plans.Count, (SimulationListClass)pObject));
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(7)]
-        public virtual extern void Update([In] int lIndex, [In, MarshalAs(UnmanagedType.IDispatch)] object pObject);
+        public virtual void Update([In] int lIndex, [In, MarshalAs(UnmanagedType.IDispatch)] object pObject)
+        {
+            m_data.Plans(plans => m_data.SavePlan(lIndex, (SimulationListClass)pObject));
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(8)]
-        public virtual extern void Delete([In] int lIndex);
+        public virtual void Delete([In] int lIndex)
+        {
+            m_data.Plans(plans => m_data.DeletePlan(lIndex));
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(9)]
-        public virtual extern void Clear();
+        public virtual void Clear()
+        {
+            m_data.Plans(plans => Enumerable.Range(0, plans.Count).Reverse().Select(m_data.DeletePlan).Count());
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>
+        /// The set-up of a new plan: one tank of air with no pressures yet.
+        /// </summary>
         [DispId(10)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
-        public virtual extern object GetInitialData();
+        public virtual object GetInitialData()
+        {
+            SimulationInitialDataClass init = new SimulationInitialDataClass();
+            init.Initial(1);
+            init.set_FO2(0, dataClass.Air);
+            return init;
+        }
     }
 }
 #pragma warning restore 1591
