@@ -1148,7 +1148,7 @@ Public Class CDCData
                                                lSurfaceHour, lSurfaceMinute)
                     ' 初期データセット
                     For i = 0 To objProductInfo.Compartment - 1
-                        objCDCCalcInitializeData.lPGT(i) = objLogData.PGTStart(i)
+                        objCDCCalcInitializeData.PGT(i) = objLogData.PGTStart(i)
                     Next
                     objCDCCalcInitializeData.OLI = objLogData.OLIStart
                     ' The second Initialize loads the seeded PGT and OLI start values. CalcPGT
@@ -1202,7 +1202,7 @@ Public Class CDCData
                                                    nSurfaceHour, nSurfaceMinute)
                         ' 初期データセット
                         For i = 0 To objProductInfo.Compartment - 1
-                            objCDCCalcInitializeData.lPGT(i) = objLogDataNext.PGTStart(i)
+                            objCDCCalcInitializeData.PGT(i) = objLogDataNext.PGTStart(i)
                         Next
                         objCDCCalcInitializeData.OLI = objLogDataNext.OLIStart
                         objDCCalc.Initialize(objLogDataNext.Model, objCDCCalcInitializeData, True)
@@ -1256,7 +1256,7 @@ Public Class CDCData
         ' 前のPGT作成と最後のPGTセーブ
         Dim i As Integer
         For i = 0 To objProductInfoPre.Compartment - 1
-            objCDCCalcInitializeData.lPGT(i) = LogDataPre.PGTStart(i)
+            objCDCCalcInitializeData.PGT(i) = LogDataPre.PGTStart(i)
         Next
         objCDCCalcInitializeData.OLI = LogDataPre.OLIStart
         objDCDataCalc.Initialize(LogDataPre.Model, objCDCCalcInitializeData, True)
@@ -1294,7 +1294,7 @@ Public Class CDCData
                     SG = objDCDataCalc.GetOLISurface(LogData.AltitudeRank, LogData.MIXMode, True)
                 Next
                 For i = 0 To pi.Compartment - 1
-                    LogData.PGTStart(i) = SG.lPGT(i)
+                    LogData.PGTStart(i) = SG.PGTSend(i)
                 Next
                 LogData.OLIStart = SG.OLISend
             ElseIf (0 = iHour) Then

@@ -63,7 +63,7 @@ Public Class CGarbage
 		End Get
 	End Property
 
-	Public ReadOnly Property Item(ByVal nIdx As UInt32) As CLogInfo
+	Default Public ReadOnly Property Item(ByVal nIdx As UInt32) As CLogInfo
 		Get
 			Dim retVal As CLogInfo = Nothing
 

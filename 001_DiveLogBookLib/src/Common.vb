@@ -9,6 +9,22 @@ Imports System.Runtime.InteropServices
 Public Class CEnvData
     Inherits CDC
 
+    ''' <summary>
+    ''' Unit codes stored in the Unit* properties: 0 is the metric unit of each pair, 1 the other.
+    ''' </summary>
+    Public Enum Unit
+        M = 0
+        FT = 1
+        BAR = 0
+        PSI = 1
+        CENTIGRADE = 0
+        FAHRENEIT = 1
+        LITTER = 0
+        CUFT = 1
+        KG = 0
+        POUND = 1
+    End Enum
+
     'IEnvData Property
     Public ReadOnly Property IObj() As DC_typesLib.IEnvData
         Get

@@ -532,7 +532,7 @@ Public Class DC_frame
                 For i = 0 To product.ProductCount - 1
                     ' Exact comparison with String.Compare's default case sensitivity. A stored
                     ' name that no longer matches any product re-opens the model dialog.
-                    If String.Compare(My.Settings.g_ModelName, product.Product(i).Name) = 0 Then
+                    If String.Compare(My.Settings.g_ModelName, product.ProductInfo(i).Name) = 0 Then
                         isProdExist = True
                         Exit For
                     End If

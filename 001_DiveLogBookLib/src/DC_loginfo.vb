@@ -54,6 +54,7 @@ Partial Public Class DC_loginfo
     ''' 2015/02/23 インデックス変化のイベントハンドラ｡ (V.1.4形式の移植)
     ''' 2016/01/04 欠落していた仮引数を挿入
     ''' </history>
+    Public Delegate Sub ChangedLogListIndexEventHandler(ByVal idxLogList As Integer)
     Public Event ChangedLogListIndex As ChangedLogListIndexEventHandler
 
 

@@ -19,8 +19,6 @@ Partial Public Class DC_pagelog
 	'Define member variant
 	'-----------------------------------------------------------------------------
 
-    Private Property TransferStatus As Integer
-
     'Control
 
 	'-----------------------------------------------------------------------------
@@ -77,7 +75,7 @@ Partial Public Class DC_pagelog
 		Next
         FDlg_SelPrnTmpl.lvPrnTemplate.Items.Clear()
         For iIndex = 0 To objPrnTemplate.TemplateCount - 1
-            FDlg_SelPrnTmpl.lvPrnTemplate.Items.Add(objPrnTemplate.Item(iIndex), iIndex)
+            FDlg_SelPrnTmpl.lvPrnTemplate.Items.Add(objPrnTemplate(iIndex), iIndex)
         Next
         FDlg_SelPrnTmpl.lvPrnTemplate.Focus()
         ' OK starts disabled, so the dialog cannot return OK before a template has been picked.

@@ -17,11 +17,6 @@ Partial Public Class DC_pagelog
 
 #Region "--- variables ---"
 
-    ''' <summary>
-    ''' Zero means no error. Otherwise it holds the last communication error code. This method never
-    ''' resets it to zero, so an error left from an earlier call still counts here.
-    ''' </summary>
-    Private Property TransferStatus As Integer
 
 #End Region
 

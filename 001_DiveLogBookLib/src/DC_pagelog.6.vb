@@ -495,7 +495,7 @@ ExitThisOpenBlock:
             For i = 0 To objRegList.KindCount - 1
                 If objRegList.Visible(i) Then
                     Dim objRegData As CRegistrationData
-                    objRegData = objRegList.Item(i)
+                    objRegData = objRegList.KindData(i)
                     ' One top-level node for each visible kind, keyed by its type, with the kind's
                     ' entries as children in list order.
                     objNode = TDlg_Reg.tvRegTree.Nodes.Add(objRegList.Type(i), objRegData.KindName)

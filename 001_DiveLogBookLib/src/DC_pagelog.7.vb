@@ -6,9 +6,6 @@ Imports System.Drawing.Printing
 Partial Public Class DC_pagelog
     Inherits System.Windows.Forms.UserControl
 
-    Public Delegate Sub EnableDCCommEventHandler(ByVal bEnable As Boolean)
-    Public Delegate Sub RestartDCEventHandler()
-    Public Delegate Sub SetModeBarVisibleEventHandler(ByVal bVisible As Boolean)
 
 
     Private Sub tmnEnvironment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmnEnvironment.Click
@@ -449,7 +446,7 @@ Partial Public Class DC_pagelog
             currentProduct = product.CurrentProduct
             tbcbModelList.Items.Clear()
             For index = 0 To product.ProductCount - 1
-                myProduct = product.Item(index)
+                myProduct = product.ProductInfo(index)
                 If (currentProduct = myProduct.Name) Then
                     selectedProduct = index
                 End If

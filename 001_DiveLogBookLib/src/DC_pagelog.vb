@@ -29,9 +29,10 @@ Partial Public Class DC_pagelog
 
     ''' <summary>
     ''' Private rather than Friend, so other types in the assembly cannot reach these child controls
-    ''' or print objects directly.
+    ''' or print objects directly; only the log list is Friend, because DC_frame refreshes it after
+    ''' a restart.
     ''' </summary>
-    Private WithEvents dcDiveList As DiveLogBookLib.DC_list
+    Friend WithEvents dcDiveList As DiveLogBookLib.DC_list
     Private WithEvents PrintDoc As System.Drawing.Printing.PrintDocument
     Private WithEvents PrintPreviewDlg As System.Windows.Forms.PrintPreviewDialog
     Private WithEvents PrintDlg As System.Windows.Forms.PrintDialog

@@ -226,7 +226,7 @@ Public Class TDlg_Reg
         ' Returns -1 when no kind name matches exactly (case-sensitive).
         GetRegListIndex = -1
         For Index As Integer = 0 To m_objRegList.KindCount - 1
-            cKindName = m_objRegList.Item(Index)
+            cKindName = m_objRegList.KindData(Index)
             If String.Compare(cKindName.KindName, strRegListName) = 0 Then
                 GetRegListIndex = Index
                 Exit For

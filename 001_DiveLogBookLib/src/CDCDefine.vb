@@ -1,0 +1,13 @@
+''' <summary>
+''' Definitions shared by the log page.
+''' </summary>
+Public Class CDCDefine
+
+    ''' <summary>
+    ''' Device transfer status; any other value of TransferStatus is an error code.
+    ''' </summary>
+    Public Enum Transfer_Status
+        DEVICE_NONE = 0
+    End Enum
+
+End Class
