@@ -2662,4 +2662,20 @@ Partial Public Class DC_graph
         Return (graphPoint)
     End Function
 
+    ' SHELL (issue [E]): the drawing core below is being written; these bodies are placeholders.
+    Private Sub Draw()
+    End Sub
+
+    Private Sub LoadPageProfiles(ByVal first As UInteger)
+    End Sub
+
+    Private Sub FillGraphForeground(ByVal g As Graphics, ByVal rc As Rectangle, ByVal offsetY As Integer)
+    End Sub
+
+    Private Sub ClearCalcResult(ByVal Env_Chg_FLG As Boolean)
+    End Sub
+
+    Public Sub OutputGraphImage(ByVal strFileName As String)
+    End Sub
+
 End Class

@@ -292,4 +292,8 @@ Partial Public Class DC_graphpgt
         Return bmpGrad
     End Function  's----------------------------------------------------------------
 
+    ' SHELL (issue [E]): placeholder, being written.
+    Private Sub DrawBackGround(ByVal img As Image, ByVal out As OUTPUT)
+    End Sub
+
 End Class

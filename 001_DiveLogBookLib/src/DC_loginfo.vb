@@ -109,4 +109,24 @@ Partial Public Class DC_loginfo
     ''' <remarks></remarks>
     Public Affirm_Flg As Boolean
 
+    ' SHELL (issue [E]): placeholders, being written.
+    Public Sub InitializeDC(ByVal dcData As CDCData, ByVal dcLocalize As CDCLocalize)
+    End Sub
+
+    Public Sub UpdateRegistrationList()
+    End Sub
+
+    Public Sub UpdateLocalizeText()
+    End Sub
+
+    Public Sub UpdateLogData(ByVal idxLogList As Integer, ByVal objLogData As CLogData)
+    End Sub
+
+    Public Sub UpdateLogInfo(ByVal idxLogList As Integer)
+    End Sub
+
+    Public Shared Function IsTankUsed(ByVal objLogData As CLogData, ByVal tank As Integer) As Boolean
+        Return False
+    End Function
+
 End Class
