@@ -54,6 +54,7 @@ Partial Public Class DC_loginfo
     ''' 2015/02/23 インデックス変化のイベントハンドラ｡ (V.1.4形式の移植)
     ''' 2016/01/04 欠落していた仮引数を挿入
     ''' </history>
+    Public Delegate Sub ChangedLogListIndexEventHandler(ByVal idxLogList As Integer)
     Public Event ChangedLogListIndex As ChangedLogListIndexEventHandler
 
 
@@ -107,5 +108,25 @@ Partial Public Class DC_loginfo
     ''' </summary>
     ''' <remarks></remarks>
     Public Affirm_Flg As Boolean
+
+    ' SHELL (issue [E]): placeholders, being written.
+    Public Sub InitializeDC(ByVal dcData As CDCData, ByVal dcLocalize As CDCLocalize)
+    End Sub
+
+    Public Sub UpdateRegistrationList()
+    End Sub
+
+    Public Sub UpdateLocalizeText()
+    End Sub
+
+    Public Sub UpdateLogData(ByVal idxLogList As Integer, ByVal objLogData As CLogData)
+    End Sub
+
+    Public Sub UpdateLogInfo(ByVal idxLogList As Integer)
+    End Sub
+
+    Public Shared Function IsTankUsed(ByVal objLogData As CLogData, ByVal tank As Integer) As Boolean
+        Return False
+    End Function
 
 End Class
