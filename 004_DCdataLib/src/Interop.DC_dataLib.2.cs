@@ -21,7 +21,6 @@ namespace DC_dataLib
     {
     }
 
-    [ComImport, Guid("3C3F2B8E-6D1A-4B7E-9C55-2F0D8A6E4B19"), CoClass(typeof(GarbageItemClass))]
     public interface GarbageItem : IGarbageItem
     {
     }

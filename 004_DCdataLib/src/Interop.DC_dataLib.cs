@@ -55,19 +55,34 @@ namespace DC_dataLib
         [DispId(1)]
         public virtual int ItemCount
         {
-            get { return m_data.Bin(bin => bin.Count); }
+            get
+            {
+                lock (m_data.m_lock)
+                {
+                    m_data.Open();
+                    return m_data.m_bin.Count;
+                }
+            }
         }
 
         [DispId(2)]
         public virtual object Item([In] uint lIndex)
         {
-            return m_data.Bin(bin => dataClass.Info(bin[(int)lIndex]));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                return dataClass.Info(m_data.m_bin[(int)lIndex]);
+            }
         }
 
         [DispId(3)]
         public virtual void Clear()
         {
-            m_data.Bin(bin => m_data.Purge(bin.ToArray()));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                m_data.m_bin.ToList().ForEach(m_data.Purge);
+            }
         }
         /// <summary>
         /// The index is unsigned, so a negative managed value cannot be passed without an explicit
@@ -76,7 +91,11 @@ namespace DC_dataLib
         [DispId(4)]
         public virtual void Delete([In] uint lIndex)
         {
-            m_data.Bin(bin => m_data.Purge(bin[(int)lIndex]));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                m_data.Purge(m_data.m_bin[(int)lIndex]);
+            }
         }
         /// <summary>
         /// Returns the log's new index in the log list, which is not the bin index passed in.
@@ -85,7 +104,11 @@ namespace DC_dataLib
         [DispId(5)]
         public virtual uint Restore([In] uint lIndex)
         {
-            return m_data.Bin(bin => m_data.Restore(bin[(int)lIndex]));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                return m_data.Restore(m_data.m_bin[(int)lIndex]);
+            }
         }
     }
 
@@ -409,20 +432,35 @@ namespace DC_dataLib
         [DispId(1)]
         public virtual int ItemCount
         {
-            get { return m_data.Plans(plans => plans.Count); }
+            get
+            {
+                lock (m_data.m_lock)
+                {
+                    m_data.Open();
+                    return m_data.m_plans.Count;
+                }
+            }
         }
 
         [DispId(2)]
         public virtual string Name([In] int lIndex)
         {
-            return m_data.Plans(plans => plans[lIndex].Value.Name);
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                return m_data.m_plans[lIndex].Value.Name;
+            }
         }
 
         [DispId(3)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual string FileName([In] int lIndex)
         {
-            return m_data.Plans(plans => plans[lIndex].Key);
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                return m_data.m_plans[lIndex].Key;
+            }
         }
 
         /// <summary>
@@ -432,7 +470,11 @@ namespace DC_dataLib
         [return: MarshalAs(UnmanagedType.IDispatch)]
         public virtual object Open([In] int lIndex)
         {
-            return m_data.Plans(plans => dataClass.Supported(plans[lIndex].Value));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                return dataClass.Supported(m_data.m_plans[lIndex].Value);
+            }
         }
 
         [DispId(5)]
@@ -448,25 +490,44 @@ namespace DC_dataLib
         [DispId(6)]
         public virtual void Save([In, MarshalAs(UnmanagedType.IDispatch)] object pObject)
         {
-            m_data.Plans(plans => m_data.SavePlan(plans.Count, (SimulationListClass)pObject));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                m_data.SavePlan(m_data.m_plans.Count, (SimulationListClass)pObject);
+            }
         }
 
         [DispId(7)]
         public virtual void Update([In] int lIndex, [In, MarshalAs(UnmanagedType.IDispatch)] object pObject)
         {
-            m_data.Plans(plans => m_data.SavePlan(lIndex, (SimulationListClass)pObject));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                m_data.SavePlan(lIndex, (SimulationListClass)pObject);
+            }
         }
 
         [DispId(8)]
         public virtual void Delete([In] int lIndex)
         {
-            m_data.Plans(plans => m_data.DeletePlan(lIndex));
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                m_data.DeletePlan(lIndex);
+            }
         }
 
         [DispId(9)]
         public virtual void Clear()
         {
-            m_data.Plans(plans => Enumerable.Range(0, plans.Count).Reverse().Select(m_data.DeletePlan).Count());
+            lock (m_data.m_lock)
+            {
+                m_data.Open();
+                while (m_data.m_plans.Count > 0)
+                {
+                    m_data.DeletePlan(0);
+                }
+            }
         }
 
         /// <summary>

@@ -103,7 +103,6 @@ namespace DC_dataLib
             log.Maker = model["Maker"];
             log.mode = lMode;
             log.MIXMode = 1;
-            log.CalcParamSize = int.Parse(model["Compartment"]);
             log.Year = now.Year;
             log.Month = now.Month;
             log.Day = now.Day;
@@ -114,7 +113,7 @@ namespace DC_dataLib
             {
                 log.set_FO2(i, Air);
             }
-            return log;
+            return Sized(log);
         }
 
         [System.Runtime.InteropServices.DispId(6)]
@@ -263,7 +262,9 @@ namespace DC_dataLib
 
         /// <summary>
         /// This returns an unsigned value. UpdateLogData and GetDataFileObjectAt take a uint index,
-        /// so this value can be passed back to them without a sign conversion.
+        /// so this value can be passed back to them without a sign conversion. A log with the start
+        /// of a stored one (a repeated download) is not stored again; the stored one's index is
+        /// returned. A log without a model gets the current one.
         /// </summary>
         [System.Runtime.InteropServices.DispId(18)]
         public virtual uint SaveLogData(
@@ -278,6 +279,7 @@ namespace DC_dataLib
                     log.Model = m_model;
                 }
                 log.Maker = Descriptor(log.Model)["Maker"];
+                Sized(log);
                 int same = m_logs.FindIndex(x => SameStart(x.Log, log));
                 return (uint)(same >= 0 ? same : Add(log));
             }
@@ -292,7 +294,7 @@ namespace DC_dataLib
             {
                 Open();
                 Entry e = m_logs[(int)ulIndex];
-                e.Log = (LogDataClass)pLogData;
+                e.Log = Sized((LogDataClass)pLogData);
                 Write(m_open + LogFolder + e.FileName, new[] { e.Log });
             }
         }
