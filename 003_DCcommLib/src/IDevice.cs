@@ -43,5 +43,15 @@ namespace DC_commLib
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), DispId(15)][return: MarshalAs(UnmanagedType.BStr)]
         string GetPossibilityUserText();
+        /// <summary>
+        /// Download state: 0 NONE, 1 PROC (running), 2 FILL (logs in the cache), 3 FAIL (the code
+        /// is in CacheErrorReason).
+        /// </summary>
+        [DispId(9)]
+        int CacheStatus { get; }
+        [DispId(11)]
+        int CacheErrorReason { get; }
+        [DispId(12)]
+        bool IsOpened { get; }
     }
 }

@@ -1,4 +1,0 @@
-// Stand-in for the dive computer hardware: see README, "Stand-ins".
-namespace DiveComputer
-{
-}
