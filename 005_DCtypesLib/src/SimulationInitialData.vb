@@ -95,4 +95,18 @@ Public Class SimulationInitialDataClass
     End Property
 
     Public Property SF As Integer Implements ISimulationInitialData.SF
+
+    ''' <summary>A set-up of its own with the values of Source.</summary>
+    Friend Shared Function CopyOf(ByVal Source As ISimulationInitialData) As SimulationInitialDataClass
+        Dim init As New SimulationInitialDataClass With {.ModelName = Source.ModelName, .AltitudeRank = Source.AltitudeRank, .Sampling = Source.Sampling, .SF = Source.SF}
+        init.Initial(Source.GetTankCount())
+        For i As Integer = 0 To Source.GetTankCount() - 1
+            init.TankSize(i) = Source.TankSize(i)
+            init.OP(i) = Source.OP(i)
+            init.StartP(i) = Source.StartP(i)
+            init.Surface(i) = Source.Surface(i)
+            init.FO2(i) = Source.FO2(i)
+        Next
+        Return init
+    End Function
 End Class

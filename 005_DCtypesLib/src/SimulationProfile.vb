@@ -23,4 +23,10 @@ Public Class SimulationProfileClass
     Public Property StartP As Integer Implements ISimulationProfile.StartP
     Public Property Surface As Double Implements ISimulationProfile.Surface
     Public Property FO2 As Integer Implements ISimulationProfile.FO2
+    ''' <summary>The tank (0..2) in use at this sample.</summary>
+    Public Property TankNo As Integer
+    ''' <summary>The calculator's results at this sample.</summary>
+    Public Property PGT As Integer
+    Public Property OLI As Integer
+    Public Property NDL As Double
 End Class
