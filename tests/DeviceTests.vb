@@ -105,14 +105,14 @@ Public Class DeviceTests
         Dim name As String = "", diff As Integer
         cities.GetAt(23, name, diff)
         Assert.Equal({24, 12}, {cities.Count, diff})
-        Assert.Equal("AUCKLAND", name)
+        Assert.Equal("Auckland", name)
         Dim info As DC_typesLib.DeviceInfo = dev.GetDeviceInfo()
-        info.WName3 = "DELHI"
+        info.WName3 = "Delhi"
         info.WTimeDifference3 = 5
         info.WTimeDifference3MIN = 30
         dev.SetDeviceInfo(info)
         info = dev.GetDeviceInfo()
-        Assert.Equal({"DELHI", "5", "30"}, {info.WName3, info.WTimeDifference3.ToString, info.WTimeDifference3MIN.ToString})
+        Assert.Equal({"Delhi", "5", "30"}, {info.WName3, info.WTimeDifference3.ToString, info.WTimeDifference3MIN.ToString})
     End Sub
 
     <Fact>
