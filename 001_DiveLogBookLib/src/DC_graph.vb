@@ -255,7 +255,7 @@ Partial Public Class DC_graph
                     m_objLog.ProfileData(e.id + first).BookMarkData.Text = ""
             End Select
 
-            m_profileData(e.id + first).BookMark.objBookMark.UpdateBMarkData(e.id, m_objLog.ProfileData(e.id + first).BookMarkData.ImageFile, m_objLog.ProfileData(e.id + first).BookMarkData.Url, m_objLog.ProfileData(e.id + first).BookMarkData.Text)
+            m_profileData(e.id).BookMark.objBookMark.UpdateBMarkData(e.id, m_objLog.ProfileData(e.id + first).BookMarkData.ImageFile, m_objLog.ProfileData(e.id + first).BookMarkData.Url, m_objLog.ProfileData(e.id + first).BookMarkData.Text)
             ' The changed log is written back at once through the stored list index.
             m_objData.UpdateLogData(m_idxLogList, m_objLog, True)
 
@@ -2662,20 +2662,183 @@ Partial Public Class DC_graph
         Return (graphPoint)
     End Function
 
-    ' SHELL (issue [E]): the drawing core below is being written; these bodies are placeholders.
     Private Sub Draw()
+        Dim img As Image = CreateGraphImage(DRAW_MODE.display)
+
+        ' A clean copy is kept, so each click draws its crosshair on a fresh picture.
+        If m_Image IsNot Nothing Then
+            m_Image.Dispose()
+        End If
+        m_Image = CType(img.Clone(), Image)
+        If pbGraphArea.Image IsNot Nothing Then
+            pbGraphArea.Image.Dispose()
+        End If
+        pbGraphArea.Image = img
+
+        ' The tissue at the start of the dive is shown behind the bars of the selected sample.
+        DrawPreviousPGTGraph()
     End Sub
 
+    '------------------------------------------------------------------------
+    '   機能：グラフ画像を作成
+    '   引数：mode  :画面表示 or ファイル出力
+    '  戻値：作成した画像
+    '------------------------------------------------------------------------
+    Private Function CreateGraphImage(ByVal mode As DRAW_MODE) As Image
+        ' The picture leaves out the padding, which the click handler also takes off.
+        Dim img As New Bitmap(Max(1, pbGraphArea.Width - pbGraphArea.Padding.Horizontal), Max(1, pbGraphArea.Height - pbGraphArea.Padding.Vertical))
+        Dim g As Graphics = Graphics.FromImage(img)
+
+        If m_showMode Then
+            m_depthPage = MAX_DEPTH_PAGE
+            If GetEvantMode() = GraphEventArgs.LOG_MODE.Free Then
+                m_minutesPage = MINUTES_PAGE_FREE
+            Else
+                m_minutesPage = MINUTES_PAGE
+            End If
+        Else
+            ' Without scrolling the whole dive fits on one page, rounded up to whole large grid
+            ' steps. Example: 47 min at 10 min steps gives 50 min, and 23.4 m gives 30 m.
+            m_minutesPage = Max(1, Ceiling(GetMaxTime() / m_timeGrideWidth_L)) * m_timeGrideWidth_L
+            m_depthPage = Max(1, Ceiling(GetCurMaxDepth() / GRIDE_HI_MT_L)) * GRIDE_HI_MT_L
+        End If
+
+        m_rcGraph = New Rectangle(MARGIN_LEFT, MARGIN_TOP, img.Width - MARGIN_LEFT - MARGIN_RIGHT, img.Height - MARGIN_TOP - MARGIN_BOTTOM)
+        m_countPerPage = m_minutesPage \ m_samplingTime
+        ' X is in samples and Y in 0.01 m units.
+        m_spanX = m_rcGraph.Width / m_countPerPage
+        m_spanY = m_rcGraph.Height / (m_depthPage * 100.0#)
+
+        ClearBookmark()
+        ReDim m_profileData(-1)
+
+        DrawFrame(g, m_rcGraph, mode)
+        DrawGrid(g, m_rcGraph, mode)
+        DrawUseTank(g, m_rcGraph)
+        DrawPO2WarningLine(g, m_rcGraph)
+        DrawGraph(g, m_rcGraph)
+        g.Dispose()
+
+        Return img
+    End Function
+
+    '------------------------------------------------------------------------
+    '   機能：表示ページのプロファイルデータを読み込む
+    '   引数：first :ページ先頭のプロファイル番号
+    '  戻値：none
+    '------------------------------------------------------------------------
     Private Sub LoadPageProfiles(ByVal first As UInteger)
+        Dim iProfileCount As Integer = GetProfileCount()
+        Dim idx As Integer
+        Dim param As CDCCalcGetOLIParam = Nothing
+        Dim objCalc As New CDCCalc(True)
+        Dim bCalc As Boolean = InitCalc(objCalc)
+
+        ' A page holds its samples and the first sample of the next page, so the line reaches the
+        ' right edge.
+        ReDim m_profileData(Max(0, Min(iProfileCount - CInt(first), m_countPerPage + 1)) - 1)
+
+        ' As in ExecCalc, the calculator takes one sample per call from sample 1 on. It runs to the
+        ' end of the dive, so the last PGT is known for a simulation.
+        For idx = 0 To iProfileCount - 1
+            If bCalc AndAlso (0 < idx) Then
+                param = GetOLI(objCalc, GetDepth(idx), m_FO2(GetMix(idx)))
+            End If
+
+            If (first <= idx) AndAlso (idx - first < m_profileData.Length) Then
+                With m_profileData(idx - first)
+                    .depth = GetDepth(idx)
+                    .pos = New Point(idx - first, CInt(.depth * 100))
+                    .MIX = GetMix(idx)
+                    If param IsNot Nothing Then
+                        .OLI = param.OLIGrapthsend
+                        .NDL = param.NDLSend
+                        .PGT = param.PGTGrapthsend
+                        .DecoFlag = CInt(param.DecoFlag)
+                        .DecoStopDepth = param.DecoStopDepthSend
+                    End If
+                    .BookMarkFlag = GetBookmarkFlag(idx)
+                    If .BookMarkFlag <> 0 Then
+                        Dim bmark As CBookMarkData = m_objLog.ProfileData(idx).BookMarkData
+                        .BookMark.text = bmark.Text
+                        .BookMark.url = bmark.Url
+                        .BookMark.image = bmark.ImageFile
+                    End If
+                End With
+            End If
+        Next
+
+        ' A plan ends at the surface. Surfacing while PGT is still 9 ignores a decompression stop.
+        If m_graphMode = GRAPH_MODE.Simulation Then
+            m_Finished = DIVE_STATUS.Non
+            If (1 < iProfileCount) AndAlso (0 = GetDepth(iProfileCount - 1)) Then
+                m_Finished = DIVE_STATUS.Finished
+                If (param IsNot Nothing) AndAlso (9 = param.PGTGrapthsend) Then
+                    m_Finished = DIVE_STATUS.WornFinished
+                End If
+            End If
+        End If
     End Sub
 
     Private Sub FillGraphForeground(ByVal g As Graphics, ByVal rc As Rectangle, ByVal offsetY As Integer)
+        m_rgnData = Nothing
+        If m_profileData.Length < 2 Then
+            Exit Sub
+        End If
+
+        ' The water between the top of the page and the profile is filled. DrawWarning clips its
+        ' stripes to the same area, so they lie on the water side of the line.
+        Dim last As Integer = m_profileData.Length - 1
+        Dim pts(last + 2) As Point
+        Dim i As Integer
+        For i = 0 To last
+            pts(i) = New Point(CInt(m_profileData(i).pos.X * m_spanX), CInt(m_profileData(i).pos.Y * m_spanY))
+        Next
+        pts(last + 1) = New Point(pts(last).X, -offsetY)
+        pts(last + 2) = New Point(pts(0).X, -offsetY)
+
+        Dim path As New Drawing2D.GraphicsPath
+        path.AddPolygon(pts)
+        m_rgnData = New Region(path)
+        m_rgnData.Intersect(New Rectangle(0, -offsetY, rc.Width + 1, rc.Height + 1))
+        g.FillRegion(New SolidBrush(Color.FromArgb(96, Color.DeepSkyBlue)), m_rgnData)
     End Sub
 
+    '------------------------------------------------------------------------
+    '   機能：計算結果表示をクリア
+    '   引数：Env_Chg_FLG   :環境設定変更後の再表示
+    '  戻値：none
+    '------------------------------------------------------------------------
     Private Sub ClearCalcResult(ByVal Env_Chg_FLG As Boolean)
+        m_PlotIndex = (-1)
+
+        If Not Env_Chg_FLG Then
+            Before_Args = New GraphEventArgs
+            Before_pgtArgs = New PGTGraphEventArgs
+            ReDim Before_pgtArgs.Tissue(m_compartment - 1)
+        ElseIf Before_Args.mode <> GraphEventArgs.LOG_MODE.Unknown Then
+            ' After an environment change the last selection is shown again, its depths read in
+            ' the unit now set.
+            Before_Args.depth = GetDepth(Before_Args.second \ m_samplingTime)
+            Before_Args.maxDepth = GetMaxDepth(Before_Args.second)
+            If m_depthUnit = UNIT.feet Then
+                Before_Args.depth = Round((Before_Args.depth * 3.280840971404518 + 0.005), 2)
+                Before_Args.maxDepth = Round((Before_Args.maxDepth * 3.280840971404518 + 0.005), 2)
+            End If
+        End If
+
+        RaiseEvent UpdatePGTGraph(Me, Before_pgtArgs)
+        If m_graphMode = GRAPH_MODE.Log Then
+            RaiseEvent SelChangeProfile(Me, Before_Args)
+        Else
+            RaiseEvent SelChangeSimProfile(Me, New SimulationEventArgs)
+        End If
     End Sub
 
     Public Sub OutputGraphImage(ByVal strFileName As String)
+        Dim img As Image = CreateGraphImage(DRAW_MODE.file)
+        img.Save(strFileName)
+        img.Dispose()
     End Sub
 
 End Class

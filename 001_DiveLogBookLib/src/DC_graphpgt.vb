@@ -292,8 +292,37 @@ Partial Public Class DC_graphpgt
         Return bmpGrad
     End Function  's----------------------------------------------------------------
 
-    ' SHELL (issue [E]): placeholder, being written.
+    '----------------------------------------------------------------------------
+    '   Func. Draw the axis and the scale lines, and set the bar area
+    '   Arg         img         [in]Image to draw on
+    '               out         [in]Display or file colours
+    '----------------------------------------------------------------------------
     Private Sub DrawBackGround(ByVal img As Image, ByVal out As OUTPUT)
-    End Sub
+        Dim gr As Graphics = Graphics.FromImage(img)
+        Dim fontPGT As New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
+        Dim penAxis As Pen
+        If out = OUTPUT.display Then
+            penAxis = Pens.White
+        Else
+            gr.Clear(Color.White)
+            penAxis = Pens.Black
+        End If
+
+        ' Below the bars DrawGraph writes the values in up to two rows, the second 12 px lower.
+        Dim sizeVal As SizeF = gr.MeasureString("999", fontPGT)
+        m_rcGraph = New Rectangle(MARGIN_LEFT, MARGIN_TOP, img.Width - MARGIN_LEFT - MARGIN_RIGHT, img.Height - MARGIN_TOP - MARGIN_BOTTOM - CInt(sizeVal.Height) - 12)
+
+        ' The scale from PGT_MIN to PGT_MAX is split into INTERVAL steps.
+        Dim penScale As New Pen(Color.DarkCyan, 1)
+        For i As Integer = 1 To INTERVAL
+            Dim y As Integer = m_rcGraph.Bottom - CInt(m_rcGraph.Height * i / INTERVAL)
+            gr.DrawLine(penScale, m_rcGraph.Left, y, m_rcGraph.Right, y)
+        Next
+        gr.DrawLine(penAxis, m_rcGraph.Left, m_rcGraph.Top, m_rcGraph.Left, m_rcGraph.Bottom)
+        gr.DrawLine(penAxis, m_rcGraph.Left, m_rcGraph.Bottom, m_rcGraph.Right, m_rcGraph.Bottom)
+
+        penScale.Dispose()
+        gr.Dispose()
+    End Sub  's----------------------------------------------------------------
 
 End Class
