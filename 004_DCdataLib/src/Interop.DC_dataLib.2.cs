@@ -21,6 +21,10 @@ namespace DC_dataLib
     {
     }
 
+    public interface GarbageItem : IGarbageItem
+    {
+    }
+
     /// <summary>
     /// The event source interface of dataClass; it declares no events.
     /// </summary>
