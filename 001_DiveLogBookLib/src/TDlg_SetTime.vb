@@ -38,6 +38,9 @@ Public Class TDlg_SetTime
     ''' such as 2/30 reaches the device.
     ''' </summary>
     Private Sub nuMonth_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numYear.ValueChanged, nuMonth.ValueChanged
+        ' Mono raises ValueChanged while InitializeComponent sets the ranges, before the month has
+        ' its minimum of 1.
+        If nuMonth.Value < 1 Then Exit Sub
         nuDay.Maximum = Date.DaysInMonth(CInt(numYear.Value), CInt(nuMonth.Value))
     End Sub
 
