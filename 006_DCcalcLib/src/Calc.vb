@@ -151,6 +151,7 @@ Public Class CalcClass
     ''' <summary>
     ''' Runs cur's profile from the initialized state and writes its start and end loading (compartment
     ''' values each) and its PGT and OLI levels at the end. The state is left at the end of the dive.
+    ''' pre is not read: the start comes from the init data, seeded by the caller.
     ''' </summary>
     Public Sub CalcPGT(ByVal pre As DC_typesLib.ILogData, ByVal cur As DC_typesLib.ILogData, ByVal compartment As Integer) Implements ICalc.CalcPGT
         Dim log As DC_typesLib.LogDataClass = DirectCast(cur, DC_typesLib.LogDataClass)
