@@ -121,4 +121,46 @@ Public Class CalcTests
         calc.GetDesat(h, m)
         Assert.Equal(0, h * 60 + m)
     End Sub
+
+    <Fact>
+    Public Sub PlansChainThroughTheSurfaceInterval()
+        Dim setup As New SimulationInitialDataClass
+        setup.Initial(1)
+        setup.Sampling = 60
+        setup.FO2(0) = 21
+        Dim list As New SimulationListClass
+        For j As Integer = 0 To 1
+            list.Append(setup, 60)
+            list.SimulationData(j).NewPlot(60, 30, 0)
+            list.SimulationData(j).NewPlot(1200, 30, 0)
+            list.SimulationData(j).NewPlot(1260, 0, 0)
+        Next
+        Dim first As SimulationData = list.SimulationData(0), second As SimulationData = list.SimulationData(1)
+        Dim init As New CalcInitializeDataForSimulateClass
+        init.Initialize(N)
+        init.SimulationData = first
+        init.pdPGT(0) = 50.0
+        Dim calc As ICalc = New CalcClass
+        calc.InitializeForSimulate("EM-300", init, 1)
+        calc.CalcPGTSim(list, 0, N)
+        Assert.Equal(0.0, first.PGTStart(0))
+        Assert.True(second.PGTStart(N - 1) > 0 AndAlso second.PGTStart(0) < first.PGTEnd(0))
+        Assert.True(second.PGTEnd(N - 1) > first.PGTEnd(N - 1))
+        Dim h, m, h2, m2 As Integer
+        calc.GetDesat(h, m)
+        ' Mode 2 takes the seeded end state (next dive); mode 0 the seeded start, as tissue 0.
+        init.SimulationData = second
+        For i As Integer = 0 To N - 1
+            init.pdPGT(i) = second.PGTEnd(i)
+        Next
+        calc = New CalcClass
+        calc.InitializeForSimulate("EM-300", init, 2)
+        calc.GetDesat(h2, m2)
+        Assert.Equal(h * 60 + m, h2 * 60 + m2)
+        For i As Integer = 0 To N - 1
+            init.pdPGT(i) = second.PGTStart(i)
+        Next
+        calc.InitializeForSimulate("EM-300", init, 0)
+        Assert.Equal(CInt(second.PGTStart(N - 1)), calc.GetTissueAt(second, 0).Data(N - 1))
+    End Sub
 End Class
