@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Definitions shared by the log page.
 ''' </summary>
-Public Class CDCDefine
+Public Module CDCDefine
 
     ''' <summary>
     ''' Device transfer status; any other value of TransferStatus is an error code.
@@ -10,4 +10,4 @@ Public Class CDCDefine
         DEVICE_NONE = 0
     End Enum
 
-End Class
+End Module
