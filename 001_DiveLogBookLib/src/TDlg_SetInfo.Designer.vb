@@ -115,7 +115,8 @@ Partial Class TDlg_SetInfo
         '
         'mtxName
         '
-        Me.mtxName.Mask = "CCCCCCCC CCCCCCCC"
+        Me.mtxName.Mask = ">CCCCCCCC CCCCCCCC"
+        Me.mtxName.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
         Me.mtxName.Location = New System.Drawing.Point(140, 59)
         Me.mtxName.Name = "mtxName"
         Me.mtxName.Size = New System.Drawing.Size(174, 23)
@@ -134,7 +135,8 @@ Partial Class TDlg_SetInfo
         '
         'mtxLicenseID
         '
-        Me.mtxLicenseID.Mask = "CCCCCCCC CCCCCCCC"
+        Me.mtxLicenseID.Mask = ">CCCCCCCC CCCCCCCC"
+        Me.mtxLicenseID.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
         Me.mtxLicenseID.Location = New System.Drawing.Point(140, 89)
         Me.mtxLicenseID.Name = "mtxLicenseID"
         Me.mtxLicenseID.Size = New System.Drawing.Size(174, 23)
@@ -153,7 +155,8 @@ Partial Class TDlg_SetInfo
         '
         'mtxUserDefine
         '
-        Me.mtxUserDefine.Mask = "CCCCCCCC CCCCCCCC"
+        Me.mtxUserDefine.Mask = ">CCCCCCCC CCCCCCCC"
+        Me.mtxUserDefine.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
         Me.mtxUserDefine.Location = New System.Drawing.Point(140, 119)
         Me.mtxUserDefine.Name = "mtxUserDefine"
         Me.mtxUserDefine.Size = New System.Drawing.Size(174, 23)

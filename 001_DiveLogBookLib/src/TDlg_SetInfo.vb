@@ -56,9 +56,25 @@ Public Class TDlg_SetInfo
         txMaxDepth.Text = dDepth.ToString("F1")
     End Sub
 
-    Private Sub mtxUserText_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mtxName.KeyPress, mtxLicenseID.KeyPress, mtxUserDefine.KeyPress
-        If Char.IsControl(e.KeyChar) OrElse m_strPossibleText.Length = 0 Then Exit Sub
-        e.Handled = (m_strPossibleText.IndexOf(e.KeyChar) < 0)
+    ''' <summary>
+    ''' Keeps the owner texts to the characters the device can show (the mask already makes letters
+    ''' upper case); any other character becomes a blank. This runs on each change because Mono's
+    ''' MaskedTextBox raises no KeyPress.
+    ''' </summary>
+    Private Sub mtxUserText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mtxName.TextChanged, mtxLicenseID.TextChanged, mtxUserDefine.TextChanged
+        If m_strPossibleText.Length = 0 Then Exit Sub
+        Dim mtx As MaskedTextBox = CType(sender, MaskedTextBox)
+        Dim chars() As Char = mtx.Text.ToCharArray()
+        Dim i As Integer
+        For i = 0 To chars.Length - 1
+            ' Position 8 is the mask's separator.
+            If i <> 8 AndAlso m_strPossibleText.IndexOf(chars(i)) < 0 Then chars(i) = " "c
+        Next
+        If New String(chars) <> mtx.Text Then
+            Dim nPos As Integer = mtx.SelectionStart
+            mtx.Text = New String(chars)
+            mtx.SelectionStart = nPos
+        End If
     End Sub
 
     ' The caller converts the totals to numbers, so only digits (and the decimal point of the
