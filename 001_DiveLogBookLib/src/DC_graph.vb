@@ -2715,7 +2715,10 @@ Partial Public Class DC_graph
         DrawFrame(g, m_rcGraph, mode)
         DrawGrid(g, m_rcGraph, mode)
         DrawUseTank(g, m_rcGraph)
+        ' PO2 lines deeper or shallower than the page stay out of the margins.
+        g.SetClip(New Rectangle(m_rcGraph.Left, m_rcGraph.Top, m_rcGraph.Width + 1, m_rcGraph.Height + 1))
         DrawPO2WarningLine(g, m_rcGraph)
+        g.ResetClip()
         DrawGraph(g, m_rcGraph)
         g.Dispose()
 
