@@ -13,8 +13,6 @@ Public Class DeviceTests
     Public Sub New()
         Directory.CreateDirectory(m_folder)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DiveComputer", "EM-300-00417.mem"), m_unit)
-        File.WriteAllText(Path.Combine(m_folder, "EM-100.model"), "Name=EM-100" & vbLf & "Maker=Example Marine" & vbLf & "CommMethod=Serial" & vbLf)
-        File.WriteAllText(Path.Combine(m_folder, "EM-300.model"), "Name=EM-300" & vbLf & "Maker=Example Marine" & vbLf & "CommMethod=Serial" & vbLf)
         Environment.SetEnvironmentVariable("DIVECOMPUTER_DIR", m_folder)
     End Sub
 
@@ -27,7 +25,7 @@ Public Class DeviceTests
     Private Function OpenDevice() As DC_commLib.IDevice
         Dim dev As DC_commLib.IDevice = New DC_commLib.DeviceClass
         Dim models As Object = Nothing, units As Object = Nothing
-        dev.EnumSupportedModel(m_folder, models)
+        dev.EnumSupportedModel(New DC_dataLib.dataClass().PlugInFolder, models)
         Assert.Equal(2, models.Length)
         Dim model As DC_typesLib.ModelInfo = models.GetValue(1)
         Assert.Equal("EM-300", models.GetValue(1).Name)
