@@ -790,21 +790,27 @@ Partial Public Class DC_list
         End If
 
         Dim itemBrush As Brush = Brushes.Black
+        Dim itemBackColor As Color
         If e.Item.Selected Then
             '選択時の背景色
             itemBrush = Brushes.White
             ' BackColor is set before DrawBackground, which paints with it: selected rows
             ' RoyalBlue, and unselected rows striped LightCyan for even indexes and White for odd
             ' ones.
-            e.Item.BackColor = Color.RoyalBlue
+            itemBackColor = Color.RoyalBlue
         Else
             If 0 = (e.ItemIndex Mod 2) Then
                 itemBrush = Brushes.Black
-                e.Item.BackColor = Color.LightCyan
+                itemBackColor = Color.LightCyan
             Else
                 itemBrush = Brushes.Black
-                e.Item.BackColor = Color.White
+                itemBackColor = Color.White
             End If
+        End If
+        ' Setting BackColor repaints the item, so it is set only when it changes; otherwise each
+        ' paint would ask for the next one and the list would never stop painting.
+        If e.Item.BackColor <> itemBackColor Then
+            e.Item.BackColor = itemBackColor
         End If
         'DrawDefaultではなくDrawBackgroundを呼び出す
         e.DrawBackground()
