@@ -132,7 +132,19 @@ Public Class FDlg_Option
         ' Get the thread's current principal
         Dim principal As WindowsPrincipal = CType(Thread.CurrentPrincipal, WindowsPrincipal)
         ' Get the access rules of the folder
-        objACL = System.IO.Directory.GetAccessControl(strTempFolder)
+        Try
+            objACL = System.IO.Directory.GetAccessControl(strTempFolder)
+        Catch ex As PlatformNotSupportedException
+            ' Without Windows access rules (Mono) the folder is usable when a file can be made in it.
+            Try
+                Dim strProbe As String = System.IO.Path.Combine(strTempFolder, System.IO.Path.GetRandomFileName())
+                System.IO.File.Create(strProbe).Dispose()
+                System.IO.File.Delete(strProbe)
+                bRet = True
+            Catch exWrite As Exception
+            End Try
+            Return (bRet)
+        End Try
         arrSD = objACL.GetSecurityDescriptorBinaryForm()
         objOwner = New SecurityIdentifier(arrSD, 0)
         Dim userName As String
