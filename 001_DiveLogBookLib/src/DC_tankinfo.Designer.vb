@@ -64,7 +64,6 @@ Partial Class DC_tankinfo
         Me.nuFO21.Size = New System.Drawing.Size(54, 26)
         Me.nuFO21.TabIndex = 0
         Me.nuFO21.Tag = ""
-        Me.nuFO21.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nuFO21.Value = New Decimal(New Integer() {21, 0, 0, 0})
         '
         'Panel4
