@@ -209,7 +209,7 @@ Partial Public Class DC_loginfo
     '機能：ログデータを表示
     '******
     ''' <summary>
-    ''' Shows the log in the environment's units; (-1, Nothing) clears and disables the panel. A log
+    ''' Shows the log in the environment's units; (-1, Nothing) clears the panel. A log
     ''' added by hand has no profile and takes typed values; a downloaded log keeps the measured
     ''' values ReadOnly as the designer sets them.
     ''' </summary>
@@ -234,10 +234,8 @@ Partial Public Class DC_loginfo
                 Next
             Next
             liGearInfo.Items.Clear()
-            tsLogInfoContainer.ContentPanel.Enabled = False
             Exit Sub
         End If
-        tsLogInfoContainer.ContentPanel.Enabled = True
 
         bFree = (objLogData.mode = DC_typesLib.DIVEMODE.DM_FREE)
         bEdit = (objLogData.PtFlag = 0 AndAlso objLogData.ProfileDataCount = 0)
