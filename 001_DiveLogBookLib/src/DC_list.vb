@@ -714,7 +714,7 @@ Partial Public Class DC_list
                 End If
 
                 Dim i As Integer
-                For i = 0 To e.Item.SubItems.Count - 1
+                For i = 0 To lvLogList.Columns.Count - 1
                     Dim rc As Rectangle = e.Item.SubItems(i).Bounds
 
                     If i = 1 Then

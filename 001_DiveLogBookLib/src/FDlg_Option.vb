@@ -112,13 +112,13 @@ Public Class FDlg_Option
         bRet = False
         strTempFolder = strFolder
 
-        ' Walk up to the nearest existing ancestor by cutting the last "\" segment, so a folder
-        ' not yet created is judged by its parent's rights. For "C:\a\b\c" where only "C:\a"
-        ' exists, this checks "C:\a". With no "\" left and still nothing found, the result is
-        ' False.
+        ' Walk up to the nearest existing ancestor by cutting the last "\" or "/" segment, so a
+        ' folder not yet created is judged by its parent's rights. For "C:\a\b\c" where only
+        ' "C:\a" exists, this checks "C:\a". With no separator left and still nothing found, the
+        ' result is False.
         While (System.IO.Directory.Exists(strTempFolder) = False)
             ' to speed up the bad path
-            intFind = strTempFolder.LastIndexOf("\")
+            intFind = strTempFolder.LastIndexOfAny("\/".ToCharArray())
             If (0 <= intFind) Then
                 strTempFolder = strTempFolder.Substring(0, intFind)
             Else

@@ -349,6 +349,10 @@ namespace DC_dataLib
             ILogData log = (ILogData)pDspLogData;
             Dictionary<string, object> values = Values(log, typeof(ILogData));
             values["No"] = lNo;
+            if (log.WaterTemp == NoWaterTemp)
+            {
+                values["WaterTemp"] = "---";
+            }
             values["Map"] = bMapPrint && !string.IsNullOrEmpty(log.MapFile) ? "<img src=\"" + new Uri(Path.GetFullPath(log.MapFile)).AbsoluteUri + "\">" : "";
             Fill(bstrTemplate, bstrPrintForm, values);
         }
