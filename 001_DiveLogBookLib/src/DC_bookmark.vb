@@ -27,7 +27,7 @@ Public Class DC_bookmark
         My.Computer.FileSystem.WriteAllText(BookmarkTmpFile, BMText, False)
     End Sub
     Public Shared Function GetBookmarkTmpFileName() As String
-        Dim TmpFileName As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\" & m_BookmarkFileName
+        Dim TmpFileName As String = IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments), m_BookmarkFileName)
         Return TmpFileName
     End Function
 
@@ -141,16 +141,16 @@ Public Class DC_bookmark
         StopTimerFlag = True
         If m_strImageFile.Length > 0 Then
             If My.Computer.FileSystem.FileExists(m_strImageFile) Then
-                System.Diagnostics.Process.Start(m_strImageFile)
+                System.Diagnostics.Process.Start("xdg-open", """" & m_strImageFile & """")
             End If
         ElseIf m_strURL.Length > 0 Then
             ' Embedded quotes become %22 so the address stays one quoted argument.
-            System.Diagnostics.Process.Start("IExplore.exe", """" & m_strURL.Replace("""", "%22") & """")
+            System.Diagnostics.Process.Start("xdg-open", """" & m_strURL.Replace("""", "%22") & """")
         ElseIf m_strText.Length > 0 Then
             ' Every bookmark shares one file in My Documents, and each write replaces its
             ' contents.
             WriteBookmarkTmpFile(m_strText)
-            System.Diagnostics.Process.Start(GetBookmarkTmpFileName())
+            System.Diagnostics.Process.Start("xdg-open", """" & GetBookmarkTmpFileName() & """")
         End If
     End Sub
     Private Sub DC_bookmark_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.MouseHover

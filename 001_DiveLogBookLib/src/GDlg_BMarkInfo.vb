@@ -144,22 +144,22 @@ Public Class GDlg_BMarkInfo
         With Me
             If .rbImageFile.Checked Then
                 If .txtImageFile.Text.Length > 0 Then
-                    ' Process.Start opens the file with its associated program; a missing path is
+                    ' The desktop's opener shows the file with its associated program; a missing path is
                     ' ignored without a message.
                     If My.Computer.FileSystem.FileExists(.txtImageFile.Text) Then
-                        System.Diagnostics.Process.Start(.txtImageFile.Text)
+                        System.Diagnostics.Process.Start("xdg-open", """" & .txtImageFile.Text & """")
                     End If
                 End If
             ElseIf .rbURL.Checked Then
                 If .txtURL.Text.Length > 0 Then
-                    System.Diagnostics.Process.Start("IExplore.exe", .txtURL.Text)
+                    System.Diagnostics.Process.Start("xdg-open", """" & .txtURL.Text & """")
                 End If
             ElseIf .rbText.Checked Then
                 If .txtText.Text.Length > 0 Then
                     '' Write txtText.Text as temp file 
                     DC_bookmark.WriteBookmarkTmpFile(.txtText.Text)
                     ' show tmp file with its associated program
-                    System.Diagnostics.Process.Start(DC_bookmark.GetBookmarkTmpFileName)
+                    System.Diagnostics.Process.Start("xdg-open", """" & DC_bookmark.GetBookmarkTmpFileName & """")
                 End If
             End If
         End With
