@@ -194,6 +194,24 @@ Public Class PageToolsTests
     End Sub
 
     <Fact>
+    Public Sub SetInformationInGaugeModeWritesOnlyTheGaugeTotals()
+        Answer("TDlg_SetInfo", "OK_Button", "rbGageMode", Nothing, "txDiveNo", "5", "txDiveTimehh", "2", "txDiveTimemm", "5")
+        Start()
+        Item("tmnSetInformation").PerformClick()
+        Assert.Equal({"5", "125", "27", "1186"}, {UnitValue("TotalDiveNumberForGuage"), UnitValue("TotalDiveTimeForGuage"), UnitValue("TotalDiveNumber"), UnitValue("TotalDiveTime")})
+    End Sub
+
+    <Fact>
+    Public Sub TransferWithoutAUnitAsksForItAndCancelUnlocksTheMenus()
+        File.Delete(m_unit)
+        Start()
+        Item("tmnTransfer").PerformClick()
+        Assert.StartsWith("The dive computer is not connected.", m_messages.Single())
+        Assert.True(Item("mnTool").Enabled)
+        Assert.Equal(0, Rows())
+    End Sub
+
+    <Fact>
     Public Sub SetTimeMovesTheUnitClock()
         Dim target As Date = Date.Today.AddDays(40).AddHours(9)
         Answer("TDlg_SetTime", "OK_Button", "ckbPCTime", Nothing, "numYear", target.Year.ToString, "nuMonth", target.Month.ToString, _
@@ -205,10 +223,11 @@ Public Class PageToolsTests
 
     <Fact>
     Public Sub SetWorldTimeWritesTheZoneToTheUnit()
-        Answer("TDlg_SetWorldTime", "OK_Button", "cbWTime3", "Paris", "nuTime3", "1", "cbTime3Min", "30")
+        Answer("TDlg_SetWorldTime", "OK_Button", "cbWTime3", "Caracas", "nuTime3", "-3", "cbTime3Min", "30")
         Start()
         Item("tmnSetWorldTime").PerformClick()
-        Assert.Equal({"Paris", "1", "30"}, {UnitValue("WName3"), UnitValue("WTimeDifference3"), UnitValue("WTimeDifference3MIN")})
+        ' The half hour takes the sign of the hours.
+        Assert.Equal({"Caracas", "-3", "-30"}, {UnitValue("WName3"), UnitValue("WTimeDifference3"), UnitValue("WTimeDifference3MIN")})
     End Sub
 
     <Fact>
