@@ -25,6 +25,8 @@ Public Class LogPageTests
     Private m_idle As Integer
 
     Public Sub New()
+        ' Mono's file dialog opens in the folder it last showed, which is first the Desktop.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         m_saved = m_data.DataFolder
         m_data.DataFolder = m_folder
         m_data.Initial("EM-300")
