@@ -94,12 +94,15 @@ Public Class LogInfoTests
     <Fact>
     Public Sub DepthInFeetIsStoredInMetres()
         m_data.GetEnvData().UnitLength = CEnvData.Unit.FT
+        m_data.GetEnvData().UnitVolume = CEnvData.Unit.CUFT
         m_info.UpdateLocalizeText()
         m_info.UpdateLogData(m_idx, Log())
         ClickTab("btnLogInfo")
         Assert.True(TypeInto("txMaxDepth", "65.6"))
         Assert.InRange(Log().MaxDepth, 19.99, 20.0)
         Assert.Equal("65.6", Find(Of TextBox)("txMaxDepth").Text)
+        ClickTab("btnGearInfo")
+        Assert.True(Find(Of TextBox)("txOP1").Visible)
     End Sub
 
     <Fact>

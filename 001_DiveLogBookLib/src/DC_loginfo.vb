@@ -198,10 +198,11 @@ Partial Public Class DC_loginfo
         lbPGT.Text = m_objLocalize.GetDCString("ID_CALCRESULT_PGT")
 
         ' As in DC_tankinfo, the working pressure is shown only in cubic feet mode.
-        lbOP.Visible = (UnitOf("CAPACITY") <> 0)
-        txOP1.Visible = lbOP.Visible
-        txOP2.Visible = lbOP.Visible
-        txOP3.Visible = lbOP.Visible
+        Dim bCuFt As Boolean = (UnitOf("CAPACITY") <> 0)
+        lbOP.Visible = bCuFt
+        txOP1.Visible = bCuFt
+        txOP2.Visible = bCuFt
+        txOP3.Visible = bCuFt
 
     End Sub
 
