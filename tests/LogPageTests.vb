@@ -298,7 +298,14 @@ Public Class LogPageTests
         Using again As New DiveLogBook.MainForm
             again.Show()
             Assert.Equal(New Drawing.Rectangle(40, 30, 900, 700), again.Bounds)
-            again.Close()
+            again.Bounds = New Drawing.Rectangle(37, 21, 900, 740)
+            CType(Member(Member(Member(again, "DC_frame1"), "pagelog"), "fmnExit"), ToolStripItem).PerformClick()
+            Assert.True(again.IsDisposed OrElse Not again.Visible)
+        End Using
+        Using third As New DiveLogBook.MainForm
+            third.Show()
+            Assert.Equal(New Drawing.Rectangle(37, 21, 900, 740), third.Bounds)
+            third.Close()
         End Using
     End Sub
 

@@ -301,7 +301,9 @@ Partial Public Class DC_pagelog
             Exit Sub
         End If
 
-        Application.Exit()
+        ' Closes the main window rather than Application.Exit, which under Mono closes the forms
+        ' without FormClosed, where the window keeps its place and size.
+        FindForm().Close()
     End Sub
 
     Private Sub vmnModeBar_Click(ByVal sender As System.Object, _
