@@ -174,6 +174,8 @@ Public Class PageToolsTests
                 Assert.False(Find(Of ToolStrip)(other, "tbToolBar").Visible)
                 Assert.False(Find(Of Control)(other, "tplLogInfoPanel").Visible)
             End Using
+            m_frame.Dispose()
+            Start()
         Finally
             items(4) = "vmnNoScrollMode"
             For Each name As String In items
@@ -181,6 +183,9 @@ Public Class PageToolsTests
             Next
         End Try
         Assert.True(Find(Of ToolStrip)(m_frame, "ModeBar").Visible)
+        ' On screen: Mono's window of the bar is mapped.
+        Dim hwnd As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.Hwnd")
+        Assert.True(CBool(hwnd.GetProperty("Mapped").GetValue(hwnd.GetMethod("ObjectFromHandle").Invoke(Nothing, {Find(Of ToolStrip)(m_frame, "ModeBar").Handle}))))
         Assert.False(CBool(Member(Find(Of DC_graph)(Page, "dcGraph"), "m_showMode")))
     End Sub
 

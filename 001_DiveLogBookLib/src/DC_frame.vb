@@ -197,6 +197,9 @@ Public Class DC_frame
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
         ModeBar.Visible = My.Settings.gV_ModeBar
+        ' The bar's panel is hidden with it: under Mono a panel made at zero height (its only
+        ' strip hidden) stays unmapped when the strip is shown again, unless the panel is shown.
+        ToolStripContainer1.TopToolStripPanelVisible = My.Settings.gV_ModeBar
 
         m_objLocalize = New CDCLocalize(True, False)
 
@@ -606,6 +609,7 @@ Public Class DC_frame
     End Sub
     Private Sub OnSetModeBarVisible(ByVal bVisible As Boolean) Handles pagelog.SetModeBarVisible
         ModeBar.Visible = bVisible
+        ToolStripContainer1.TopToolStripPanelVisible = bVisible
     End Sub
 
     Private Function CreateSiteButtons() As Boolean
