@@ -191,9 +191,17 @@ Public Class PageToolsTests
 
     <Fact>
     Public Sub SetInformationWritesTheOwnerAndTotalsToTheUnit()
-        Answer("TDlg_SetInfo", "OK_Button", "txDiveNo", "31")
+        Dim refused As DialogResult = DialogResult.OK
+        m_answers("TDlg_SetInfo") = Sub(f)
+                                        Find(Of TextBox)(f, "txDiveNo").Text = ""
+                                        Find(Of Button)(f, "OK_Button").PerformClick()
+                                        refused = f.DialogResult
+                                        Find(Of TextBox)(f, "txDiveNo").Text = "31"
+                                        Find(Of Button)(f, "OK_Button").PerformClick()
+                                    End Sub
         Start()
         Item("tbbSetInformation").PerformClick()
+        Assert.Equal(DialogResult.None, refused)
         Assert.Equal({"31", "ALEX MORGAN     ", "HARBOR DIVE CLUB"}, {UnitValue("TotalDiveNumber"), UnitValue("Name"), UnitValue("UserDefine")})
         Assert.True(Item("mnTool").Enabled)
     End Sub

@@ -85,6 +85,15 @@ Public Class TDlg_SetInfo
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' The totals are converted as the caller converts them; while one would not convert (an
+        ' empty box, a second decimal point), the dialog stays open.
+        Try
+            Dim nDiveNo As Integer = txDiveNo.Text
+            Dim nDiveTime As UInteger = CType((txDiveTimehh.Text * 60 + txDiveTimemm.Text), UInteger)
+            Dim dMaxDepth As Double = CType(txMaxDepth.Text, Double)
+        Catch ex As Exception
+            Exit Sub
+        End Try
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
