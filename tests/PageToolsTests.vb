@@ -237,10 +237,21 @@ Public Class PageToolsTests
     <Fact>
     Public Sub SetWorldTimeWritesTheZoneToTheUnit()
         Answer("TDlg_SetWorldTime", "OK_Button", "cbWTime3", "Caracas", "nuTime3", "-3", "cbTime3Min", "30")
+        Dim fill As Action(Of Form) = m_answers("TDlg_SetWorldTime")
+        m_answers("TDlg_SetWorldTime") = Sub(f)
+                                             ' London's 0 h selected and typed over with one key: the WM_CHAR that X
+                                             ' hands the box's text field (SendKeys reaches no window without a window manager).
+                                             Dim box As TextBox = Find(Of NumericUpDown)(f, "nuTime2").Controls.OfType(Of TextBox)().First()
+                                             box.Focus()
+                                             box.SelectAll()
+                                             GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW("5"c)), IntPtr.Zero)})
+                                             fill(f)
+                                         End Sub
         Start()
         Item("tmnSetWorldTime").PerformClick()
         ' The half hour takes the sign of the hours.
         Assert.Equal({"Caracas", "-3", "-30"}, {UnitValue("WName3"), UnitValue("WTimeDifference3"), UnitValue("WTimeDifference3MIN")})
+        Assert.Equal("5", UnitValue("WTimeDifference2"))
     End Sub
 
     <Fact>
