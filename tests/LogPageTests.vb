@@ -280,6 +280,19 @@ Public Class LogPageTests
         Assert.Empty(Rows())
         Assert.Equal(other & Path.DirectorySeparatorChar, CType(Member(m_page, "m_objData"), CDCData).DataFolder)
         Assert.True(Directory.Exists(Path.Combine(other, "Log")))
+
+        ' A folder below a file passes the dialog; the store refuses it and the page reopens the old one.
+        File.WriteAllText(m_folder & "notes.txt", "")
+        Expect("FDlg_Option", Sub(f)
+                                  Member(f, "TxOptionPath").Text = m_folder & "notes.txt/DiveData"
+                                  Press(f, "OK_Button")
+                              End Sub)
+        Expect("MessageBoxForm", Sub(f) Press(f, "OK"))
+        Menu("fmnOption")
+        Assert.Empty(m_steps)
+        Assert.StartsWith("IData_put_DataFolder", m_boxes(1))
+        Assert.Equal(other & Path.DirectorySeparatorChar, CType(Member(m_page, "m_objData"), CDCData).DataFolder)
+        Assert.Equal(other & Path.DirectorySeparatorChar, New CDCData(False).DataFolder)
     End Sub
 
     <Fact>

@@ -212,7 +212,8 @@ namespace DC_dataLib
 
         /// <summary>
         /// The folder is kept in a per-user settings file and takes effect at the next open, after
-        /// Terminate. It always ends with a directory separator.
+        /// Terminate. It always ends with a directory separator. It is created when set; one that
+        /// cannot be created is refused and the folder in use stays.
         /// </summary>
         [System.Runtime.InteropServices.DispId(16)]
         public virtual string DataFolder
@@ -228,7 +229,16 @@ namespace DC_dataLib
             {
                 lock (m_lock)
                 {
-                    m_dataFolder = value.Replace('\\', Path.DirectorySeparatorChar).TrimEnd(Path.DirectorySeparatorChar) + Path.DirectorySeparatorChar;
+                    string folder = value.Replace('\\', Path.DirectorySeparatorChar).TrimEnd(Path.DirectorySeparatorChar) + Path.DirectorySeparatorChar;
+                    try
+                    {
+                        Directory.CreateDirectory(folder);
+                    }
+                    catch (Exception ex)
+                    {
+                        throw new COMException(ex.Message, E_FAIL);
+                    }
+                    m_dataFolder = folder;
                     Directory.CreateDirectory(Path.GetDirectoryName(FolderSetting));
                     File.WriteAllText(FolderSetting, m_dataFolder);
                 }
