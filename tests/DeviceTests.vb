@@ -62,6 +62,9 @@ Public Class DeviceTests
         Assert.Equal(29.8, log.MaxDepth)
         Assert.Equal(117, log.ProfileDataCount)
         Assert.Equal({0, 1}, {log.ProfileData(51).TankNo, log.ProfileData(52).TankNo})
+        ' The diver's bookmark at the gas switch, and the next dive's ascent warning.
+        Assert.Equal({False, True}, {log.ProfileData(51).BookMark, log.ProfileData(52).BookMark})
+        Assert.Equal({0, 1}, {log.WarningAscent, list.Item(3).WarningAscent})
         dev.Close()
         Assert.False(dev.IsOpened)
     End Sub

@@ -222,7 +222,9 @@ namespace DC_commLib
                 log.set_EndP(i, dive.Gases[i].EndP);
             }
             foreach (Dive.Sample sample in dive.Samples)
-                log.AddProfileData(new ProfileDataClass { Depth = sample.Depth, TankNo = sample.Tank, MIX = sample.Tank });
+                log.AddProfileData(new ProfileDataClass { Depth = sample.Depth, TankNo = sample.Tank, MIX = sample.Tank, BookMark = sample.BookMark });
+            foreach (string warning in dive.Warnings)
+                typeof(LogDataClass).GetProperty("Warning" + warning).SetValue(log, 1, null);
             return log;
         }
     }

@@ -18,6 +18,7 @@ namespace DiveComputer
         {
             public double Depth;
             public int Tank;
+            public bool BookMark;
         }
 
         public DateTime Start;
@@ -26,11 +27,14 @@ namespace DiveComputer
         public bool FreshWater;
         public List<Gas> Gases = new List<Gas>();
         public List<Sample> Samples = new List<Sample>();
+        public List<string> Warnings = new List<string>();
 
         /// <summary>
         /// Start=yyyy/MM/dd HH:mm, Mode (1 dive, 2 gauge, 4 free), Sampling (s), WaterTemp (C),
         /// FreshWater, Gas1..Gas3=FO2,tank size (L),start bar,end bar, and Samples: the depths (m)
-        /// one per sampling interval, "depth/n" while breathing gas n.
+        /// one per sampling interval, "depth/n" while breathing gas n, either followed by "*" where
+        /// the diver set a bookmark; optional Warnings=the LogData Warning members that the dive
+        /// raised, without their prefix (Deco,Ascent).
         /// </summary>
         public Dive(Dictionary<string, string> record)
         {
@@ -47,9 +51,11 @@ namespace DiveComputer
             }
             foreach (string token in record["Samples"].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries))
             {
-                string[] v = token.Split('/');
-                Samples.Add(new Sample { Depth = double.Parse(v[0], inv), Tank = v.Length > 1 ? int.Parse(v[1], inv) - 1 : 0 });
+                string[] v = token.TrimEnd('*').Split('/');
+                Samples.Add(new Sample { Depth = double.Parse(v[0], inv), Tank = v.Length > 1 ? int.Parse(v[1], inv) - 1 : 0, BookMark = token.EndsWith("*") });
             }
+            if (record.ContainsKey("Warnings"))
+                Warnings.AddRange(record["Warnings"].Split(','));
         }
     }
 }
