@@ -301,8 +301,8 @@ Partial Public Class DC_pagelog
             Exit Sub
         End If
 
-        ' Closes the main window rather than Application.Exit, which under Mono closes the forms
-        ' without FormClosed, where the window keeps its place and size.
+        ' Closes the main window rather than calling Application.Exit, which under Mono closes the
+        ' forms without FormClosed, the event in which the window's place and size are kept.
         FindForm().Close()
     End Sub
 
