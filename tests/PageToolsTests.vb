@@ -93,6 +93,18 @@ Public Class PageToolsTests
         Return obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(obj)
     End Function
 
+    ''' <summary>
+    ''' Checks the box's text as leaving it after an edit does, then selects it and types one key over
+    ''' it: the WM_CHAR that X hands the box's text field (SendKeys reaches no window without a window manager).
+    ''' </summary>
+    Friend Shared Sub TypeOver(ByVal nu As NumericUpDown, ByVal key As Char)
+        Dim box As TextBox = nu.Controls.OfType(Of TextBox)().First()
+        box.Focus()
+        nu.GetType().GetMethod("ValidateEditText", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(nu, Nothing)
+        box.SelectAll()
+        GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+    End Sub
+
     Private Function Store() As CDCData
         Return CType(Member(Page, "m_objData"), CDCData)
     End Function
@@ -226,9 +238,16 @@ Public Class PageToolsTests
 
     <Fact>
     Public Sub SetTimeMovesTheUnitClock()
-        Dim target As Date = Date.Today.AddDays(40).AddHours(9)
+        Dim target As Date = Date.Today.AddDays(40).AddHours(8)
         Answer("TDlg_SetTime", "OK_Button", "ckbPCTime", Nothing, "numYear", target.Year.ToString, "nuMonth", target.Month.ToString, _
-               "nuDay", target.Day.ToString, "nuHour", "9", "nuMinute", "0", "nuSecond", "0")
+               "nuDay", target.Day.ToString, "nuMinute", "0", "nuSecond", "0")
+        Dim fill As Action(Of Form) = m_answers("TDlg_SetTime")
+        m_answers("TDlg_SetTime") = Sub(f)
+                                        ' The hour typed 9, left, and typed over with 8.
+                                        Find(Of NumericUpDown)(f, "nuHour").Text = "9"
+                                        TypeOver(Find(Of NumericUpDown)(f, "nuHour"), "8"c)
+                                        fill(f)
+                                    End Sub
         Start()
         Item("tmnSetTime").PerformClick()
         Assert.InRange(CLng(UnitValue("ClockOffset")), CLng((target - Date.Now).TotalSeconds) - 10, CLng((target - Date.Now).TotalSeconds) + 10)
@@ -239,12 +258,8 @@ Public Class PageToolsTests
         Answer("TDlg_SetWorldTime", "OK_Button", "cbWTime3", "Caracas", "nuTime3", "-3", "cbTime3Min", "30")
         Dim fill As Action(Of Form) = m_answers("TDlg_SetWorldTime")
         m_answers("TDlg_SetWorldTime") = Sub(f)
-                                             ' London's 0 h selected and typed over with one key: the WM_CHAR that X
-                                             ' hands the box's text field (SendKeys reaches no window without a window manager).
-                                             Dim box As TextBox = Find(Of NumericUpDown)(f, "nuTime2").Controls.OfType(Of TextBox)().First()
-                                             box.Focus()
-                                             box.SelectAll()
-                                             GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW("5"c)), IntPtr.Zero)})
+                                             ' London's 0 h typed over with one key.
+                                             TypeOver(Find(Of NumericUpDown)(f, "nuTime2"), "5"c)
                                              fill(f)
                                          End Sub
         Start()

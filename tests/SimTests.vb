@@ -71,6 +71,8 @@ Public Class SimTests
             CType(Member(dlg, "cbModel"), ComboBox).SelectedItem = "EM-300"
             Dim tank As DC_tankinfo = CType(Member(dlg, "dcTankInfo1"), DC_tankinfo)
             tank.TankSize = 1200 : tank.StartP = 20000 : tank.SACRate = 2000 : tank.FO2 = 32
+            ' Two tanks, typed over the box's 1 with one key after it was left once.
+            PageToolsTests.TypeOver(CType(Member(dlg, "nuTanks"), NumericUpDown), "2"c)
             CType(Member(dlg, "btnNew"), Button).PerformClick()
 
             Dim graph As DC_graph = CType(Member(dlg, "dcGraph"), DC_graph)
@@ -88,10 +90,10 @@ Public Class SimTests
                 Assert.Equal(shown(i).dDepth, stored(i).dDepth)
             Next
             Assert.InRange(stored(40).dDepth, 24.5, 25.5)
-            Assert.Equal(32, stored.SimulationInitialData.FO2(0))
+            Assert.Equal({32, 2}, {stored.SimulationInitialData.FO2(0), stored.SimulationInitialData.GetTankCount()})
 
-            ' No time at the surface: the next dive starts with the tissue the first one ended with.
-            CType(Member(dlg, "nuSurfTime"), NumericUpDown).Value = 0
+            ' No time at the surface, typed over the box's 60 with one key: the next dive starts with the tissue the first one ended with.
+            PageToolsTests.TypeOver(CType(Member(dlg, "nuSurfTime"), NumericUpDown), "0"c)
             CType(Member(dlg, "tbbNext"), ToolStripButton).PerformClick()
             Dim plan As CSimulationList = ReopenPlan()
             Assert.Equal(2, plan.SimulationCount)

@@ -45,6 +45,8 @@ Public Class TDlg_SetTime
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' The date and time are taken from what the boxes show, the year and month before the day they bound.
+        TakeShownValues(numYear, nuMonth, nuDay, nuHour, nuMinute, nuSecond)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

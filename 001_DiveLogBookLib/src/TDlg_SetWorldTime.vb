@@ -24,13 +24,8 @@ Public Class TDlg_SetWorldTime
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' The hours are taken from what the boxes show: Mono's NumericUpDown leaves its mark of a
-        ' text it wrote itself set when that text was already shown, and then takes the user's
-        ' next keystroke for its own, so Value would keep the old hours.
-        Dim dHours As Decimal
-        For Each nu As NumericUpDown In New NumericUpDown() {nuTime1, nuTime2, nuTime3}
-            If Decimal.TryParse(nu.Text, dHours) Then nu.Value = Math.Min(Math.Max(dHours, nu.Minimum), nu.Maximum)
-        Next
+        ' The hours are taken from what the boxes show.
+        TakeShownValues(nuTime1, nuTime2, nuTime3)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

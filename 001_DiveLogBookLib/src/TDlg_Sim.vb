@@ -178,6 +178,7 @@ Public Class TDlg_Sim
         Dim objInit As New CSimulationInitialData
         Dim tanks() As DC_tankinfo = {dcTankInfo1, dcTankInfo2, dcTankInfo3}
         Dim i As Integer
+        TakeShownValues(nuTanks)
         objInit.Initial(CInt(nuTanks.Value))
         objInit.ModelName = cbModel.SelectedItem.ToString()
         objInit.Sampling = SIM_SAMPLING
@@ -213,6 +214,7 @@ Public Class TDlg_Sim
     ' The next dive repeats this one after the surface interval and can be re-plotted after Reset.
     Private Sub tbbNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbbNext.Click
         Dim objSim As CSimulationData = m_objSimList(m_idxDive)
+        TakeShownValues(nuSurfTime)
         m_objSimList.AppendSim(objSim.SimulationInitialData, objSim, CInt(nuSurfTime.Value))
         ' Leaving this dive recalculates and stores the plan from it on (SaveDive), which gives the
         ' new dive its starting tissue.
