@@ -168,6 +168,17 @@ Public Class GraphTests
     End Sub
 
     <Fact>
+    Public Sub DepthBetweenTheTwoPO2LimitsIsMarkedAt14Only()
+        Dim log As CLogData = NewLog(30, 27)
+        CType(log.IObj, LogDataClass).FO2(0) = 40
+        m_graph.UpdateLogInfo(0, log)
+        ' With 40 % O2 at sea level the 1.4 limit lies at 25 m and the 1.6 limit at 30 m.
+        Dim check As MethodInfo = GetType(DC_graph).GetMethod("CheckWarning", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim warn As Integer = CInt(check.Invoke(m_graph, New Object() {20.0, 27.0, 0, 0, 0, 0, 0}))
+        Assert.Equal(CInt(DC_graph.DIVE_WARNING.PO2_14), warn And CInt(DC_graph.DIVE_WARNING.PO2_14 Or DC_graph.DIVE_WARNING.PO2_16))
+    End Sub
+
+    <Fact>
     Public Sub TissueBarsStandOnTheScale()
         Dim pgt As New DC_graphpgt
         pgt.InitializeDC(Nothing)

@@ -328,12 +328,19 @@ Public Class LogPageTests
         m_data.SaveLogData(NewLog(m_data, 9))
         m_data.NextDiveNo = 10
         m_data.SaveLogData(NewLog(m_data, 11))
+        ' An imported record without its model, whose model was not asked for, becomes Dive 11.
+        Dim bare As LogDataClass = CType(NewLog(m_data, 13).IObj, LogDataClass)
+        bare.Model = Nothing
+        Using stream As FileStream = File.Create(m_folder & "bare.lgb")
+            Call New DataContractSerializer(GetType(LogDataClass())).WriteObject(stream, {bare})
+        End Using
+        m_data.ImportDataFile(m_folder & "bare.lgb")
         Start()
         Dim click As Action = Sub() GetType(ListView).GetMethod("OnColumnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(List, New Object() {New ColumnClickEventArgs(0)})
         click()
-        Assert.Equal({"Dive 10 2024/05/01", "Dive 2 2024/05/01"}, Rows())
+        Assert.Equal({"Dive 11 2024/05/01", "Dive 10 2024/05/01", "Dive 2 2024/05/01"}, Rows())
         click()
-        Assert.Equal({"Dive 2 2024/05/01", "Dive 10 2024/05/01"}, Rows())
+        Assert.Equal({"Dive 2 2024/05/01", "Dive 10 2024/05/01", "Dive 11 2024/05/01"}, Rows())
 
         ' Mono's X11 drag loop holds the dragged data. Posted from another thread, this reads it
         ' there and ends the drag (no timer ticks in the loop outside a modal dialog).
@@ -346,13 +353,14 @@ Public Class LogPageTests
                                  dnd.GetType().GetField("tracking", flags).SetValue(dnd, False)
                              End Sub
         Threading.Tasks.Task.Delay(300).ContinueWith(Sub(t) m_form.BeginInvoke(grab))
-        List.Items(0).Selected = True
-        List.Items(1).Selected = True
+        For Each row As ListViewItem In List.Items
+            row.Selected = True
+        Next
         GetType(ListView).GetMethod("OnItemDrag", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(List, New Object() {New ItemDragEventArgs(MouseButtons.Left, List.Items(0))})
         Dim lines() As String = table.Split({Environment.NewLine}, StringSplitOptions.None)
-        Assert.Equal({"Model" & vbTab & "EM-300" & vbTab & "EM-300", "Dive No." & vbTab & "2" & vbTab & "10"}, lines.Take(2))
-        Assert.Contains("Entry Time" & vbTab & "9:0" & vbTab & "11:0", lines)
-        Assert.Contains("Gas 1 FO2 (%)" & vbTab & "21" & vbTab & "21", lines)
-        Assert.Equal("Depth 81" & vbTab & "0.0" & vbTab & "0.0", lines(lines.Length - 2))
+        Assert.Equal({"Model" & vbTab & "EM-300" & vbTab & "EM-300" & vbTab, "Dive No." & vbTab & "2" & vbTab & "10" & vbTab & "11"}, lines.Take(2))
+        Assert.Contains("Entry Time" & vbTab & "9:0" & vbTab & "11:0" & vbTab & "13:0", lines)
+        Assert.Contains("Gas 1 FO2 (%)" & vbTab & "21" & vbTab & "21" & vbTab & "21", lines)
+        Assert.Equal("Depth 81" & vbTab & "0.0" & vbTab & "0.0" & vbTab & "0.0", lines(lines.Length - 2))
     End Sub
 End Class

@@ -270,6 +270,31 @@ Public Class PageToolsTests
     End Sub
 
     <Fact>
+    Public Sub WorldTimeOfAZoneAtAQuarterHourIsWrittenWithTheMinutesLeftOut()
+        ' The unit's first zone is at 5 h 45; the dialog offers 0 and 30 minutes only and shows none.
+        File.WriteAllText(m_unit, File.ReadAllText(m_unit).Replace("WName1=Tokyo" & vbLf & "WTimeDifference1=9" & vbLf & "WTimeDifference1MIN=0", _
+                                                                   "WName1=Kathmandu" & vbLf & "WTimeDifference1=5" & vbLf & "WTimeDifference1MIN=45"))
+        Answer("TDlg_SetWorldTime", "OK_Button")
+        Start()
+        Item("tmnSetWorldTime").PerformClick()
+        Assert.Equal({"Kathmandu", "5", "0"}, {UnitValue("WName1"), UnitValue("WTimeDifference1"), UnitValue("WTimeDifference1MIN")})
+        Assert.True(Item("mnTool").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SetTimeOpensLockedWhenTheCurrentModelIsNotListed()
+        m_answers("TDlg_SetTime") = Sub(f)
+                                        m_messages.Add("OK " & Find(Of Button)(f, "OK_Button").Enabled)
+                                        Find(Of Button)(f, "Cancel_Button").PerformClick()
+                                    End Sub
+        Start()
+        Store().GetProduct(True).CurrentProduct = "EM-500"
+        Item("tmnSetTime").PerformClick()
+        Assert.Equal({"OK False"}, m_messages)
+        Assert.True(Item("mnTool").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub RegisteredPlaceAndGearSetReachTheStoreAndTheDetailsPanel()
         m_answers("TDlg_Reg") = Sub(f)
                                     Dim tree As TreeView = Find(Of TreeView)(f, "tvRegTree")
@@ -362,8 +387,9 @@ Public Class PageToolsTests
             img.Save(png)
         End Using
         PlaceIni("DC_site.ini", "[Web]" & vbLf & "Domain=http://localhost" & vbLf & "LoginPage=member/Default.aspx" & vbLf & "UploadPage=upload.html" & vbLf & _
-                 "[General]" & vbLf & "MAKER_NUM=1" & vbLf & "[MAKER_1]" & vbLf & "MakerName=Maker" & vbLf & "ToolTipString=Maker" & vbLf & _
-                 "WebSite=http://localhost/maker.html" & vbLf & "SiteBtnImage=" & png & vbLf)
+                 "[General]" & vbLf & "MAKER_NUM=2" & vbLf & "[MAKER_1]" & vbLf & "MakerName=Maker" & vbLf & "ToolTipString=Maker" & vbLf & _
+                 "WebSite=http://localhost/maker.html" & vbLf & "SiteBtnImage=" & png & vbLf & _
+                 "[MAKER_2]" & vbLf & "MakerName=Other" & vbLf & "ToolTipString=Other" & vbLf & "WebSite=http://localhost/other.html" & vbLf)
         Start()
         Dim buttons() As ToolStripButton = Find(Of ToolStrip)(m_frame, "ModeBar").Items.OfType(Of ToolStripButton)().ToArray()
         Assert.Equal(3, buttons.Length)
@@ -377,6 +403,13 @@ Public Class PageToolsTests
         For Each name As String In {"btnSiteBack", "btnSiteForward", "btnSiteStop", "btnSiteRefresh", "btnUpload"}
             Find(Of ToolStrip)(map, "tbNaviToolBar").Items(name).PerformClick()
         Next
+        ' A step back with a login page that is not Default.aspx is not stopped.
+        PlaceIni("DC_site.ini", "[Web]" & vbLf & "Domain=http://localhost" & vbLf & "LoginPage=login.html" & vbLf)
+        Dim site As DC_site = Find(Of DC_site)(map, "site_map")
+        GetType(DC_site).GetField("m_IsNavigationButtonPushed", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(site, True)
+        Dim stepBack As New WebBrowserNavigatingEventArgs(New Uri("http://localhost/maker.html"), "")
+        GetType(WebBrowser).GetMethod("OnNavigating", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(Of WebBrowser)(site, "dcWebBrw"), {stepBack})
+        Assert.False(stepBack.Cancel)
         buttons(0).PerformClick()
         Assert.True(Page.Visible)
         Assert.Equal(4, Rows())
@@ -426,6 +459,34 @@ Public Class PageToolsTests
         WaitFor(Function() m_handled.OfType(Of GDlg_BMarkInfo)().Any(Function(f) Not f.Visible))
         Dim saved As DC_typesLib.BookMarkData = CType(New CDCData(True).GetDataFileObjectAt(0).IObj, DC_typesLib.LogData).ProfileData(10).BookMarkData
         Assert.Equal({"http://localhost/reef", ""}, {saved.Url, saved.Text})
+
+        ' A bookmark made with its id alone hands that id to the edit dialog when clicked.
+        Dim info As GDlg_BMarkInfo = m_handled.OfType(Of GDlg_BMarkInfo)().First()
+        Dim lone As New DC_bookmark(7)
+        Dim later As New DC_bookmark(3)
+        mark = lone
+        raise("OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        raise("OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+        Assert.Equal(7, info.m_ID)
+
+        ' After an image was shown and left, a bookmark whose image is gone shows none.
+        Dim images() As String = {m_folder & "a.png", m_folder & "b.png"}
+        For Each file As String In images
+            Using img As New Bitmap(8, 8)
+                img.Save(file)
+            End Using
+        Next
+        mark = New DC_bookmark(1, images(0), "", "")
+        raise("OnMouseHover", EventArgs.Empty)
+        raise("OnMouseLeave", EventArgs.Empty)
+        mark = New DC_bookmark(2, images(1), "", "")
+        File.Delete(images(1))
+        raise("OnMouseHover", EventArgs.Empty)
+        Dim picture As PictureBox = Find(Of PictureBox)(preview, "picBookmark")
+        Using shot As New Bitmap(picture.Width, picture.Height)
+            picture.DrawToBitmap(shot, New Rectangle(0, 0, shot.Width, shot.Height))
+        End Using
+        raise("OnMouseLeave", EventArgs.Empty)
     End Sub
 
     <Fact>

@@ -103,9 +103,16 @@ Public Class SimTests
                 Assert.Equal(first.PGTEnd(i), second.PGTStart(i))
             Next
             Assert.Equal(first.OLIEnd, second.OLIStart)
+
+            ' The second dive, reset, goes to 20 m in its first sample and surfaces in the next: closing saves it with the ascent warning.
+            CType(Member(dlg, "tbbReset"), ToolStripButton).PerformClick()
+            Plot(graph, 0.6, 20)
+            Plot(graph, 1.2, -1)
+            dlg.Close()
+            Assert.Equal({3, 1}, {ReopenPlan()(1).ProfileCount, ReopenPlan()(1).WarningAscent})
         Finally
             closer.Stop()
-            dlg.Close()
+            If Not dlg.IsDisposed Then dlg.Close()
         End Try
     End Sub
 End Class

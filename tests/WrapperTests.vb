@@ -110,4 +110,14 @@ Public Class WrapperTests
         Assert.Equal(-2001, comm.lastException.ErrorCode)
         Assert.Equal("ID_MSG_FAIL_TRANSFER", comm.ErrCodeToLocalizeKey(-2001))
     End Sub
+
+    <Fact>
+    Public Sub WrappersGiveTheLibraryValuesAndNothingWhereThereIsNone()
+        Assert.Equal({"EM-100", "EM-300"}, CType(m_data.GetProduct(False).GetProductList(New String() {}), String()))
+        Dim zones As CCustomWorldTimes = m_data.GetCustomWorldTimes()
+        Assert.Equal(5.5, zones.TimeDiff(Enumerable.Range(0, zones.Count).First(Function(i) zones.Name(i) = "Delhi")))
+        ' A sample without a bookmark has no bookmark data; a plan without its library object mixes no tank.
+        Assert.Null(LogPageTests.NewLog(m_data, 9).ProfileData(1).BookMarkData)
+        Assert.Equal(0, New CSimulationData(Nothing).MixMode)
+    End Sub
 End Class

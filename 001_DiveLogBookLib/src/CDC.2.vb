@@ -424,7 +424,7 @@ Public Class CCustomWorldTimes
     ''' <summary>
     ''' A result of 0 cannot be told apart from a missing object or a failed call.
     ''' </summary>
-    Public ReadOnly Property TimeDiff(ByVal Index As Integer) As Integer
+    Public ReadOnly Property TimeDiff(ByVal Index As Integer) As Double
         Get
             TimeDiff = 0
             If dcObj Is Nothing Then Exit Property

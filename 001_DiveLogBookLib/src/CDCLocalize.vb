@@ -95,6 +95,7 @@ Public Class CDCLocalize
 		If RegKey IsNot Nothing Then
 			' Returns "" when the key or the value is absent.
 			installedLang = CStr(RegKey.GetValue("InstalledLanguage", ""))
+			RegKey.Close()
 		End If
 		Return installedLang
 	End Function

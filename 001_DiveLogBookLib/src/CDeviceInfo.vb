@@ -241,7 +241,7 @@ Public Class CDeviceInfo
                     ' field as a byte.
                     rtn = IObj.AlgorismVer
                 Catch ExcepC As COMException
-                    raise("IDeviceInfo_DataVersion", ExcepC)
+                    raise("IDeviceInfo_AlgorismVer", ExcepC)
                 Finally
                 End Try
             End If

@@ -96,7 +96,9 @@ Public Class CProduct
         If dcObj Is Nothing Then Exit Function
         Try
             If Not lastException Is Nothing Then ClearLastException()
-            IObj.GetProductList(arModename.ToString)
+            Dim objList As Object = arModename
+            IObj.GetProductList(objList)
+            GetProductList = objList
         Catch er As System.Runtime.InteropServices.COMException
             raise("IProduct_GetProductList", er)
             Exit Function

@@ -527,12 +527,10 @@ Partial Public Class CSimulationData
                     ClearLastException()
                 End If
 
-                ' COM errors from this call are reported under the tag
-                ' "ISimulateData_DeleteEndProfile".
                 IObj.SetWarning(WarningDeco, WarningDecoStop, WarningAscent)
 
             Catch excom As COMException
-                raise("ISimulateData_DeleteEndProfile", excom)
+                raise("ISimulateData_SetWarning", excom)
             Finally
             End Try
         End If
@@ -783,12 +781,11 @@ Partial Public Class CSimulationData
     End Property
 
     ''' <summary>
-    ''' Result is a String, while the property returns Integer. The library value passes through the
-    ''' string and is converted to Integer on return.
+    ''' 0 when no library object is wrapped or the library call fails.
     ''' </summary>
     Public ReadOnly Property MixMode() As Integer
         Get
-            Dim Result As String = ""
+            Dim Result As Integer = 0
             If Not (dcObj Is Nothing) Then
                 Try
 

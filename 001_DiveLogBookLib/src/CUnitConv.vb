@@ -4,9 +4,8 @@ Public Class CUnitConv
         Return m * 3.2808399
     End Function
     Function ft2m(ByVal ft As Double) As Double
-        ' 10 m gives 32.808399 ft. Converted back, that gives about 9.999997 m, because this
-        ' factor is not the exact reciprocal of the one in m2ft.
-        Return ft * 0.3047999
+        ' A foot is exactly 0.3048 m.
+        Return ft * 0.3048
     End Function
 
     Function C2F(ByVal c As Double) As Double

@@ -128,9 +128,9 @@ Public Class CProfileData : Inherits CDC
                 If (Not (lastException) Is Nothing) Then
                     ClearLastException()
                 End If
-                ' A Nothing result from the component still yields a CBookMarkData whose dcObj is
-                ' Nothing, so its getters return 0, 0.0 or empty strings rather than failing.
-                BookMarkData = New CBookMarkData(CType(IObj.BookMarkData, BookMarkData))
+                ' A sample without a bookmark keeps an empty record in the component; it stays
+                ' Nothing here.
+                If IObj.BookMark Then BookMarkData = New CBookMarkData(CType(IObj.BookMarkData, BookMarkData))
             Catch ex As System.Runtime.InteropServices.COMException
                 raise("IProfileData_BookMarkData", ex)
             Finally

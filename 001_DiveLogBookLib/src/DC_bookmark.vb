@@ -43,6 +43,7 @@ Public Class DC_bookmark
         GDlg_BMarkInfo.txtURL.Text = ""
         GDlg_BMarkInfo.txtText.Text = ""
         GDlg_BMarkInfo.m_ID = id
+        m_ID = id
         ' Create an ellipse region the same size as the control.
         Dim e As New System.Drawing.Drawing2D.GraphicsPath()
         ' The control is sized before this, so the 10x10 size clips it to a circle.
@@ -51,6 +52,7 @@ Public Class DC_bookmark
         ' Use the ellipse region to clip the 
         ' drawing region of the control.
         Me.Region = New Region(e)
+        e.Dispose()
 
         ' Each instance adds another Tick handler to the shared timer.
         AddHandler myTimer.Tick, AddressOf TimerEventProc
@@ -65,6 +67,7 @@ Public Class DC_bookmark
         ' Use the ellipse region to clip the 
         ' drawing region of the control.
         Me.Region = New Region(e)
+        e.Dispose()
 
         ' Add any initialization after the InitializeComponent() call.
         UpdateBMarkData(id, strImageFile, strUrl, strText)
@@ -186,6 +189,7 @@ Public Class DC_bookmark
             ' Frees the image loaded on hover.
             If (Not (GDlg_BMarkItem.picBookmark.Image) Is Nothing) Then
                 GDlg_BMarkItem.picBookmark.Image.Dispose()
+                GDlg_BMarkItem.picBookmark.Image = Nothing
             End If
         ElseIf m_strURL.Length > 0 Then
             GDlg_BMarkItem.txtBookmark.Text = ""

@@ -718,13 +718,14 @@ Public Class DC_frame
 
         makerInfo.Name = GetWebSiteIniString(CStr(section), KEY_WEB_MAKER_NAME, "")
         makerInfo.ToolTip = GetWebSiteIniString(CStr(section), KEY_WEB_TOOL_TIP, "")
-        makerInfo.BtnImage = IO.Path.Combine(My.Application.Info.DirectoryPath.ToString, GetWebSiteIniString(CStr(section), KEY_WEB_BTNIMAGE, ""))
+        makerInfo.BtnImage = GetWebSiteIniString(CStr(section), KEY_WEB_BTNIMAGE, "")
         makerInfo.WebSite = GetWebSiteIniString(CStr(section), KEY_WEB_SITE, "")
         ' A section is used only when all four keys are non-empty.
         If (makerInfo.Name.Length = 0 Or makerInfo.ToolTip.Length = 0 Or _
             makerInfo.BtnImage.Length = 0 Or makerInfo.WebSite.Length = 0) Then
             ret = False
         End If
+        makerInfo.BtnImage = IO.Path.Combine(My.Application.Info.DirectoryPath.ToString, makerInfo.BtnImage)
         Return ret
     End Function
 

@@ -834,6 +834,8 @@ Partial Public Class DC_graph
                 If ypos > 0 Then g.DrawLine(p, 0, ypos, rc.Width, ypos)
                 ypos = CInt(GetDepthFromPO2(PO2_WARN2, idx) * 100 * m_spanY)
                 If ypos > 0 Then g.DrawLine(p2, 0, ypos, rc.Width, ypos)
+                p.Dispose()
+                p2.Dispose()
             End If
         Next
 
@@ -1052,6 +1054,7 @@ Partial Public Class DC_graph
                         End If
                     End If
 
+                    d = GetDepthFromPO2(PO2_WARN2, MIX)
                     If depth2 >= d Then
                         warn = warn Or DIVE_WARNING.PO2_16
                     Else
@@ -2210,7 +2213,7 @@ Partial Public Class DC_graph
         Dim newWarning As Integer
         Call m_objSim.IObj.GetProfiletValue(0, iDepth1, iFO2Index, iMaxDepth, iOLI, iNDL, iPGT)
 
-        For i = 1 To iSize - 2
+        For i = 0 To iSize - 2
 
             Call m_objSim.IObj.GetProfiletValue(i + 1, iDepth2, newIFO2Index, iMaxDepth, iOLI, iNDL, iPGT)
 

@@ -63,6 +63,7 @@ Partial Public Class DC_graphpgt
         pbPGT.Refresh()
 
         m_initFlag = True
+        Return True
     End Function  's----------------------------------------------------------------------
 
     ''' <summary>
@@ -196,6 +197,9 @@ Partial Public Class DC_graphpgt
 
             ' Get bar height
             Dim bar_h As Integer = CInt(m_tissue(i) * scale_h)
+            If bar_h > m_rcGraph.Height Then
+                bar_h = m_rcGraph.Height
+            End If
             rc = New Rectangle(pos_x, m_rcGraph.Bottom - bar_h, bar_w, bar_h)
             Dim rcGrad As Rectangle = rc
             ' Source y is bar top minus graph top, so colour follows absolute height: graph 10 to
@@ -217,11 +221,15 @@ Partial Public Class DC_graphpgt
                 rc.Height = bar_h
                 Dim brPrev As SolidBrush = New SolidBrush(Color.FromArgb(128, Color.Blue))
                 gr.FillRectangle(brPrev, rc)
+                brPrev.Dispose()
             End If
 
             ' Move next
             pos_x += MARGIN_LEFT + bar_w
         Next
+        imgGrad.Dispose()
+        fontPGT.Dispose()
+        strfmt.Dispose()
         gr.Dispose()
     End Sub  's----------------------------------------------------------------
 
@@ -230,11 +238,12 @@ Partial Public Class DC_graphpgt
     ''' overlay.
     ''' </summary>
     Public Sub OutputGraphImage(ByVal strFileName As String)
-        Dim bmp As New Bitmap(pbPGT.Width, pbPGT.Height)
-        DrawBackGround(bmp, OUTPUT.file)
-        DrawGraph(bmp, OUTPUT.file)
+        Using bmp As New Bitmap(pbPGT.Width, pbPGT.Height)
+            DrawBackGround(bmp, OUTPUT.file)
+            DrawGraph(bmp, OUTPUT.file)
 
-        bmp.Save(strFileName)
+            bmp.Save(strFileName)
+        End Using
     End Sub
 
     Public Sub OutputGraphImage(ByVal strFileName As String, ByVal tissue() As Integer)
@@ -255,6 +264,7 @@ Partial Public Class DC_graphpgt
         End If
 
         bmp.Save(strFileName)
+        bmp.Dispose()
     End Sub
 
     '----------------------------------------------------------------------------

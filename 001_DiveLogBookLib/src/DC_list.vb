@@ -424,7 +424,7 @@ Partial Public Class DC_list
                     idxList = CInt(Val(liSel.SubItems.Item(liSel.SubItems.Count - 1).Text))
                     Dim objLogInfo As CLogInfo = m_objData.LogInfo(idxList)
                     Dim objProfileData As CLogData = m_objData.GetDataFileObjectAt(CType(idxList, UInteger))
-                    sbSerialNo.Append(vbTab & objLogInfo.Model.ToString)
+                    sbSerialNo.Append(vbTab & objLogInfo.Model)
 
                     sbDiveNo.Append(vbTab & CStr(objLogInfo.No.ToString()))
                     sbDate.Append(vbTab & CStr(objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2")))
@@ -779,6 +779,7 @@ Partial Public Class DC_list
         If e.Bounds.Width > 0 Then
             e.Graphics.DrawString(e.Header.Text, e.Font, Brushes.WhiteSmoke, rc, sf)
         End If
+        sf.Dispose()
     End Sub
 
     Private Sub lvLogList_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lvLogList.DrawItem

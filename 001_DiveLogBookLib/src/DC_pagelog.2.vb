@@ -197,7 +197,10 @@ Partial Public Class DC_pagelog
         Dim strTemplate, strGraph, strHtml As String
         Dim wbPrint As WebBrowser
         For i = 0 To objTemplate.TemplateCount - 1
-            My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(Image.FromFile(objTemplate.ThumbnaiFile(i).ToString()))
+            ' A copy goes to the list, so the file is released at once.
+            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnaiFile(i).ToString())
+                My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
+            End Using
         Next
         My.Forms.FDlg_SelPrnTmpl.lvPrnTemplate.Items.Clear()
         For j = 0 To objTemplate.TemplateCount - 1

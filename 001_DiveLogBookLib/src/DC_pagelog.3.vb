@@ -71,7 +71,9 @@ Partial Public Class DC_pagelog
 		FDlg_SelPrnTmpl.ilPrnTmpl.Images.Clear()
 		' Images and list items are added in the same template order, so item i shows thumbnail i.
 		For iIndex = 0 To objPrnTemplate.TemplateCount - 1
-			FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(Image.FromFile(objPrnTemplate.ThumbnaiFile(iIndex).ToString))
+			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnaiFile(iIndex).ToString)
+				FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
+			End Using
 		Next
         FDlg_SelPrnTmpl.lvPrnTemplate.Items.Clear()
         For iIndex = 0 To objPrnTemplate.TemplateCount - 1
@@ -140,11 +142,8 @@ Partial Public Class DC_pagelog
 
 		'Release HTML
 		Me.Controls.Remove(wbPrint)
-		' The browser is removed from Controls before Dispose, so the form no longer holds a
-		' disposed child.
-		wbPrint.Dispose()
 
-		'Save the Printing HTML Control
+		'Save the Printing HTML Control; the timer disposes it once the print job has had time
 		m_WBPrinting = wbPrint
 		
 		timerPrintDisposed.Start()
@@ -168,11 +167,8 @@ Partial Public Class DC_pagelog
 
 		'Release HTML
 		Me.Controls.Remove(wbPrint)
-		' The browser is removed from Controls before Dispose, so the form no longer holds a
-		' disposed child.
-		wbPrint.Dispose()
 
-		'Save the Printing HTML Control
+		'Save the Printing HTML Control; the timer disposes it once the print job has had time
 		m_WBPrinting = wbPrint
 
 		timerPrintDisposed.Start()

@@ -62,9 +62,9 @@ Partial Public Class DC_pagelog
                 ' is not read and the status icon is left unchanged.
                 nModelNum = -1
                 For i = 0 To objList.GetUpperBound(0)
-                    If String.Compare(objList.GetValue(i).Name.ToString(), strModelName) = 0 Then
+                    If Not (objList.GetValue(i) Is Nothing) AndAlso String.Compare(objList.GetValue(i).Name.ToString(), strModelName) = 0 Then
                         nModelNum = i
-                        TDlg_SetInfo.cbModel.SelectedItem = i
+                        TDlg_SetInfo.cbModel.SelectedItem = strModelName
                         TDlg_SetInfo.cbModel.Text = strModelName
                         Exit For
                     End If
@@ -227,12 +227,14 @@ Partial Public Class DC_pagelog
 
                 Dim nSelectedModel As Integer = -1
 
-                For i = 0 To objList.GetUpperBound(0)
-                    If String.Compare(objList.GetValue(i).Name.ToString(), TDlg_SetInfo.cbModel.SelectedItem.ToString()) = 0 Then
-                        nSelectedModel = i
-                        Exit For
-                    End If
-                Next
+                If Not (objList Is Nothing) Then
+                    For i = 0 To objList.GetUpperBound(0)
+                        If Not (objList.GetValue(i) Is Nothing) AndAlso String.Compare(objList.GetValue(i).Name.ToString(), CStr(TDlg_SetInfo.cbModel.SelectedItem)) = 0 Then
+                            nSelectedModel = i
+                            Exit For
+                        End If
+                    Next
+                End If
 
                 If (nSelectedModel > -1) Then
 
@@ -258,7 +260,7 @@ Partial Public Class DC_pagelog
                                 objDevInfo = CType(m_objComm.GetDeviceInfo(False), CDeviceInfo)
                                 If objDevInfo IsNot Nothing Then
                                     If Not (objDevInfo.lastException Is Nothing) AndAlso (objDevInfo.lastException.ErrorCode <> 0) Then
-                                        TransferStatus = m_objComm.lastException.ErrorCode
+                                        TransferStatus = objDevInfo.lastException.ErrorCode
                                         ' This skips the write and goes straight to closing the
                                         ' device.
                                         GoTo CloseComm

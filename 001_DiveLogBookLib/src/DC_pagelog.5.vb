@@ -32,8 +32,8 @@ Partial Public Class DC_pagelog
         If (False = mnTool.Enabled) Then Return
         If (m_objComm Is Nothing OrElse m_objData Is Nothing) Then Return
 
-        ' The items come back only when TransferStatus is zero at the end, or on the PC-time
-        ' rejection path.
+        ' The items come back only when TransferStatus is zero at the end, on the PC-time
+        ' rejection path, or when there is no model list.
         Me.EnableCommItems(False, True)
 
         Dim blnDisabled As Boolean
@@ -71,9 +71,9 @@ Partial Public Class DC_pagelog
             For nCount = 0 To astrSupportedModel.GetUpperBound(0) Step 1
                 ' The comparison is case-sensitive, so only an exact name match preselects a
                 ' model.
-                If (0 = String.Compare(astrSupportedModel.GetValue(nCount).Name.ToString(), strModelName)) Then
+                If (Nothing IsNot astrSupportedModel.GetValue(nCount)) AndAlso (0 = String.Compare(astrSupportedModel.GetValue(nCount).Name.ToString(), strModelName)) Then
                     nModelIndex = nCount
-                    TDlg_SetTime.cbModel.SelectedItem = nCount
+                    TDlg_SetTime.cbModel.SelectedItem = strModelName
                     TDlg_SetTime.cbModel.Text = strModelName
                     Exit For
                 End If
@@ -88,34 +88,37 @@ Partial Public Class DC_pagelog
             TDlg_SetTime.nuMinute.Enabled = False
             TDlg_SetTime.nuSecond.Enabled = False
             TDlg_SetTime.OK_Button.Enabled = False
-            idxModel = New CModelInfo(astrSupportedModel(nModelIndex))
-            curProduct = m_objData.GetProduct(True)
-            theInfo = curProduct.GetProductInfo(astrSupportedModel.GetValue(nModelIndex).Name.ToString(), False)
-            '-- enum connected devices --
-            allConnectedDev = m_objComm.EnumConnectedDev(idxModel, False)
-            ' Only the first connected device is ever used.
-            If ((Nothing IsNot allConnectedDev) AndAlso (0 < allConnectedDev.GetLength(0))) Then
-                Dim connDev0 As CConnectedDevInfo
-                connDev0 = New CConnectedDevInfo(allConnectedDev(0))
+            ' A current model missing from the list leaves the time controls disabled.
+            If (0 <= nModelIndex) Then
+                idxModel = New CModelInfo(astrSupportedModel(nModelIndex))
+                curProduct = m_objData.GetProduct(True)
+                theInfo = curProduct.GetProductInfo(astrSupportedModel.GetValue(nModelIndex).Name.ToString(), False)
+                '-- enum connected devices --
+                allConnectedDev = m_objComm.EnumConnectedDev(idxModel, False)
+                ' Only the first connected device is ever used.
+                If ((Nothing IsNot allConnectedDev) AndAlso (0 < allConnectedDev.GetLength(0))) Then
+                    Dim connDev0 As CConnectedDevInfo
+                    connDev0 = New CConnectedDevInfo(allConnectedDev(0))
 
-                If (True = m_objComm.Open(theInfo, idxModel, connDev0, False)) Then
-                    '-- get device info --
-                    Dim aDeviceInfo As CDeviceInfo
-                    aDeviceInfo = m_objComm.GetDeviceInfo(False)
-                    If ((Nothing IsNot aDeviceInfo) AndAlso (Nothing IsNot aDeviceInfo.ModelName)) Then
-                        '- device allow setting Datetime --
-                        TDlg_SetTime.ckbPCTime.Enabled = True
-                        TDlg_SetTime.numYear.Enabled = True
-                        TDlg_SetTime.nuMonth.Enabled = True
-                        TDlg_SetTime.nuDay.Enabled = True
-                        TDlg_SetTime.nuHour.Enabled = True
-                        TDlg_SetTime.nuMinute.Enabled = True
-                        TDlg_SetTime.nuSecond.Enabled = True
-                        TDlg_SetTime.OK_Button.Enabled = True
-                    End If
-                    '-- close COM port --
-                    If (True = m_objComm.IsOpened) Then
-                        m_objComm.Close(False)
+                    If (True = m_objComm.Open(theInfo, idxModel, connDev0, False)) Then
+                        '-- get device info --
+                        Dim aDeviceInfo As CDeviceInfo
+                        aDeviceInfo = m_objComm.GetDeviceInfo(False)
+                        If ((Nothing IsNot aDeviceInfo) AndAlso (Nothing IsNot aDeviceInfo.ModelName)) Then
+                            '- device allow setting Datetime --
+                            TDlg_SetTime.ckbPCTime.Enabled = True
+                            TDlg_SetTime.numYear.Enabled = True
+                            TDlg_SetTime.nuMonth.Enabled = True
+                            TDlg_SetTime.nuDay.Enabled = True
+                            TDlg_SetTime.nuHour.Enabled = True
+                            TDlg_SetTime.nuMinute.Enabled = True
+                            TDlg_SetTime.nuSecond.Enabled = True
+                            TDlg_SetTime.OK_Button.Enabled = True
+                        End If
+                        '-- close COM port --
+                        If (True = m_objComm.IsOpened) Then
+                            m_objComm.Close(False)
+                        End If
                     End If
                 End If
             End If
@@ -138,7 +141,7 @@ Partial Public Class DC_pagelog
                 End If
                 nModelIdx = -1
                 For nProtocolIdx = 0 To astrSupportedModel.GetUpperBound(0) Step 1
-                    If (0 = String.Compare(astrSupportedModel.GetValue(nProtocolIdx).Name.ToString(), TDlg_SetTime.cbModel.SelectedItem.ToString())) Then
+                    If (Nothing IsNot astrSupportedModel.GetValue(nProtocolIdx)) AndAlso (0 = String.Compare(astrSupportedModel.GetValue(nProtocolIdx).Name.ToString(), CStr(TDlg_SetTime.cbModel.SelectedItem))) Then
                         nModelIdx = nProtocolIdx
                         Exit For
                     End If
@@ -174,7 +177,7 @@ Partial Public Class DC_pagelog
                                 aDeviceInfo = m_objComm.GetDeviceInfo(False)
                                 If (Nothing IsNot aDeviceInfo) Then
                                     If (Nothing IsNot aDeviceInfo.lastException) AndAlso (0 <> aDeviceInfo.lastException.ErrorCode) Then
-                                        Me.TransferStatus = m_objComm.lastException.ErrorCode
+                                        Me.TransferStatus = aDeviceInfo.lastException.ErrorCode
                                     Else
                                         '-- set device time info. --
                                         Dim strTimeInfo As String
@@ -259,6 +262,8 @@ Partial Public Class DC_pagelog
                 End If
                 Return
             End If
+        Else
+            EnableCommItems(True, False)
         End If
 
     End Sub

@@ -56,9 +56,9 @@ Partial Public Class DC_pagelog
                 ' case the device is not read, and the dialog opens with empty zone fields.
                 nChangedModelIndex = -1
                 For i = 0 To objModel.GetUpperBound(0)
-                    If String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, strModel) = 0 Then
+                    If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, strModel) = 0 Then
                         nChangedModelIndex = i
-                        TDlg_SetWorldTime.cbModel.SelectedItem = i
+                        TDlg_SetWorldTime.cbModel.SelectedItem = strModel
                         TDlg_SetWorldTime.cbModel.Text = strModel
                         Exit For
                     End If
@@ -310,13 +310,15 @@ ExitThisOpenBlock:
                 ' The model is looked up again by name because the user may pick a different model
                 ' in the dialog. The index into objModel must come from the chosen name, not from
                 ' the earlier read.
-                For i = 0 To objModel.GetUpperBound(0)
-                    If String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, _
-                        TDlg_SetWorldTime.cbModel.SelectedItem.ToString) = 0 Then
-                        nFindIndex = i
-                        Exit For
-                    End If
-                Next
+                If Not objModel Is Nothing Then
+                    For i = 0 To objModel.GetUpperBound(0)
+                        If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, _
+                            CStr(TDlg_SetWorldTime.cbModel.SelectedItem)) = 0 Then
+                            nFindIndex = i
+                            Exit For
+                        End If
+                    Next
+                End If
 
                 If nFindIndex > -1 Then
                     ' Status icon for writing to the dive computer.
@@ -345,7 +347,7 @@ ExitThisOpenBlock:
                                     ' not sent.
                                     If Not (objDeviceInfo.lastException Is Nothing) AndAlso (objDeviceInfo.lastException.ErrorCode <> 0) Then
                                         '[Get the Error Message here]
-                                        TransferStatus = m_objComm.lastException.ErrorCode
+                                        TransferStatus = objDeviceInfo.lastException.ErrorCode
 
                                     Else
                                         objDeviceInfo.WName1 = TDlg_SetWorldTime.cbWTime1.Text
@@ -359,19 +361,19 @@ ExitThisOpenBlock:
                                         objDeviceInfo.WTimeDifference2 = CType(TDlg_SetWorldTime.nuTime2.Value, Int16)
                                         objDeviceInfo.WTimeDifference3 = CType(TDlg_SetWorldTime.nuTime3.Value, Int16)
 
-                                        ' Int16.Parse reads the minute text as typed or selected
-                                        ' in the combo box.
-                                        objDeviceInfo.WTimeDifference1MIN = Int16.Parse(TDlg_SetWorldTime.cbTime1Min.Text)
+                                        ' The minute box stays empty when the device's minutes
+                                        ' are neither 0 nor 30; Val then gives 0 minutes.
+                                        objDeviceInfo.WTimeDifference1MIN = CShort(Val(TDlg_SetWorldTime.cbTime1Min.Text))
                                         ' Minutes take the sign of the hours field, because the
                                         ' minute combo only offers 0 or 30. For example, hours -3
                                         ' with "30" is written as hours -3 and minutes -30, which
                                         ' is 3:30 behind.
                                         If objDeviceInfo.WTimeDifference1 < 0 Then objDeviceInfo.WTimeDifference1MIN *= -1
 
-                                        objDeviceInfo.WTimeDifference2MIN = Int16.Parse(TDlg_SetWorldTime.cbTime2Min.Text)
+                                        objDeviceInfo.WTimeDifference2MIN = CShort(Val(TDlg_SetWorldTime.cbTime2Min.Text))
                                         If objDeviceInfo.WTimeDifference2 < 0 Then objDeviceInfo.WTimeDifference2MIN *= -1
 
-                                        objDeviceInfo.WTimeDifference3MIN = Int16.Parse(TDlg_SetWorldTime.cbTime3Min.Text)
+                                        objDeviceInfo.WTimeDifference3MIN = CShort(Val(TDlg_SetWorldTime.cbTime3Min.Text))
                                         If objDeviceInfo.WTimeDifference3 < 0 Then objDeviceInfo.WTimeDifference3MIN *= -1
 
                                         m_objComm.SetDeviceInfo(objDeviceInfo, False)

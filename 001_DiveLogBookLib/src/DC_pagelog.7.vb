@@ -221,6 +221,7 @@ Partial Public Class DC_pagelog
         Dim printFont As Font = New Font("Arial", 35, FontStyle.Regular)
         e.Graphics.DrawString(printString, printFont, _
           System.Drawing.Brushes.Black, 10, 10)
+        printFont.Dispose()
 
     End Sub
 
@@ -309,11 +310,12 @@ Partial Public Class DC_pagelog
 
 
     ''' <summary>
-    ''' The timer polls until the printing browser is disposed and only then calls Restore on
-    ''' m_objPaseSetup. When there is no browser, it stops without Restore.
+    ''' One interval after printing, the timer disposes the printing browser and only then calls
+    ''' Restore on m_objPaseSetup. When there is no browser, it stops without Restore.
     ''' </summary>
     Private Sub timerPrintDisposed_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerPrintDisposed.Tick
         If Not (m_WBPrinting Is Nothing) Then
+            m_WBPrinting.Dispose()
             If m_WBPrinting.IsDisposed Then
                 timerPrintDisposed.Stop()
                 m_objPaseSetup.Restore()

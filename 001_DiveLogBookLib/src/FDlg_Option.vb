@@ -88,8 +88,8 @@ Public Class FDlg_Option
             If strTempPath.Chars(strTempPath.Length() - 1) <> "\" Then
                 ' if there is not "\" , add it
                 strTempPath = String.Concat(strTempPath, "\")
-                TxOptionPath.Text = strTempPath
             End If
+            TxOptionPath.Text = strTempPath
         End If
     End Sub
 
@@ -144,6 +144,9 @@ Public Class FDlg_Option
             Catch exWrite As Exception
             End Try
             Return (bRet)
+        Catch ex As UnauthorizedAccessException
+            ' Rules the user may not read grant the user nothing.
+            Return (bRet)
         End Try
         arrSD = objACL.GetSecurityDescriptorBinaryForm()
         objOwner = New SecurityIdentifier(arrSD, 0)
@@ -156,10 +159,9 @@ Public Class FDlg_Option
         rules = objACL.GetAccessRules(includeExplicit, includeInherited, GetType(Security.Principal.NTAccount))
         Dim foundAuth As Boolean = False
         For Each rule As FileSystemAccessRule In rules
-            ' Rights must equal FullControl, Modify or the raw value -1 exactly. This is an
-            ' equality test, not a bit test, so a rule that combines one of these with other flags
-            ' does not match.
-            If (rule.FileSystemRights = FileSystemRights.FullControl Or rule.FileSystemRights = FileSystemRights.Modify Or rule.FileSystemRights = CType(-1, FileSystemRights)) Then
+            ' The rule must hold every right of Modify (FullControl and the raw value -1 do); other
+            ' flags beside them, such as Synchronize, do not matter.
+            If ((rule.FileSystemRights And FileSystemRights.Modify) = FileSystemRights.Modify) Then
                 Try
                     userName = rule.IdentityReference.Value
                     ' Membership is tested by account name. A SystemException from the lookup is

@@ -104,6 +104,13 @@ Public Class TDlg_Env
     End Sub
 
     ''' <summary>
+    ''' An edit after a failed check re-arms OK, so the next click closes the dialog.
+    ''' </summary>
+    Private Sub Box_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DiveNo.TextChanged, DiveTH.TextChanged, DiveTM.TextChanged
+        m_bExitOK = True
+    End Sub
+
+    ''' <summary>
     ''' Handles both LostFocus and Leave, so it may run twice per focus change. A clamped value
     ''' passes the second run.
     ''' </summary>

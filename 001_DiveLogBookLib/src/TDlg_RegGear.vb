@@ -45,8 +45,9 @@ Public Class TDlg_RegGear
             ' the list holds ten items.
             m_strGearDataNames(liGearInfo.Items.Count) = TDlg_RegAddGear.txGear.Text
             liGearInfo.Items.Add(TDlg_RegAddGear.txGear.Text)
-            liGearInfo.SelectedItem = (liGearInfo.Items.Count - 1)
+            ' Mono's Text selects the first item of that name in any case, so the index comes last.
             liGearInfo.Text = TDlg_RegAddGear.txGear.Text
+            liGearInfo.SelectedIndex = (liGearInfo.Items.Count - 1)
             EnableButtons()
         End If
         liGearInfo.Focus()
@@ -65,8 +66,8 @@ Public Class TDlg_RegGear
             ' array slot written above still matches.
             liGearInfo.Items.RemoveAt(iSelectedIndex)
             liGearInfo.Items.Insert(iSelectedIndex, TDlg_RegAddGear.txGear.Text)
-            liGearInfo.SelectedItem = iSelectedIndex
             liGearInfo.Text = TDlg_RegAddGear.txGear.Text
+            liGearInfo.SelectedIndex = iSelectedIndex
             EnableButtons()
         End If
         liGearInfo.Focus()

@@ -62,7 +62,9 @@ Public Class MainForm
 		' WM_SYSCOMMAND with SC_MAXIMIZE or SC_MINIMIZE: saves normal bounds before the base call
 		' changes them, since FormClosed skips saving in those states.
 		If (m.Msg = &H112) Then
-			If ((m.WParam = New IntPtr(&HF030)) Or (m.WParam = New IntPtr(&HF020))) Then
+			' The low four bits of the command are the system's own (&HF032 for a double click on
+			' the title bar).
+			If (((m.WParam.ToInt32() And &HFFF0) = &HF030) Or ((m.WParam.ToInt32() And &HFFF0) = &HF020)) Then
 				' Maximize / Minimize
 				My.Settings.MainWndPos = Me.Location
 				My.Settings.MainWndSize = Me.Size

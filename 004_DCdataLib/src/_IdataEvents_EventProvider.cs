@@ -55,6 +55,16 @@ namespace DC_dataLib
         
         public void Dispose()
         {
+            // Unadvises every sink and lets go of the connection point that Init found.
+            if (this.m_ConnectionPoint != null)
+            {
+                foreach (_IdataEvents_SinkHelper sink in this.m_aEventSinkHelpers)
+                {
+                    this.m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+                }
+                this.m_aEventSinkHelpers.Clear();
+                this.m_ConnectionPoint = null;
+            }
             System.GC.SuppressFinalize(this);
         }
     }

@@ -187,12 +187,12 @@ void *GetForegroundWindow(void)
     return NULL;
 }
 
-void *GetWindowThreadProcessId(void *hWnd, long long lpdwProcessId)
+void *GetWindowThreadProcessId(void *hWnd, void *lpdwProcessId)
 {
     return NULL;
 }
 
-void *AttachThreadInput(void *hAttach, void *hAttachTo, long long fAttach)
+void *AttachThreadInput(void *hAttach, void *hAttachTo, int fAttach)
 {
     return NULL;
 }

@@ -19,11 +19,11 @@ Namespace My
         End Function
         
         <Global.System.Runtime.InteropServices.DllImportAttribute("user32.dll")>  _
-        Public Shared Function GetWindowThreadProcessId(ByVal hWnd As System.IntPtr, ByVal lpdwProcessId As Long) As System.IntPtr
+        Public Shared Function GetWindowThreadProcessId(ByVal hWnd As System.IntPtr, ByVal lpdwProcessId As System.IntPtr) As System.IntPtr
         End Function
         
         <Global.System.Runtime.InteropServices.DllImportAttribute("user32.dll")>  _
-        Public Shared Function AttachThreadInput(ByVal hAttach As System.IntPtr, ByVal hAttachTo As System.IntPtr, ByVal fAttach As Long) As System.IntPtr
+        Public Shared Function AttachThreadInput(ByVal hAttach As System.IntPtr, ByVal hAttachTo As System.IntPtr, ByVal fAttach As Integer) As System.IntPtr
         End Function
         
         <Global.System.Runtime.InteropServices.DllImportAttribute("user32.dll")>  _
@@ -51,8 +51,8 @@ Namespace My
                 bReturn = True
                 Dim currentHwnd As IntPtr = GetForegroundWindow()
                 If Not currentHwnd.Equals(IntPtr.Zero) Then
-                    Dim myProcess As IntPtr = GetWindowThreadProcessId(myHwnd, 0)
-                    Dim curProcess As IntPtr = GetWindowThreadProcessId(currentHwnd, 0)
+                    Dim myProcess As IntPtr = GetWindowThreadProcessId(myHwnd, IntPtr.Zero)
+                    Dim curProcess As IntPtr = GetWindowThreadProcessId(currentHwnd, IntPtr.Zero)
                     If (Not myProcess.Equals(IntPtr.Zero)) AndAlso (Not curProcess.Equals(IntPtr.Zero)) Then
                         If myProcess.Equals(curProcess) Then
                             SetForegroundWindow(myHwnd)
