@@ -316,10 +316,8 @@ Partial Public Class DC_pagelog
     Private Sub timerPrintDisposed_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerPrintDisposed.Tick
         If Not (m_WBPrinting Is Nothing) Then
             m_WBPrinting.Dispose()
-            If m_WBPrinting.IsDisposed Then
-                timerPrintDisposed.Stop()
-                m_objPaseSetup.Restore()
-            End If
+            timerPrintDisposed.Stop()
+            m_objPaseSetup.Restore()
         Else
             timerPrintDisposed.Stop()
         End If

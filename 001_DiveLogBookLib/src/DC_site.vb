@@ -172,14 +172,13 @@ Public Class DC_site
    Private Sub dcWebBrw_Navigating(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles dcWebBrw.Navigating
       If Me.m_IsNavigationButtonPushed Then
          Dim strLoginPage As String = DC_frame.GetWebSiteIniString("Web", "LoginPage", "")
-         ' When LoginPage is "member/Default.aspx?x=1", strTmp is "member/", so any back or
-         ' forward step into that folder is blocked. A LoginPage without Default.aspx blocks
-         ' nothing.
+         ' When LoginPage is "member/Default.aspx?x=1", the part before Default.aspx is "member/",
+         ' so any back or forward step into that folder is blocked. A LoginPage without
+         ' Default.aspx blocks nothing.
          Dim nDefault As Integer = strLoginPage.IndexOf("Default.aspx")
-         Dim strTmp As String = strLoginPage.Substring(0, Math.Max(nDefault, 0))
          ' The URL is decoded before matching, so an encoded target still matches the plain
          ' configured prefix.
-         If nDefault >= 0 AndAlso HttpUtility.UrlDecode(e.Url.OriginalString).Contains(strTmp) Then
+         If nDefault >= 0 AndAlso HttpUtility.UrlDecode(e.Url.OriginalString).Contains(strLoginPage.Substring(0, nDefault)) Then
             e.Cancel = True
             ' Cleared here as well as in the click handler, so only the first login-page hit of
             ' one button press is cancelled.

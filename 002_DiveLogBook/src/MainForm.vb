@@ -64,7 +64,8 @@ Public Class MainForm
 		If (m.Msg = &H112) Then
 			' The low four bits of the command are the system's own (&HF032 for a double click on
 			' the title bar).
-			If (((m.WParam.ToInt32() And &HFFF0) = &HF030) Or ((m.WParam.ToInt32() And &HFFF0) = &HF020)) Then
+			Dim nCommand As Integer = m.WParam.ToInt32() And &HFFF0
+			If ((nCommand = &HF030) Or (nCommand = &HF020)) Then
 				' Maximize / Minimize
 				My.Settings.MainWndPos = Me.Location
 				My.Settings.MainWndSize = Me.Size
