@@ -1,11 +1,11 @@
 /*
  * Stand-in for the Windows DLL entry points that DiveLogBook calls (no Windows DLLs here):
  *  - KERNEL32.DLL GetPrivateProfileString / WritePrivateProfileString, which read and write the
- *    DC_*.ini files beside the program (001_DiveLogBookLib/src/DC_frame.vb, DC_site.vb, DC_graph.vb);
+ *    DC_*.ini files beside the program (DiveLogBookLib/src/DC_frame.vb, DC_site.vb, DC_graph.vb);
  *  - user32.dll FindWindow, SetForegroundWindow, GetForegroundWindow, GetWindowThreadProcessId,
  *    AttachThreadInput, SetActiveWindow (002_DiveLogBook/src/My/MyApplication.Designer.vb), which
  *    here find no window.
- * Built as libwinstub.so by 001_DiveLogBookLib/src/DiveLogBookLib.vbproj and mapped to both DLL
+ * Built as libwinstub.so by DiveLogBookLib/src/DiveLogBookLib.vbproj and mapped to both DLL
  * names by <dllmap> in DiveLogBookLib.dll.config and DiveLogBook.exe.config.
  */
 #include <stdio.h>
