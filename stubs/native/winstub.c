@@ -3,7 +3,7 @@
  *  - KERNEL32.DLL GetPrivateProfileString / WritePrivateProfileString, which read and write the
  *    DC_*.ini files beside the program (DiveLogBookLib/src/DC_frame.vb, DC_site.vb, DC_graph.vb);
  *  - user32.dll FindWindow, SetForegroundWindow, GetForegroundWindow, GetWindowThreadProcessId,
- *    AttachThreadInput, SetActiveWindow (002_DiveLogBook/src/My/MyApplication.Designer.vb), which
+ *    AttachThreadInput, SetActiveWindow (DiveLogBook/src/My/MyApplication.Designer.vb), which
  *    here find no window.
  * Built as libwinstub.so by DiveLogBookLib/src/DiveLogBookLib.vbproj and mapped to both DLL
  * names by <dllmap> in DiveLogBookLib.dll.config and DiveLogBook.exe.config.
