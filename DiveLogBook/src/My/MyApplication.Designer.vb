@@ -32,12 +32,12 @@ Namespace My
         
         Private Sub MyApplication_StartupNextInstance(ByVal sender As Object, ByVal e As Global.Microsoft.VisualBasic.ApplicationServices.StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
             If Not My.Application.MainForm Is Nothing Then
-                ActivateWindow(My.Application.MainForm.Text.ToString)
+                ActivateWindow(My.Application.MainForm.Text)
 
-                Dim dc As New DiveLogBookLib.CDCLocalize(True, False)
-                If dc IsNot Nothing Then
-                    MessageBox.Show(dc.GetDCString("ID_MSG_ALREADY_EXIST"), "DiveLogBook", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    dc = Nothing
+                Dim objLocalize As New DiveLogBookLib.CDCLocalize(True, False)
+                If objLocalize IsNot Nothing Then
+                    MessageBox.Show(objLocalize.GetDCString("ID_MSG_ALREADY_EXIST"), "DiveLogBook", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    objLocalize = Nothing
                 Else
                     MessageBox.Show("The application has already executed.", "DiveLogBook", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -51,16 +51,16 @@ Namespace My
                 bReturn = True
                 Dim currentHwnd As IntPtr = GetForegroundWindow()
                 If Not currentHwnd.Equals(IntPtr.Zero) Then
-                    Dim myProcess As IntPtr = GetWindowThreadProcessId(myHwnd, IntPtr.Zero)
-                    Dim curProcess As IntPtr = GetWindowThreadProcessId(currentHwnd, IntPtr.Zero)
-                    If (Not myProcess.Equals(IntPtr.Zero)) AndAlso (Not curProcess.Equals(IntPtr.Zero)) Then
-                        If myProcess.Equals(curProcess) Then
+                    Dim myThread As IntPtr = GetWindowThreadProcessId(myHwnd, IntPtr.Zero)
+                    Dim curThread As IntPtr = GetWindowThreadProcessId(currentHwnd, IntPtr.Zero)
+                    If (Not myThread.Equals(IntPtr.Zero)) AndAlso (Not curThread.Equals(IntPtr.Zero)) Then
+                        If myThread.Equals(curThread) Then
                             SetForegroundWindow(myHwnd)
                         Else
-                            If Not AttachThreadInput(myProcess, curProcess, 1) = CType(0, IntPtr) Then
+                            If Not AttachThreadInput(myThread, curThread, 1) = IntPtr.Zero Then
                                 SetForegroundWindow(myHwnd)
                                 SetActiveWindow(myHwnd)
-                                AttachThreadInput(myProcess, curProcess, 0)
+                                AttachThreadInput(myThread, curThread, 0)
                             End If
                         End If
                     End If
