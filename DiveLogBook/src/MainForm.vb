@@ -1,9 +1,6 @@
 Option Strict On
 Option Explicit On
 
-Imports System.Windows.Forms
-Imports System
-
 Public Class MainForm
 
 #Region "Procedure"
@@ -28,10 +25,10 @@ Public Class MainForm
 		If (DC_frame1.IsExitRequest() = False) Then
 			Me.Opacity = 1.0
 		End If
-		Dim dc = New DiveLogBookLib.CDCLocalize(True, False)
-		If (dc IsNot Nothing) Then
-			Me.Text = dc.GetDCString("ID_LOGDISP_TITLE")
-			dc = Nothing
+		Dim objLocalize = New DiveLogBookLib.CDCLocalize(True, False)
+		If (objLocalize IsNot Nothing) Then
+			Me.Text = objLocalize.GetDCString("ID_LOGDISP_TITLE")
+			objLocalize = Nothing
 		End If
 		Me.Location = My.Settings.MainWndPos
 		Me.Size = My.Settings.MainWndSize
