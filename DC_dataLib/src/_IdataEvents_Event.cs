@@ -1,0 +1,6 @@
+namespace DC_dataLib
+{
+    public interface _IdataEvents_Event
+    {
+    }
+}
