@@ -42,7 +42,7 @@ namespace DC_commLib
             // A failure HRESULT surfaces as an exception, so the sink list below is only created
             // once a connection point was found.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g_IID__IDeviceEvents, out pconnpt);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pconnpt));
+            this.m_ConnectionPoint = pconnpt;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
