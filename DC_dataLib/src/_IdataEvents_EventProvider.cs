@@ -41,7 +41,7 @@ namespace DC_dataLib
 			// Asks the container for the connection point of the sink interface named by
 			// iidSinkInterface; a failing HRESULT surfaces as a COMException.
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref iidSinkInterface, out pCP);
-			this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+			this.m_ConnectionPoint = pCP;
 			// The sink helper list starts empty.
 			this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
