@@ -21,23 +21,7 @@ namespace DC_commLib
             
             // Interface ID of the event source; FindConnectionPoint takes it by ref, so it must be
             // a local variable.
-            System.Guid g_IID__IDeviceEvents = new System.Guid(new byte[] {
-                                                                              (byte)0xe8,
-                                                                              (byte)0x11,
-                                                                              (byte)0xa8,
-                                                                              (byte)0x5f,
-                                                                              (byte)0xf1,
-                                                                              (byte)0xf2,
-                                                                              (byte)0x76,
-                                                                              (byte)0x46,
-                                                                              (byte)0xa3,
-                                                                              (byte)0xd9,
-                                                                              (byte)0x3e,
-                                                                              (byte)0x32,
-                                                                              (byte)0x79,
-                                                                              (byte)0xae,
-                                                                              (byte)0x61,
-                                                                              (byte)0x90});
+            System.Guid g_IID__IDeviceEvents = typeof(_IDeviceEvents).GUID;
             
             // A failure HRESULT surfaces as an exception, so the sink list below is only created
             // once a connection point was found.
