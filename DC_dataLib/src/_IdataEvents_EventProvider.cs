@@ -19,25 +19,9 @@ namespace DC_dataLib
         private void Init()
         {
     System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
-            // The Guid(byte[]) constructor needs exactly 16 bytes and reads the first three fields
-            // little-endian.
-            System.Guid iidSinkInterface = new System.Guid(new byte[] {
-                        131, 
-                        0, 
-                        45, 
-                        198, 
-                        136, 
-                        72, 
-                        135, 
-                        67, 
-                        182, 
-                        170, 
-                        154, 
-                        198, 
-                        199, 
-                        16, 
-                        1, 
-                        49});
+            // Interface ID of _IdataEvents; FindConnectionPoint takes it by ref, so it must be a
+            // local variable.
+            System.Guid iidSinkInterface = typeof(_IdataEvents).GUID;
 			// Asks the container for the connection point of the sink interface named by
 			// iidSinkInterface; a failing HRESULT surfaces as a COMException.
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref iidSinkInterface, out pCP);
