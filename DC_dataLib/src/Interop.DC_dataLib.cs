@@ -226,7 +226,7 @@ namespace DC_dataLib
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
-        object GetDataFileObject([In, MarshalAs(UnmanagedType.BStr)] string bstrFileNamepObj);
+        object GetDataFileObject([In, MarshalAs(UnmanagedType.BStr)] string bstrFileName);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(2)]
@@ -237,7 +237,7 @@ namespace DC_dataLib
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(3)]
-        void ImportDataFile([In, MarshalAs(UnmanagedType.BStr)] string bstrFileName, [MarshalAs(UnmanagedType.Struct)] out object arImpotIndexs);
+        void ImportDataFile([In, MarshalAs(UnmanagedType.BStr)] string bstrFileName, [MarshalAs(UnmanagedType.Struct)] out object arImportIndexes);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(4)]

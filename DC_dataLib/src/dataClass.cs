@@ -21,12 +21,12 @@ namespace DC_dataLib
         [System.Runtime.InteropServices.DispId(1)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IDispatch)]
         public virtual object GetDataFileObject(
-            [System.Runtime.InteropServices.In, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string bstrFileNamepObj)
+            [System.Runtime.InteropServices.In, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string bstrFileName)
         {
             lock (m_lock)
             {
                 Open();
-                Entry e = m_logs.Find(x => x.FileName == bstrFileNamepObj);
+                Entry e = m_logs.Find(x => x.FileName == bstrFileName);
                 return e == null ? null : e.Log;
             }
         }
@@ -57,7 +57,7 @@ namespace DC_dataLib
         [System.Runtime.InteropServices.DispId(3)]
         public virtual void ImportDataFile(
             [System.Runtime.InteropServices.In, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string bstrFileName,
-            [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] out object arImpotIndexs)
+            [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] out object arImportIndexes)
         {
             LogDataClass[] logs;
             try
@@ -76,7 +76,7 @@ namespace DC_dataLib
                 {
                     indexes[i] = logs[i] == null || IsSameStartTimeLogDataExisting(logs[i]) ? -1 : Add(logs[i]);
                 }
-                arImpotIndexs = indexes;
+                arImportIndexes = indexes;
             }
         }
 
