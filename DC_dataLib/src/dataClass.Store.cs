@@ -27,7 +27,7 @@ namespace DC_dataLib
         internal const int ERR_DC_NO_EMPTY_NUMBER = -131;
         internal const int ERR_DC_LOGDATA_DUPLICATE = -132;
         internal const int ERR_DC_NO_PLUGIN = -133;
-        internal const int ERR_DC_NOT_SUPRORT_MODEL = -134;
+        internal const int ERR_DC_NOT_SUPPORT_MODEL = -134;
         internal const int Air = 21;
         private const double NoWaterTemp = 200.0;
         private const uint MaxDiveNo = 99999;
@@ -275,7 +275,7 @@ namespace DC_dataLib
         {
             if (!Catalogue().Any(m => m["Name"] == plan.ModelName))
             {
-                throw new COMException("The model is not supported: " + plan.ModelName, ERR_DC_NOT_SUPRORT_MODEL);
+                throw new COMException("The model is not supported: " + plan.ModelName, ERR_DC_NOT_SUPPORT_MODEL);
             }
             return plan;
         }
