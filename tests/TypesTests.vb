@@ -35,7 +35,7 @@ Public Class TypesTests
         Assert.Equal(1200, sim.Profile(6).TankSize)
 
         Dim depth As Double, tank, maxDepth, oli, pgt As Integer, ndl As Double
-        sim.GetProfiletValue(6, depth, tank, maxDepth, oli, ndl, pgt)
+        sim.GetProfileValue(6, depth, tank, maxDepth, oli, ndl, pgt)
         Assert.Equal(10.0, depth)
         Assert.Equal(1, tank)
         Assert.Equal(20, maxDepth)
@@ -74,7 +74,7 @@ Public Class TypesTests
         Dim tanks(sim.ProfileCount - 1) As Integer
         For i As Integer = 0 To sim.ProfileCount - 1
             Dim depth As Double, unused As Integer, ndl As Double
-            sim.GetProfiletValue(i, depth, tanks(i), unused, unused, ndl, unused)
+            sim.GetProfileValue(i, depth, tanks(i), unused, unused, ndl, unused)
         Next
         Assert.Equal(New Integer() {0, 1, 1, 1, 1, 0, 0}, tanks)
         Assert.Equal(50, sim.Profile(1).FO2)

@@ -134,7 +134,7 @@ Public Class CalcClass
         For n As Integer = 1 To count
             Dim depth, ndl As Double
             Dim tank, maxDepth, oli, pgt As Integer
-            sim.GetProfiletValue(n, depth, tank, maxDepth, oli, ndl, pgt)
+            sim.GetProfileValue(n, depth, tank, maxDepth, oli, ndl, pgt)
             Dim fO2 As Integer = init.FO2(tank)
             StepAt(sim.AltitudeRank, False, depth, 100 - fO2, fO2, sim.Sampling / 60.0)
         Next

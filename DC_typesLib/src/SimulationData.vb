@@ -31,7 +31,7 @@ Public Interface ISimulationData
     ReadOnly Property OLIStart As Double
     ReadOnly Property OLIEnd As Double
     ReadOnly Property MixMode As Integer
-    Sub GetProfiletValue(ByVal Index As Integer, ByRef Depth As Double, ByRef TankNo As Integer, ByRef MaxDepth As Integer, ByRef OLI As Integer, ByRef NDL As Double, ByRef PGT As Integer)
+    Sub GetProfileValue(ByVal Index As Integer, ByRef Depth As Double, ByRef TankNo As Integer, ByRef MaxDepth As Integer, ByRef OLI As Integer, ByRef NDL As Double, ByRef PGT As Integer)
 End Interface
 
 <ComImport, Guid("01785191-512B-4079-ACC6-E21D28C415CB"), CoClass(GetType(SimulationDataClass))>
@@ -252,7 +252,7 @@ Public Class SimulationDataClass
         End Get
     End Property
 
-    Public Sub GetProfiletValue(ByVal Index As Integer, ByRef Depth As Double, ByRef TankNo As Integer, ByRef MaxDepth As Integer, ByRef OLI As Integer, ByRef NDL As Double, ByRef PGT As Integer) Implements ISimulationData.GetProfiletValue
+    Public Sub GetProfileValue(ByVal Index As Integer, ByRef Depth As Double, ByRef TankNo As Integer, ByRef MaxDepth As Integer, ByRef OLI As Integer, ByRef NDL As Double, ByRef PGT As Integer) Implements ISimulationData.GetProfileValue
         Dim sample As SimulationProfileClass = m_Profile(Index)
         Depth = sample.dDepth
         TankNo = sample.TankNo

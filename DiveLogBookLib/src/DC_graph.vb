@@ -1743,7 +1743,7 @@ Partial Public Class DC_graph
                 Dim iPGT As Integer
                 Dim iNDL As Double
                 Dim dTime As Integer
-                m_objSim.IObj.GetProfiletValue(index, dTime, mix, iMaxDepth, iOLI, iNDL, iPGT)
+                m_objSim.IObj.GetProfileValue(index, dTime, mix, iMaxDepth, iOLI, iNDL, iPGT)
             End If
         End If
         ' Log/Sim
@@ -1770,7 +1770,7 @@ Partial Public Class DC_graph
                 Dim iPGT As Integer
                 Dim iNDL As Double
                 Dim dTime As Integer
-                m_objSim.IObj.GetProfiletValue(index, depth, iMaxDepth, iOLI, iPGT, iNDL, dTime)
+                m_objSim.IObj.GetProfileValue(index, depth, iMaxDepth, iOLI, iPGT, iNDL, dTime)
             End If
         End If
         ' Log/Sim
@@ -2211,11 +2211,11 @@ Partial Public Class DC_graph
         Dim oliParam As CDCCalcGetOLIParam
         Dim warning As Integer = 0
         Dim newWarning As Integer
-        Call m_objSim.IObj.GetProfiletValue(0, iDepth1, iFO2Index, iMaxDepth, iOLI, iNDL, iPGT)
+        Call m_objSim.IObj.GetProfileValue(0, iDepth1, iFO2Index, iMaxDepth, iOLI, iNDL, iPGT)
 
         For i = 0 To iSize - 2
 
-            Call m_objSim.IObj.GetProfiletValue(i + 1, iDepth2, newIFO2Index, iMaxDepth, iOLI, iNDL, iPGT)
+            Call m_objSim.IObj.GetProfileValue(i + 1, iDepth2, newIFO2Index, iMaxDepth, iOLI, iNDL, iPGT)
 
             oliParam = GetOLI(objCalc, iDepth1, m_FO2(iFO2Index))
 
