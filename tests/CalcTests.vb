@@ -79,7 +79,7 @@ Public Class CalcTests
     Public Sub LongDeepDiveNeedsStop()
         Dim p As CalcGetOLIParam = Dive(NewCalc(NewLog(21)), 40, 40)
         Assert.Equal(1, p.bDecoFlag)
-        Assert.Equal(9, p.iPGTGrapthSend)
+        Assert.Equal(9, p.iPGTGraphSend)
         Assert.Equal(0, p.iNDLSend)
         Assert.True(p.iDecoStopDepthSend > 0 AndAlso p.iDecoStopDepthSend Mod 3 = 0)
         Assert.True(p.iDecoStopTime > 0)
@@ -96,8 +96,8 @@ Public Class CalcTests
         Assert.True(nitrox.dOLISend > air.dOLISend AndAlso air.dOLISend > Dive(NewCalc(log), 30, 5).dOLISend)
         ' No loading below PO2 0.6; the warning level 8 once the NOAA limit (45 min at 1.6) is used up.
         Assert.Equal(0.0, Dive(NewCalc(log), 10, 10).dOLISend)
-        Assert.Equal(8, Dive(NewCalc(log), 22, 46, 50).iOLIGrapthSend)
-        Assert.Equal(7, Dive(NewCalc(log), 22, 43, 50).iOLIGrapthSend)
+        Assert.Equal(8, Dive(NewCalc(log), 22, 46, 50).iOLIGraphSend)
+        Assert.Equal(7, Dive(NewCalc(log), 22, 43, 50).iOLIGraphSend)
     End Sub
 
     <Fact>
@@ -117,7 +117,7 @@ Public Class CalcTests
             prev = s.pdPGTSend(0)
         Next
         Assert.True(s.dOLISend < log.OLIEnd)
-        Assert.Equal(0, s.iPGTGrapthSend + s.iDstHour + s.iDstMin)
+        Assert.Equal(0, s.iPGTGraphSend + s.iDstHour + s.iDstMin)
         calc.GetDesat(h, m)
         Assert.Equal(0, h * 60 + m)
     End Sub

@@ -90,9 +90,9 @@ Public Class CalcClass
         param.iDecoStopTime = stopTime
         param.bDecoFlag = If(stopDepth > 0, 1, 0)
         param.iNDLSend = NoDecoLimit(m_P, lAlt, AmbientPressure(lAlt, bFreshWater, dDepth), iFN2 / 100.0)
-        param.iPGTGrapthSend = PGTLevel(m_P, lAlt, stopDepth > 0)
+        param.iPGTGraphSend = PGTLevel(m_P, lAlt, stopDepth > 0)
         param.dOLISend = m_OLI
-        param.iOLIGrapthSend = OLILevel(m_OLI)
+        param.iOLIGraphSend = OLILevel(m_OLI)
         param.dMaxDepthSend = m_MaxDepth
         param.Initialize(m_P.Length)
         For i As Integer = 0 To m_P.Length - 1
@@ -109,9 +109,9 @@ Public Class CalcClass
         Dim desat As Integer = DesatMinutes(m_P, iAlt)
         param.iDstHour = desat \ 60
         param.iDstMin = desat Mod 60
-        param.iPGTGrapthSend = PGTLevel(m_P, iAlt, FirstStop(m_P, iAlt, False) > 0)
+        param.iPGTGraphSend = PGTLevel(m_P, iAlt, FirstStop(m_P, iAlt, False) > 0)
         param.dOLISend = m_OLI
-        param.iOLIGrapthSend = OLILevel(m_OLI)
+        param.iOLIGraphSend = OLILevel(m_OLI)
         param.Initialize(m_P.Length)
         For i As Integer = 0 To m_P.Length - 1
             param.pdPGTSend(CUInt(i)) = ToPercent(i, m_P(i), iAlt)

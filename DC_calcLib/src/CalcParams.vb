@@ -8,8 +8,8 @@ Public Interface ICalcGetOLIParam
     Property iDecoStopDepthSend As Integer
     Property iDecoStopTime As Integer
     Property iNDLSend As Integer
-    Property iOLIGrapthSend As Integer
-    Property iPGTGrapthSend As Integer
+    Property iOLIGraphSend As Integer
+    Property iPGTGraphSend As Integer
     Property iTotalAscentTimeSend As Integer
     Property pdPGTSend(ByVal i As UInteger) As Double
 End Interface
@@ -35,8 +35,8 @@ Public Class CalcGetOLIParamClass
     Public Property iDecoStopDepthSend As Integer Implements ICalcGetOLIParam.iDecoStopDepthSend
     Public Property iDecoStopTime As Integer Implements ICalcGetOLIParam.iDecoStopTime
     Public Property iNDLSend As Integer Implements ICalcGetOLIParam.iNDLSend
-    Public Property iOLIGrapthSend As Integer Implements ICalcGetOLIParam.iOLIGrapthSend
-    Public Property iPGTGrapthSend As Integer Implements ICalcGetOLIParam.iPGTGrapthSend
+    Public Property iOLIGraphSend As Integer Implements ICalcGetOLIParam.iOLIGraphSend
+    Public Property iPGTGraphSend As Integer Implements ICalcGetOLIParam.iPGTGraphSend
     Public Property iTotalAscentTimeSend As Integer Implements ICalcGetOLIParam.iTotalAscentTimeSend
 
     Public Property pdPGTSend(ByVal i As UInteger) As Double Implements ICalcGetOLIParam.pdPGTSend
@@ -55,8 +55,8 @@ Public Interface ICalcGetOLISurfaceParam
     Property dOLISend As Double
     Property iDstHour As Integer
     Property iDstMin As Integer
-    Property iOLIGrapthSend As Integer
-    Property iPGTGrapthSend As Integer
+    Property iOLIGraphSend As Integer
+    Property iPGTGraphSend As Integer
     Property pdPGTSend(ByVal i As UInteger) As Double
 End Interface
 
@@ -77,8 +77,8 @@ Public Class CalcGetOLISurfaceParamClass
     Public Property dOLISend As Double Implements ICalcGetOLISurfaceParam.dOLISend
     Public Property iDstHour As Integer Implements ICalcGetOLISurfaceParam.iDstHour
     Public Property iDstMin As Integer Implements ICalcGetOLISurfaceParam.iDstMin
-    Public Property iOLIGrapthSend As Integer Implements ICalcGetOLISurfaceParam.iOLIGrapthSend
-    Public Property iPGTGrapthSend As Integer Implements ICalcGetOLISurfaceParam.iPGTGrapthSend
+    Public Property iOLIGraphSend As Integer Implements ICalcGetOLISurfaceParam.iOLIGraphSend
+    Public Property iPGTGraphSend As Integer Implements ICalcGetOLISurfaceParam.iPGTGraphSend
 
     Public Property pdPGTSend(ByVal i As UInteger) As Double Implements ICalcGetOLISurfaceParam.pdPGTSend
         Get

@@ -236,7 +236,7 @@ Public Class CDCCalcGetOLIParam
       OLIGrapthsend = 0
       If dcObj Is Nothing Then Exit Property
       Try
-        OLIGrapthsend = Me.IObj.iOLIGrapthSend
+        OLIGrapthsend = Me.IObj.iOLIGraphSend
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLIParam_get_OLIGrapthsend", ex)
       End Try
@@ -244,7 +244,7 @@ Public Class CDCCalcGetOLIParam
     Set(ByVal Value As Integer)
       If dcObj Is Nothing Then Exit Property
       Try
-        Me.IObj.iOLIGrapthSend = Value
+        Me.IObj.iOLIGraphSend = Value
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLIParam_put_OLIGrapthsend", ex)
       End Try
@@ -256,7 +256,7 @@ Public Class CDCCalcGetOLIParam
       PGTGrapthsend = 0
       If dcObj Is Nothing Then Exit Property
       Try
-        PGTGrapthsend = Me.IObj.iPGTGrapthSend
+        PGTGrapthsend = Me.IObj.iPGTGraphSend
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLIParam_get_PGTGrapthsend", ex)
       End Try
@@ -264,7 +264,7 @@ Public Class CDCCalcGetOLIParam
     Set(ByVal Value As Integer)
       If dcObj Is Nothing Then Exit Property
       Try
-        Me.IObj.iPGTGrapthSend = Value
+        Me.IObj.iPGTGraphSend = Value
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLIParam_put_PGTGrapthsend", ex)
       End Try

@@ -138,7 +138,7 @@ Public Class CDCCalcGetOLISurfaceParam
       OLIGrapthsend = 0
       If dcObj Is Nothing Then Exit Property
       Try
-        OLIGrapthsend = Me.IObj.iOLIGrapthSend
+        OLIGrapthsend = Me.IObj.iOLIGraphSend
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLISurfaceParam_get_OLIGrapthsend", ex)
       End Try
@@ -146,7 +146,7 @@ Public Class CDCCalcGetOLISurfaceParam
     Set(ByVal Value As Integer)
       If dcObj Is Nothing Then Exit Property
       Try
-        Me.IObj.iOLIGrapthSend = Value
+        Me.IObj.iOLIGraphSend = Value
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLISurfaceParam_put_OLIGrapthsend", ex)
       End Try
@@ -158,7 +158,7 @@ Public Class CDCCalcGetOLISurfaceParam
       PGTGrapthsend = 0
       If dcObj Is Nothing Then Exit Property
       Try
-        PGTGrapthsend = Me.IObj.iPGTGrapthSend
+        PGTGrapthsend = Me.IObj.iPGTGraphSend
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLISurfaceParam_get_PGTGrapthsend", ex)
       End Try
@@ -166,7 +166,7 @@ Public Class CDCCalcGetOLISurfaceParam
     Set(ByVal Value As Integer)
       If dcObj Is Nothing Then Exit Property
       Try
-        Me.IObj.iPGTGrapthSend = Value
+        Me.IObj.iPGTGraphSend = Value
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLISurfaceParam_put_PGTGrapthsend", ex)
       End Try
