@@ -24,7 +24,7 @@ Public Class TDlg_Env
             Exit Sub
         End If
 
-        Call ChekeDiveTHValue(sender, e)
+        Call CheckDiveTHValue(sender, e)
         If Not m_bExitOK Then
             m_bExitOK = True
             Exit Sub
@@ -139,7 +139,7 @@ Public Class TDlg_Env
         End If
     End Sub
 
-    Private Sub ChekeDiveTHValue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DiveTH.LostFocus, DiveTH.Leave
+    Private Sub CheckDiveTHValue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DiveTH.LostFocus, DiveTH.Leave
         Dim iDiveTH As Integer
 
         If Integer.TryParse(DiveTH.Text, iDiveTH) Then
