@@ -22,7 +22,7 @@ Partial Class TDlg_Env
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
         Me.OK_Button = New System.Windows.Forms.Button
         Me.Cancel_Button = New System.Windows.Forms.Button
-        Me.tbOffSer = New System.Windows.Forms.TabPage
+        Me.tbOffset = New System.Windows.Forms.TabPage
         Me.gbDiveTime = New System.Windows.Forms.GroupBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.DiveTM = New System.Windows.Forms.TextBox
@@ -51,7 +51,7 @@ Partial Class TDlg_Env
         Me.rbm = New System.Windows.Forms.RadioButton
         Me.tbEnvironment = New System.Windows.Forms.TabControl
         Me.TableLayoutPanel1.SuspendLayout()
-        Me.tbOffSer.SuspendLayout()
+        Me.tbOffset.SuspendLayout()
         Me.gbDiveTime.SuspendLayout()
         Me.gbDiveNum.SuspendLayout()
         Me.tbUnit.SuspendLayout()
@@ -102,17 +102,17 @@ Partial Class TDlg_Env
         Me.Cancel_Button.Text = "Cancel"
         Me.Cancel_Button.UseVisualStyleBackColor = False
         '
-        'tbOffSer
+        'tbOffset
         '
-        Me.tbOffSer.Controls.Add(Me.gbDiveTime)
-        Me.tbOffSer.Controls.Add(Me.gbDiveNum)
-        Me.tbOffSer.Location = New System.Drawing.Point(4, 25)
-        Me.tbOffSer.Name = "tbOffSer"
-        Me.tbOffSer.Padding = New System.Windows.Forms.Padding(3)
-        Me.tbOffSer.Size = New System.Drawing.Size(367, 171)
-        Me.tbOffSer.TabIndex = 1
-        Me.tbOffSer.Text = "OffSet"
-        Me.tbOffSer.UseVisualStyleBackColor = True
+        Me.tbOffset.Controls.Add(Me.gbDiveTime)
+        Me.tbOffset.Controls.Add(Me.gbDiveNum)
+        Me.tbOffset.Location = New System.Drawing.Point(4, 25)
+        Me.tbOffset.Name = "tbOffset"
+        Me.tbOffset.Padding = New System.Windows.Forms.Padding(3)
+        Me.tbOffset.Size = New System.Drawing.Size(367, 171)
+        Me.tbOffset.TabIndex = 1
+        Me.tbOffset.Text = "OffSet"
+        Me.tbOffset.UseVisualStyleBackColor = True
         '
         'gbDiveTime
         '
@@ -398,7 +398,7 @@ Partial Class TDlg_Env
         'tbEnvironment
         '
         Me.tbEnvironment.Controls.Add(Me.tbUnit)
-        Me.tbEnvironment.Controls.Add(Me.tbOffSer)
+        Me.tbEnvironment.Controls.Add(Me.tbOffset)
         Me.tbEnvironment.Location = New System.Drawing.Point(12, 12)
         Me.tbEnvironment.Name = "tbEnvironment"
         Me.tbEnvironment.SelectedIndex = 0
@@ -425,7 +425,7 @@ Partial Class TDlg_Env
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Environment"
         Me.TableLayoutPanel1.ResumeLayout(False)
-        Me.tbOffSer.ResumeLayout(False)
+        Me.tbOffset.ResumeLayout(False)
         Me.gbDiveTime.ResumeLayout(False)
         Me.gbDiveTime.PerformLayout()
         Me.gbDiveNum.ResumeLayout(False)
@@ -448,7 +448,7 @@ Partial Class TDlg_Env
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
-    Friend WithEvents tbOffSer As System.Windows.Forms.TabPage
+    Friend WithEvents tbOffset As System.Windows.Forms.TabPage
     Friend WithEvents tbUnit As System.Windows.Forms.TabPage
     Friend WithEvents tbEnvironment As System.Windows.Forms.TabControl
     Friend WithEvents gbCapaCity As System.Windows.Forms.GroupBox

@@ -84,7 +84,7 @@ Public Class TDlg_Env
             OK_Button.Text = .GetDCString("ID_ENVSET_OK")
             Cancel_Button.Text = .GetDCString("ID_ENVSET_CANCEL")
 
-            tbOffSer.Text = .GetDCString("ID_ENVSET_OFFSET")
+            tbOffset.Text = .GetDCString("ID_ENVSET_OFFSET")
 
             gbDiveNum.Text = .GetDCString("ID_ENVSET_DIVENUM_G")
             lbStartNum.Text = .GetDCString("ID_ENVSET_STARTNUM")
