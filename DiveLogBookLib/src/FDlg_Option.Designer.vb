@@ -24,7 +24,7 @@ Partial Class FDlg_Option
         Me.Cancel_Button = New System.Windows.Forms.Button
         Me.lbOption = New System.Windows.Forms.Label
         Me.btDefault = New System.Windows.Forms.Button
-        Me.btReferenve = New System.Windows.Forms.Button
+        Me.btReference = New System.Windows.Forms.Button
         Me.TxOptionPath = New System.Windows.Forms.TextBox
         Me.brwFolderDlg = New System.Windows.Forms.FolderBrowserDialog
         Me.TableLayoutPanel1.SuspendLayout()
@@ -89,14 +89,14 @@ Partial Class FDlg_Option
         Me.btDefault.Text = "Default"
         Me.btDefault.UseVisualStyleBackColor = True
         '
-        'btReferenve
+        'btReference
         '
-        Me.btReferenve.Location = New System.Drawing.Point(352, 39)
-        Me.btReferenve.Name = "btReferenve"
-        Me.btReferenve.Size = New System.Drawing.Size(79, 26)
-        Me.btReferenve.TabIndex = 2
-        Me.btReferenve.Text = "Reference"
-        Me.btReferenve.UseVisualStyleBackColor = True
+        Me.btReference.Location = New System.Drawing.Point(352, 39)
+        Me.btReference.Name = "btReference"
+        Me.btReference.Size = New System.Drawing.Size(79, 26)
+        Me.btReference.TabIndex = 2
+        Me.btReference.Text = "Reference"
+        Me.btReference.UseVisualStyleBackColor = True
         '
         'TxOptionPath
         '
@@ -116,7 +116,7 @@ Partial Class FDlg_Option
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(440, 138)
         Me.Controls.Add(Me.TxOptionPath)
-        Me.Controls.Add(Me.btReferenve)
+        Me.Controls.Add(Me.btReference)
         Me.Controls.Add(Me.btDefault)
         Me.Controls.Add(Me.lbOption)
         Me.Controls.Add(Me.TableLayoutPanel1)
@@ -138,7 +138,7 @@ Partial Class FDlg_Option
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Friend WithEvents lbOption As System.Windows.Forms.Label
     Friend WithEvents btDefault As System.Windows.Forms.Button
-    Friend WithEvents btReferenve As System.Windows.Forms.Button
+    Friend WithEvents btReference As System.Windows.Forms.Button
     Friend WithEvents TxOptionPath As System.Windows.Forms.TextBox
     Friend WithEvents brwFolderDlg As System.Windows.Forms.FolderBrowserDialog
 

@@ -59,7 +59,7 @@ Public Class FDlg_Option
         End If
         Me.Text = objLocalize.GetDCString("ID_OPTION_TITLE")
         lbOption.Text = objLocalize.GetDCString("ID_OPTION_PATH")
-        btReferenve.Text = objLocalize.GetDCString("ID_OPTION_REFERENCE")
+        btReference.Text = objLocalize.GetDCString("ID_OPTION_REFERENCE")
         btDefault.Text = objLocalize.GetDCString("ID_OPTION_DEFAULT")
         OK_Button.Text = objLocalize.GetDCString("ID_OPTION_OK")
         Cancel_Button.Text = objLocalize.GetDCString("ID_OPTION_CANCEL")
@@ -67,7 +67,7 @@ Public Class FDlg_Option
     End Sub
 
     '<summary>Open dialog select folder witch one you want</summary>
-    Private Sub ID_OPTION_REFERENCE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReferenve.Click
+    Private Sub ID_OPTION_REFERENCE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReference.Click
         Try
             Dim objDir As System.IO.DirectoryInfo
             objDir = New System.IO.DirectoryInfo(TxOptionPath.Text)
