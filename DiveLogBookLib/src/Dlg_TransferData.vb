@@ -101,7 +101,7 @@ Public Class Dlg_TransferData
         ElseIf eStatus = CDCComm.DCDownloadStatus.FILL Then
             Dim objList As CLogDatalist = m_objComm.GetLogDataList()
             Dim objLog As CLogData
-            Dim nIdx, nPgtStart, nPgtEnd As Integer
+            Dim nIdx, nSurfaceHour, nSurfaceMinute As Integer
             pbTransfer.Style = ProgressBarStyle.Blocks
             pbTransfer.Maximum = Math.Max(CInt(objList.Count()), 1)
             For i = 0 To CInt(objList.Count()) - 1
@@ -112,7 +112,7 @@ Public Class Dlg_TransferData
                     nErr = m_objData.lastException.ErrorCode
                     Exit For
                 End If
-                m_objData.UpdatePGTList(nIdx, nPgtStart, nPgtEnd)
+                m_objData.UpdatePGTList(nIdx, nSurfaceHour, nSurfaceMinute)
                 pbTransfer.Value = i + 1
                 Application.DoEvents()
                 If m_bCancel Then Exit For

@@ -214,8 +214,8 @@ Public Class FDlg_Recycle
         Array.Reverse(arr)
 
         ' ログデータを復元する
-        Dim nComputerGroup As Integer = 0
-        Dim nPersonalGroup As Integer = 0
+        Dim nSurfaceHour As Integer = 0
+        Dim nSurfaceMinute As Integer = 0
         Dim nIndex As Integer = -1
         Dim errKey As String
         For i = 0 To arr.Length - 1
@@ -224,7 +224,7 @@ Public Class FDlg_Recycle
             nIndex = Me.m_objGarbage.Restore(CUInt(arr.GetValue(i)), False)
             If (nIndex > -1) Then
                 ' PGTリストアップデート
-                Me.m_objData.UpdatePGTList(nIndex, nComputerGroup, nPersonalGroup)
+                Me.m_objData.UpdatePGTList(nIndex, nSurfaceHour, nSurfaceMinute)
 
             Else
                 ' A failure with no exception, or with ErrorCode 0, is dropped silently. Each

@@ -118,10 +118,10 @@ Public Class TDlg_ImprtProgress
     Sub ThreadUpdate()
 
         Dim iLogIdx As Integer
-        Dim IsBrokenCumulativePressureData, IsCumulativeDeficientSinceLastLog As Int32
+        Dim iSurfaceHour, iSurfaceMinute As Int32
 
-        IsBrokenCumulativePressureData = 0
-        IsCumulativeDeficientSinceLastLog = 0
+        iSurfaceHour = 0
+        iSurfaceMinute = 0
 
         iLogIdx = -1
 
@@ -132,7 +132,7 @@ Public Class TDlg_ImprtProgress
             iLogIdx = CInt(_arLogIdx.GetValue(i))
             ' Negative entries are skipped but still advance the progress index.
             If (iLogIdx > -1) Then
-                _objData.UpdatePGTList(iLogIdx, IsBrokenCumulativePressureData, IsCumulativeDeficientSinceLastLog)
+                _objData.UpdatePGTList(iLogIdx, iSurfaceHour, iSurfaceMinute)
             End If
             ' The last value is Length - 1, so the bar stays just below Maximum.
             _CurrentIndex = i
