@@ -222,12 +222,12 @@ Public Class TDlg_Reg
     ' get Registration List Index
     '--------------------------------------------------
     Private Function GetRegListIndex(ByVal strRegListName As String) As Integer
-        Dim cKindName As CRegistrationData
+        Dim cKindData As CRegistrationData
         ' Returns -1 when no kind name matches exactly (case-sensitive).
         GetRegListIndex = -1
         For Index As Integer = 0 To m_objRegList.KindCount - 1
-            cKindName = m_objRegList.KindData(Index)
-            If String.Compare(cKindName.KindName, strRegListName) = 0 Then
+            cKindData = m_objRegList.KindData(Index)
+            If String.Compare(cKindData.KindName, strRegListName) = 0 Then
                 GetRegListIndex = Index
                 Exit For
             End If
