@@ -27,13 +27,13 @@ Public Class GDlg_BMarkInfo
         With Me
             If .rbImageFile.Checked Then
                 arg.kind = BookmarkEventArgs.BookmarkKind.kindImage
-                arg.kindString = (.txtImageFile.Text.ToString)
+                arg.kindString = .txtImageFile.Text
             ElseIf .rbText.Checked Then
                 arg.kind = BookmarkEventArgs.BookmarkKind.kindText
-                arg.kindString = (.txtText.Text.ToString)
+                arg.kindString = .txtText.Text
             ElseIf .rbURL.Checked Then
                 arg.kind = BookmarkEventArgs.BookmarkKind.kindURL
-                arg.kindString = (.txtURL.Text.ToString)
+                arg.kindString = .txtURL.Text
             End If
         End With
 

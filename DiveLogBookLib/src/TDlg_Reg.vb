@@ -76,7 +76,7 @@ Public Class TDlg_Reg
                     ' add gear name list
                     m_objGearList.RegistItem(strGearRegName, tempDataNameList)
                     ' add tree item
-                    tnSelectNode.Nodes.Add(tnSelectNode.Index, strGearRegName.ToString)
+                    tnSelectNode.Nodes.Add(tnSelectNode.Index, strGearRegName)
                     tnSelectNode.Expand()
                 End If
             End If
@@ -96,9 +96,9 @@ Public Class TDlg_Reg
                     ' shown.
                     nRes = GetRegListIndex(tnSelectNode.Text)
                     If nRes >= 0 Then
-                        m_objRegList.AddItem(nRes, strRegName.ToString)
+                        m_objRegList.AddItem(nRes, strRegName)
                         ' add tree item
-                        tnSelectNode.Nodes.Add(tnSelectNode.Index, strRegName.ToString)
+                        tnSelectNode.Nodes.Add(tnSelectNode.Index, strRegName)
                         tnSelectNode.Expand()
                     End If
                 End If
