@@ -127,9 +127,8 @@ Public Class GDlg_BMarkInfo
         Dim openFile As New OpenFileDialog
         ' Filter format is "description|patterns"; FilterIndex is 1-based and selects this single
         ' entry.
-        Dim filter As Object = "Image Files(*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF"
         With openFile
-            .Filter = filter
+            .Filter = "Image Files(*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF"
             .FilterIndex = 1
             .RestoreDirectory = True
         End With
