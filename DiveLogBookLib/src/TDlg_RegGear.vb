@@ -57,7 +57,7 @@ Public Class TDlg_RegGear
     ' Display the TDlg_RegAddGear to let the user edit the selected Gear-Item
     '
     Private Sub btnRepair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRepair.Click
-        Dim iSelectedIndex As Object = liGearInfo.SelectedIndex
+        Dim iSelectedIndex As Integer = liGearInfo.SelectedIndex
         TDlg_RegAddGear.txGear.Text = liGearInfo.Text
         TDlg_RegAddGear.txGear.Select()
         If (TDlg_RegAddGear.ShowDialog = DialogResult.OK) Then
@@ -80,7 +80,7 @@ Public Class TDlg_RegGear
         Dim iresMsg As Integer
         iresMsg = MessageBox.Show(m_strMsgDelItem, m_strMsgTitle, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
         If (iresMsg = DialogResult.OK) Then
-            Dim iSelectedIndex As Object = liGearInfo.SelectedIndex
+            Dim iSelectedIndex As Integer = liGearInfo.SelectedIndex
             ' SyncGearNameList below then shifts the remaining names down so the array stays in
             ' list order, e.g. deleting index 1 of A,B,C leaves A,C,"".
             m_strGearDataNames(iSelectedIndex) = ""
