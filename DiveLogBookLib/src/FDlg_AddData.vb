@@ -36,9 +36,9 @@ Public Class FDlg_AddData
         If cbModel.SelectedIndex >= 0 Then
             nMode = m_objProduct.ProductInfo(cbModel.SelectedIndex).mode
         End If
-        If (nMode And 1) <> 0 Then cbMode.Items.Add(m_modeDive)
-        If (nMode And 2) <> 0 Then cbMode.Items.Add(m_modeGage)
-        If (nMode And 4) <> 0 Then cbMode.Items.Add(m_modeFree)
+        If (nMode And DC_typesLib.DIVEMODE.DM_DIVE) <> 0 Then cbMode.Items.Add(m_modeDive)
+        If (nMode And DC_typesLib.DIVEMODE.DM_GAUGE) <> 0 Then cbMode.Items.Add(m_modeGage)
+        If (nMode And DC_typesLib.DIVEMODE.DM_FREE) <> 0 Then cbMode.Items.Add(m_modeFree)
         If cbMode.Items.Count > 0 Then cbMode.SelectedIndex = 0
         OK_Button.Enabled = (cbMode.SelectedIndex >= 0)
     End Sub
