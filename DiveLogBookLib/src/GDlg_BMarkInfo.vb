@@ -27,13 +27,13 @@ Public Class GDlg_BMarkInfo
         With Me
             If .rbImageFile.Checked Then
                 arg.kind = BookmarkEventArgs.BookmarkKind.kindImage
-                arg.kindString = (.txtImageFile.Text.ToString)
+                arg.kindString = .txtImageFile.Text
             ElseIf .rbText.Checked Then
                 arg.kind = BookmarkEventArgs.BookmarkKind.kindText
-                arg.kindString = (.txtText.Text.ToString)
+                arg.kindString = .txtText.Text
             ElseIf .rbURL.Checked Then
                 arg.kind = BookmarkEventArgs.BookmarkKind.kindURL
-                arg.kindString = (.txtURL.Text.ToString)
+                arg.kindString = .txtURL.Text
             End If
         End With
 
@@ -127,9 +127,8 @@ Public Class GDlg_BMarkInfo
         Dim openFile As New OpenFileDialog
         ' Filter format is "description|patterns"; FilterIndex is 1-based and selects this single
         ' entry.
-        Dim filter As Object = "Image Files(*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF"
         With openFile
-            .Filter = filter
+            .Filter = "Image Files(*.BMP;*.JPG;*.GIF)|*.BMP;*.JPG;*.GIF"
             .FilterIndex = 1
             .RestoreDirectory = True
         End With

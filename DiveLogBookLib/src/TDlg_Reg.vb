@@ -76,7 +76,7 @@ Public Class TDlg_Reg
                     ' add gear name list
                     m_objGearList.RegistItem(strGearRegName, tempDataNameList)
                     ' add tree item
-                    tnSelectNode.Nodes.Add(tnSelectNode.Index, strGearRegName.ToString)
+                    tnSelectNode.Nodes.Add(tnSelectNode.Index, strGearRegName)
                     tnSelectNode.Expand()
                 End If
             End If
@@ -96,9 +96,9 @@ Public Class TDlg_Reg
                     ' shown.
                     nRes = GetRegListIndex(tnSelectNode.Text)
                     If nRes >= 0 Then
-                        m_objRegList.AddItem(nRes, strRegName.ToString)
+                        m_objRegList.AddItem(nRes, strRegName)
                         ' add tree item
-                        tnSelectNode.Nodes.Add(tnSelectNode.Index, strRegName.ToString)
+                        tnSelectNode.Nodes.Add(tnSelectNode.Index, strRegName)
                         tnSelectNode.Expand()
                     End If
                 End If
@@ -222,12 +222,12 @@ Public Class TDlg_Reg
     ' get Registration List Index
     '--------------------------------------------------
     Private Function GetRegListIndex(ByVal strRegListName As String) As Integer
-        Dim cKindName As CRegistrationData
+        Dim cKindData As CRegistrationData
         ' Returns -1 when no kind name matches exactly (case-sensitive).
         GetRegListIndex = -1
         For Index As Integer = 0 To m_objRegList.KindCount - 1
-            cKindName = m_objRegList.KindData(Index)
-            If String.Compare(cKindName.KindName, strRegListName) = 0 Then
+            cKindData = m_objRegList.KindData(Index)
+            If String.Compare(cKindData.KindName, strRegListName) = 0 Then
                 GetRegListIndex = Index
                 Exit For
             End If
