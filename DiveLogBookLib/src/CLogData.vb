@@ -396,9 +396,7 @@ Public Class CLogData
             FO2 = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    ' The index is passed as text, so 2 goes to the component as "2". Option
-                    ' Strict Off lets this compile against the component's parameter type.
-                    FO2 = IObj.FO2(n2.ToString)
+                    FO2 = IObj.FO2(n2)
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_FO2", ex)
                 Finally
@@ -408,8 +406,7 @@ Public Class CLogData
         Set(ByVal Value As Integer)
             If Not dcObj Is Nothing Then
                 Try
-                    ' The setter passes the index as text as well, the same way the getter does.
-                    IObj.FO2(n2.ToString) = Value
+                    IObj.FO2(n2) = Value
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_put_FO2", ex)
                 Finally
@@ -498,10 +495,7 @@ Public Class CLogData
             WarningOLI = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    ' CInt converts whatever type the component returns for this flag. If that
-                    ' type is Boolean, True becomes -1 rather than 1, so compare against zero, not
-                    ' against 1.
-                    WarningOLI = CInt(IObj.WarningOLI)
+                    WarningOLI = IObj.WarningOLI
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_WarningOLI", ex)
                 Finally
@@ -515,7 +509,7 @@ Public Class CLogData
             WarningPO2 = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    WarningPO2 = CInt(IObj.WarningPO2)
+                    WarningPO2 = IObj.WarningPO2
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_WarningPO2", ex)
                 Finally
@@ -529,7 +523,7 @@ Public Class CLogData
             WarningDeco = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    WarningDeco = CInt(IObj.WarningDeco)
+                    WarningDeco = IObj.WarningDeco
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_WarningDeco", ex)
                 Finally
@@ -543,7 +537,7 @@ Public Class CLogData
             WarningDecoStop = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    WarningDecoStop = CInt(IObj.WarningDecoStop)
+                    WarningDecoStop = IObj.WarningDecoStop
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_WarningDecoStop", ex)
                 Finally
@@ -557,7 +551,7 @@ Public Class CLogData
             WarningAscent = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    WarningAscent = CInt(IObj.WarningAscent)
+                    WarningAscent = IObj.WarningAscent
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_WarningAscent", ex)
                 Finally
@@ -571,7 +565,7 @@ Public Class CLogData
             WarningOver = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    WarningOver = CInt(IObj.WarningOver)
+                    WarningOver = IObj.WarningOver
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_WarningOver", ex)
                 Finally
@@ -957,8 +951,6 @@ Public Class CLogData
             GearItem = ""
             If Not dcObj Is Nothing Then
                 Try
-                    ' Unlike the other indexed properties, this index goes to the component as the
-                    ' Integer, not as text.
                     GearItem = IObj.GearItem(n3)
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_get_GearItem", ex)
@@ -1031,9 +1023,7 @@ Public Class CLogData
             TankSize = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    ' The getter passes the index as text, e.g. 1 as "1". The setter passes the
-                    ' Integer as is.
-                    TankSize = IObj.TankSize(n2.ToString)
+                    TankSize = IObj.TankSize(n2)
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_get_TankSize", ex)
                 Finally
@@ -1081,9 +1071,7 @@ Public Class CLogData
             StartP = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    ' The getter passes the index as text. The setter below passes the Integer as
-                    ' is.
-                    StartP = IObj.StartP(n2.ToString)
+                    StartP = IObj.StartP(n2)
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_get_StartP", ex)
                 Finally
@@ -1107,9 +1095,7 @@ Public Class CLogData
             OP = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    ' The getter passes the index as text. The setter below passes the Integer as
-                    ' is.
-                    OP = IObj.OP(n2.ToString)
+                    OP = IObj.OP(n2)
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_get_OP", ex)
                 Finally
@@ -1133,9 +1119,7 @@ Public Class CLogData
             EndP = Nothing
             If Not dcObj Is Nothing Then
                 Try
-                    ' The getter passes the index as text. The setter below passes the Integer as
-                    ' is.
-                    EndP = IObj.EndP(n2.ToString)
+                    EndP = IObj.EndP(n2)
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ILogData_get_EndP", ex)
                 Finally
