@@ -126,7 +126,7 @@ Public Class CProductInfo
         Get
             If dcObj Is Nothing Then Exit Property
             Try
-                SamplingForDive = IObj.SamplingForDive(CInt(n.ToString))
+                SamplingForDive = IObj.SamplingForDive(n)
             Catch er As System.Runtime.InteropServices.COMException
                 raise("IProductInfo_SamplingForDive", er)
                 Exit Property
@@ -155,7 +155,7 @@ Public Class CProductInfo
         Get
             If dcObj Is Nothing Then Exit Property
             Try
-                SamplingForGuage = IObj.SamplingForGuage(CInt(n.ToString))
+                SamplingForGuage = IObj.SamplingForGuage(n)
             Catch er As System.Runtime.InteropServices.COMException
                 raise("IProductInfo_SamplingForGuage", er)
                 Exit Property
@@ -197,7 +197,7 @@ Public Class CProductInfo
         Get
             If dcObj Is Nothing Then Exit Property
             Try
-                SamplingForFree = IObj.SamplingForFree(CInt(n.ToString))
+                SamplingForFree = IObj.SamplingForFree(n)
             Catch er As System.Runtime.InteropServices.COMException
                 raise("IProductInfo_SamplingForFree", er)
                 Exit Property
