@@ -105,8 +105,7 @@ Public Class CGarbage
 				If (Not (lastException Is Nothing)) Then
 					ClearLastException()
 				End If
-                ' The index is passed as its decimal string, so 3 becomes "3".
-                IObj.Delete(nIndex.ToString())
+                IObj.Delete(nIndex)
 			Catch ex As COMException
 				raise("IGarbage_Delete", ex)
 			Finally
@@ -125,7 +124,7 @@ Public Class CGarbage
 				If (Not (lastException Is Nothing)) Then
 					ClearLastException()
 				End If
-				retVal = IObj.Restore(nIndex.ToString())
+				retVal = IObj.Restore(nIndex)
 			Catch ex As COMException
 				retVal = -1
 				If bDispErr = True Then
