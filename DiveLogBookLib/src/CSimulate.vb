@@ -80,8 +80,7 @@ Public Class CSimulate
             Dim retVal As String = ""
             If Not (dcObj Is Nothing) Then
                 Try
-                    ' Unlike Name, the index goes over as its decimal string.
-                    retVal = IObj.FileName(n.ToString())
+                    retVal = IObj.FileName(n)
                 Catch ex As COMException
                     raise("ISimulate_FileName", ex)
                 Finally
@@ -122,7 +121,7 @@ Public Class CSimulate
 				If (Not (lastException Is Nothing)) Then
 					ClearLastException()
 				End If
-				IObj.Delete(lIndex.ToString())
+				IObj.Delete(lIndex)
 			Catch ex As COMException
 				raise("ISimulate_Delete", ex)
 			Finally
