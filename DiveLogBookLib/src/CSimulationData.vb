@@ -611,9 +611,7 @@ Partial Public Class CSimulationData
             If Not (dcObj Is Nothing) Then
                 Try
 
-                    ' CType converts the library's PGT value to Integer. A value outside the
-                    ' Integer range throws OverflowException, which is not caught here.
-                    Return CType(IObj.PGT, Integer)
+                    Return IObj.PGT
 
                 Catch excom As COMException
                     raise("ISimulateData_get_PGT", excom)
