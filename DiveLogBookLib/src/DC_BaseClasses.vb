@@ -125,12 +125,12 @@ Public Class CProfileData : Inherits CDC
             Try
                 ' Drops any exception stored by an earlier call, so lastException only reflects
                 ' what happens from here on.
-                If (Not (lastException) Is Nothing) Then
+                If (Not lastException Is Nothing) Then
                     ClearLastException()
                 End If
                 ' A sample without a bookmark keeps an empty record in the component; it stays
                 ' Nothing here.
-                If IObj.BookMark Then BookMarkData = New CBookMarkData(CType(IObj.BookMarkData, BookMarkData))
+                If IObj.BookMark Then BookMarkData = New CBookMarkData(IObj.BookMarkData)
             Catch ex As System.Runtime.InteropServices.COMException
                 raise("IProfileData_BookMarkData", ex)
             Finally
@@ -749,12 +749,12 @@ Public Class CSimulationList : Inherits CDC
                     ' Clearing here matters because AppendLog with bDispErr False stores its
                     ' failure in lastException. Without this, a stale append error would still
                     ' look like the result of this read.
-                    If (Not (lastException) Is Nothing) Then
+                    If (Not lastException Is Nothing) Then
                         ClearLastException()
                     End If
                     ' nIdx is 0 based. With SimulationCount = 3, the valid indices are 0, 1 and 2.
                     ' As the default property, list(i) reads the same item.
-                    SimulationData = New CSimulationData(CType(IObj.SimulationData(nIdx), SimulationData))
+                    SimulationData = New CSimulationData(IObj.SimulationData(nIdx))
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("ISimulateList_SimulationData", ex)
                 Finally
