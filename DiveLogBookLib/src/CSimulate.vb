@@ -7,12 +7,12 @@ Imports System.Runtime.InteropServices
 Public Class CSimulate
 	Inherits CDC
 
-	Private Const ERR_DC_NOT_SUPRORT_MODEL = -134
+	Private Const ERR_DC_NOT_SUPPORT_MODEL = -134
 	Public Overrides Function ErrCodeToLocalizeKey(errcode As Integer) As String
 		Dim Key As String = ""
 		Select Case errcode
 			' An unsupported model is reported with the missing-plugin message.
-			Case ERR_DC_NOT_SUPRORT_MODEL
+			Case ERR_DC_NOT_SUPPORT_MODEL
 				Key = "ID_MSG_NO_PLUGIN"
 			Case Else
 				Key = ""
