@@ -145,7 +145,7 @@ Public Class CSimulate
 		Return 0
 	End Function
 
-	Public Function NewData(ByVal Name As String, ByVal ModeName As String) As CSimulationList
+	Public Function NewData(ByVal Name As String, ByVal ModelName As String) As CSimulationList
 		Dim objSimulationList As CSimulationList = Nothing
 
 		If (Not (dcObj Is Nothing)) Then
@@ -153,9 +153,9 @@ Public Class CSimulate
 				If (Not (lastException Is Nothing)) Then
 					ClearLastException()
 				End If
-				' Name and ModeName must not be Nothing. ToString on Nothing throws
+				' Name and ModelName must not be Nothing. ToString on Nothing throws
 				' NullReferenceException, which the COMException handler does not catch.
-				objSimulationList = New CSimulationList(IObj.NewData(Name.ToString(), ModeName.ToString()))
+				objSimulationList = New CSimulationList(IObj.NewData(Name.ToString(), ModelName.ToString()))
 			Catch ex As COMException
 				raise("ISimulate_NewData", ex)
 			Finally
