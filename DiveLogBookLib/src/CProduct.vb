@@ -91,12 +91,12 @@ Public Class CProduct
     End Property
 
 
-    Public Function GetProductList(ByVal arModename As System.Array) As Object
+    Public Function GetProductList(ByVal arModelName As System.Array) As Object
         GetProductList = 0
         If dcObj Is Nothing Then Exit Function
         Try
             If Not lastException Is Nothing Then ClearLastException()
-            Dim objList As Object = arModename
+            Dim objList As Object = arModelName
             IObj.GetProductList(objList)
             GetProductList = objList
         Catch er As System.Runtime.InteropServices.COMException
