@@ -7,12 +7,12 @@ Imports System.Runtime.InteropServices
 Public Class CSimulate
 	Inherits CDC
 
-	Private Const ERR_DC_NOT_SUPRORT_MODEL = -134
+	Private Const ERR_DC_NOT_SUPPORT_MODEL = -134
 	Public Overrides Function ErrCodeToLocalizeKey(errcode As Integer) As String
 		Dim Key As String = ""
 		Select Case errcode
 			' An unsupported model is reported with the missing-plugin message.
-			Case ERR_DC_NOT_SUPRORT_MODEL
+			Case ERR_DC_NOT_SUPPORT_MODEL
 				Key = "ID_MSG_NO_PLUGIN"
 			Case Else
 				Key = ""
@@ -80,8 +80,7 @@ Public Class CSimulate
             Dim retVal As String = ""
             If Not (dcObj Is Nothing) Then
                 Try
-                    ' Unlike Name, the index goes over as its decimal string.
-                    retVal = IObj.FileName(n.ToString())
+                    retVal = IObj.FileName(n)
                 Catch ex As COMException
                     raise("ISimulate_FileName", ex)
                 Finally
@@ -122,7 +121,7 @@ Public Class CSimulate
 				If (Not (lastException Is Nothing)) Then
 					ClearLastException()
 				End If
-				IObj.Delete(lIndex.ToString())
+				IObj.Delete(lIndex)
 			Catch ex As COMException
 				raise("ISimulate_Delete", ex)
 			Finally
@@ -146,7 +145,7 @@ Public Class CSimulate
 		Return 0
 	End Function
 
-	Public Function NewData(ByVal Name As String, ByVal ModeName As String) As CSimulationList
+	Public Function NewData(ByVal Name As String, ByVal ModelName As String) As CSimulationList
 		Dim objSimulationList As CSimulationList = Nothing
 
 		If (Not (dcObj Is Nothing)) Then
@@ -154,9 +153,9 @@ Public Class CSimulate
 				If (Not (lastException Is Nothing)) Then
 					ClearLastException()
 				End If
-				' Name and ModeName must not be Nothing. ToString on Nothing throws
+				' Name and ModelName must not be Nothing. ToString on Nothing throws
 				' NullReferenceException, which the COMException handler does not catch.
-				objSimulationList = New CSimulationList(IObj.NewData(Name.ToString(), ModeName.ToString()))
+				objSimulationList = New CSimulationList(IObj.NewData(Name.ToString(), ModelName.ToString()))
 			Catch ex As COMException
 				raise("ISimulate_NewData", ex)
 			Finally
