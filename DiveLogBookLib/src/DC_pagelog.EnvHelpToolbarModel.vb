@@ -311,13 +311,13 @@ Partial Public Class DC_pagelog
 
     ''' <summary>
     ''' One interval after printing, the timer disposes the printing browser and only then calls
-    ''' Restore on m_objPaseSetup. When there is no browser, it stops without Restore.
+    ''' Restore on m_objPageSetup. When there is no browser, it stops without Restore.
     ''' </summary>
     Private Sub timerPrintDisposed_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerPrintDisposed.Tick
         If Not (m_WBPrinting Is Nothing) Then
             m_WBPrinting.Dispose()
             timerPrintDisposed.Stop()
-            m_objPaseSetup.Restore()
+            m_objPageSetup.Restore()
         Else
             timerPrintDisposed.Stop()
         End If

@@ -92,9 +92,9 @@ Partial Public Class DC_pagelog
 			If (strHTMLFile.Length > 0) Then
 
 				'Backup Page setup
-				m_objPaseSetup.Backup()
-				'Clear pase setup reg.
-				m_objPaseSetup.Clear()
+				m_objPageSetup.Backup()
+				'Clear page setup reg.
+				m_objPageSetup.Clear()
 
 				'MakePrintForm
 				strPrnHTMLFile = (m_objData.DataFolder & m_PrnHTMLFileName)
@@ -134,8 +134,8 @@ Partial Public Class DC_pagelog
 
 		'Page Setup UI
 		wbPrint.ShowPageSetupDialog()
-		'Clear pase setup reg.
-		m_objPaseSetup.Clear()
+		'Clear page setup reg.
+		m_objPageSetup.Clear()
 
 		'Print UI
 		wbPrint.ShowPrintDialog()
@@ -159,8 +159,8 @@ Partial Public Class DC_pagelog
 
 		'Page Setup UI
 		wbPrint.ShowPageSetupDialog()
-		'Clear pase setup reg.
-		m_objPaseSetup.Clear()
+		'Clear page setup reg.
+		m_objPageSetup.Clear()
 
 		'Print UI
 		wbPrint.ShowPrintPreviewDialog()

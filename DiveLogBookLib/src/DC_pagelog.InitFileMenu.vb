@@ -128,7 +128,7 @@ Partial Public Class DC_pagelog
         dcGraph.InitializeDC(m_objData, dcLocalize, Nothing, My.Settings.gV_GraphScrollMode)
         dcGraphPgt.InitializeDC(dcLocalize)
         ' Setup file object to backup/restore DC library setup parameter
-        m_objPaseSetup = New CDCPageSetupRegs(False)
+        m_objPageSetup = New CDCPageSetupRegs(False)
         dcDiveInfo.UpdateRegistrationList()
     End Function
 
@@ -217,8 +217,8 @@ Partial Public Class DC_pagelog
             If strTemplate.Length > 0 Then
                 ' The current page setup is backed up before Clear, so it can be put back after
                 ' printing.
-                m_objPaseSetup.Backup()
-                m_objPaseSetup.Clear()
+                m_objPageSetup.Backup()
+                m_objPageSetup.Clear()
                 strHtml = m_objData.DataFolder & m_PrnHTMLFileName
                 m_objData.MakePrintForm(strTemplate, strHtml, dcDiveList.GetSelectedFirstDiveNo(), My.Forms.FDlg_SelPrnTmpl.chkPrintMap.Checked, objLog)
                 strGraph = m_objData.DataFolder & m_PrnGraphFileName

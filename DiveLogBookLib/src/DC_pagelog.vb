@@ -68,7 +68,7 @@ Partial Public Class DC_pagelog
 	Private m_objData As CDCData
 	'--- 宣言
 	Private m_objLocalize As CDCLocalize
-	Private m_objPaseSetup As CDCPageSetupRegs
+	Private m_objPageSetup As CDCPageSetupRegs
 	Private m_WBPrinting As WebBrowser		'印刷
 	''' <summary>
 	''' An Integer field starts at 0, so index 0 counts as current until it is set.
