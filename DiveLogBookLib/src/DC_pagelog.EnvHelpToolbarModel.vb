@@ -190,7 +190,7 @@ Partial Public Class DC_pagelog
         TransferStatus = Transfer_Status.DEVICE_NONE
         tbbDevStatus.Checked = False
     End Sub
-    Private Sub dcGraph_SeleChangeProfileData(ByVal sender As Object, ByVal e As DiveLogBookLib.GraphEventArgs) Handles dcGraph.SelChangeProfile
+    Private Sub dcGraph_SelChangeProfile(ByVal sender As Object, ByVal e As DiveLogBookLib.GraphEventArgs) Handles dcGraph.SelChangeProfile
         ' "F1" rounds to one decimal, so 12.36 shows as "12.4".
         dcCalcResult.tbCurDepth.Text = e.depth.ToString("F1")
         dcCalcResult.tbMaxDepth.Text = e.maxDepth.ToString("F1")
