@@ -415,13 +415,13 @@ Public Class CPrintTemplate
         End Get
     End Property
 
-    Public ReadOnly Property ThumbnaiFile(ByVal n As Integer) As String
+    Public ReadOnly Property ThumbnailFile(ByVal n As Integer) As String
         Get
             Dim strRtn As String = ""
             If Not (dcObj Is Nothing) Then
                 Try
-                    ' Here n is passed as an Integer, not converted to text. The property name
-                    ' and its error tag both keep the spelling "ThumbnaiFile".
+                    ' Here n is passed as an Integer, not converted to text. The error tag keeps
+                    ' the spelling "ThumbnaiFile".
                     strRtn = IObj.ThumbnailFile(n)
                     Return strRtn
                 Catch ex As COMException

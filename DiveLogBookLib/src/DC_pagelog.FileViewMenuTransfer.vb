@@ -71,7 +71,7 @@ Partial Public Class DC_pagelog
 		FDlg_SelPrnTmpl.ilPrnTmpl.Images.Clear()
 		' Images and list items are added in the same template order, so item i shows thumbnail i.
 		For iIndex = 0 To objPrnTemplate.TemplateCount - 1
-			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnaiFile(iIndex).ToString)
+			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnailFile(iIndex).ToString)
 				FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
 			End Using
 		Next

@@ -198,7 +198,7 @@ Partial Public Class DC_pagelog
         Dim wbPrint As WebBrowser
         For i = 0 To objTemplate.TemplateCount - 1
             ' A copy goes to the list, so the file is released at once.
-            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnaiFile(i).ToString())
+            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnailFile(i).ToString())
                 My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
             End Using
         Next

@@ -247,7 +247,7 @@ Public Class TDlg_Sim
         My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Clear()
         My.Forms.FDlg_SelPrnTmpl.lvPrnTemplate.Items.Clear()
         For i = 0 To objTemplate.TemplateCount - 1
-            My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(Image.FromFile(objTemplate.ThumbnaiFile(i).ToString()))
+            My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(Image.FromFile(objTemplate.ThumbnailFile(i).ToString()))
             My.Forms.FDlg_SelPrnTmpl.lvPrnTemplate.Items.Add(objTemplate(i), i)
         Next
         My.Forms.FDlg_SelPrnTmpl.OK_Button.Enabled = False
