@@ -183,7 +183,7 @@ Partial Public Class DC_pagelog
         End If
         MsgBox(msg.ToString, MsgBoxStyle.MsgBoxSetForeground Or _
         MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation _
-        , Me.TopLevelControl.Text.ToString)
+        , Me.TopLevelControl.Text)
 
         ' The status is cleared after the message is shown, so the same error is reported only
         ' once and the next click exits early.

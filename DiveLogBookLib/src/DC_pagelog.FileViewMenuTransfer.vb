@@ -71,7 +71,7 @@ Partial Public Class DC_pagelog
 		FDlg_SelPrnTmpl.ilPrnTmpl.Images.Clear()
 		' Images and list items are added in the same template order, so item i shows thumbnail i.
 		For iIndex = 0 To objPrnTemplate.TemplateCount - 1
-			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnailFile(iIndex).ToString)
+			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnailFile(iIndex))
 				FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
 			End Using
 		Next
@@ -256,8 +256,8 @@ Partial Public Class DC_pagelog
 
 		'Check m_ObjData object
 		If (m_objData Is Nothing) = False Then
-			FDlg_Option.TxOptionPath.Text = m_objData.DataFolder.ToString
-			FDlg_Option.m_defFolder = m_objData.DefaultDataFolder.ToString()
+			FDlg_Option.TxOptionPath.Text = m_objData.DataFolder
+			FDlg_Option.m_defFolder = m_objData.DefaultDataFolder
 			FDlg_Option.m_objLocalize = m_objLocalize
 			If FDlg_Option.ShowDialog = Windows.Forms.DialogResult.OK Then
 				'Check folder path
@@ -266,7 +266,7 @@ Partial Public Class DC_pagelog
 					' were written.
 					DeletePrintFile()
 
-					m_objData.DataFolder = FDlg_Option.TxOptionPath.Text.ToString
+					m_objData.DataFolder = FDlg_Option.TxOptionPath.Text
 
 					' From here on m_objData is Nothing. RestartDC is raised last, so no code in
 					' this handler uses it afterward.
@@ -578,7 +578,7 @@ Partial Public Class DC_pagelog
                                 Dim _msg As New System.Text.StringBuilder
                                 _msg.Append(m_strDevOpenErr)
                                 ' Cancel ends the loop, and Retry enumerates the devices again.
-                                If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text.ToString()) = MsgBoxResult.Cancel) Then
+                                If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text) = MsgBoxResult.Cancel) Then
                                     bResult = False
                                     bGoDownload = False
                                 End If
@@ -588,7 +588,7 @@ Partial Public Class DC_pagelog
                             Dim _msg As New System.Text.StringBuilder
                             _msg.Append(m_strDevOpenErr)
                             ' Cancel ends the loop, and Retry enumerates the devices again.
-                            If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text.ToString()) = MsgBoxResult.Cancel) Then
+                            If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text) = MsgBoxResult.Cancel) Then
                                 bResult = False
                                 bGoDownload = False
                             End If

@@ -198,7 +198,7 @@ Partial Public Class DC_pagelog
         Dim wbPrint As WebBrowser
         For i = 0 To objTemplate.TemplateCount - 1
             ' A copy goes to the list, so the file is released at once.
-            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnailFile(i).ToString())
+            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnailFile(i))
                 My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
             End Using
         Next
@@ -232,7 +232,7 @@ Partial Public Class DC_pagelog
                 ' unobserved. Printing itself happens in PrintDiveDocument once the page has
                 ' loaded.
                 AddHandler wbPrint.DocumentCompleted, AddressOf PrintDiveDocument
-                wbPrint.Url = New Uri(strHtml.ToString(), UriKind.Absolute)
+                wbPrint.Url = New Uri(strHtml, UriKind.Absolute)
             End If
         End If
     End Sub

@@ -113,15 +113,15 @@ Partial Public Class DC_pagelog
                                                     ' goes in after the eighth character, so
                                                     ' "ABCDEFGHIJ" shows as "ABCDEFGH IJ". Values of 8
                                                     ' characters or fewer leave the field as it was.
-                                                    TDlg_SetInfo.mtxName.Text = objDevInfo.Name.ToString().Insert(8, " ")
+                                                    TDlg_SetInfo.mtxName.Text = objDevInfo.Name.Insert(8, " ")
                                                 End If
 
                                                 If objDevInfo.LicenseID.Length > 8 Then
-                                                    TDlg_SetInfo.mtxLicenseID.Text = objDevInfo.LicenseID.ToString().Insert(8, " ")
+                                                    TDlg_SetInfo.mtxLicenseID.Text = objDevInfo.LicenseID.Insert(8, " ")
                                                 End If
 
                                                 If objDevInfo.UserDefine.Length > 8 Then
-                                                    TDlg_SetInfo.mtxUserDefine.Text = objDevInfo.UserDefine.ToString().Insert(8, " ")
+                                                    TDlg_SetInfo.mtxUserDefine.Text = objDevInfo.UserDefine.Insert(8, " ")
                                                 End If
 
                                                 TDlg_SetInfo.rbDiveMode.Checked = True
@@ -171,7 +171,7 @@ Partial Public Class DC_pagelog
                                     ' The style flags are added together. Only a Cancel answer
                                     ' ends the retry loop; any other answer scans for the device
                                     ' again.
-                                    If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                                    If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                         blnRet = False
                                         blnErr = True
                                     End If
@@ -181,7 +181,7 @@ Partial Public Class DC_pagelog
                                 Dim sbMsg As StringBuilder = New StringBuilder()
                                 sbMsg.Append(m_strDevOpenErr)
 
-                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                     blnRet = False
                                     blnErr = True
                                 End If
@@ -323,7 +323,7 @@ CloseComm:
                                 System.Windows.Forms.Application.DoEvents()
                                 Dim sbMsg As StringBuilder = New StringBuilder()
                                 sbMsg.Append(m_strDevOpenErr)
-                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                     blnRet = False
                                 End If
                             End If
@@ -332,7 +332,7 @@ CloseComm:
                             Dim sbMsg As StringBuilder = New StringBuilder()
                             sbMsg.Append(m_strDevOpenErr)
 
-                            If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                            If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                 blnRet = False
                             End If
                         End If

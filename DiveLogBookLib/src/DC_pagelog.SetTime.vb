@@ -230,7 +230,7 @@ Partial Public Class DC_pagelog
                                 Application.DoEvents()
                                 Dim strMsg As New StringBuilder()
                                 strMsg.Append(m_strDevOpenErr)
-                                If (MsgBox(strMsg.ToString(), vbExclamation + MsgBoxStyle.RetryCancel + MsgBoxStyle.MsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) = MsgBoxResult.Cancel) Then
+                                If (MsgBox(strMsg.ToString(), vbExclamation + MsgBoxStyle.RetryCancel + MsgBoxStyle.MsgBoxSetForeground, Me.TopLevelControl.Text) = MsgBoxResult.Cancel) Then
                                     bRetryDevice = False
                                 End If
                             End If
@@ -239,7 +239,7 @@ Partial Public Class DC_pagelog
 
                             Dim strMsg As New StringBuilder()
                             strMsg.Append(m_strDevOpenErr)
-                            If (MsgBox(strMsg.ToString(), vbExclamation + MsgBoxStyle.RetryCancel + MsgBoxStyle.MsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) = MsgBoxResult.Cancel) Then
+                            If (MsgBox(strMsg.ToString(), vbExclamation + MsgBoxStyle.RetryCancel + MsgBoxStyle.MsgBoxSetForeground, Me.TopLevelControl.Text) = MsgBoxResult.Cancel) Then
                                 bRetryDevice = False
                             End If
                         End If

@@ -156,7 +156,7 @@ Partial Public Class DC_pagelog
                                         ' The text is set even when no list entry matched. The
                                         ' device's own name, with leading spaces trimmed, still
                                         ' appears in the box.
-                                        TDlg_SetWorldTime.cbWTime1.Text = objDeviceInfo.WName1.TrimStart.ToString
+                                        TDlg_SetWorldTime.cbWTime1.Text = objDeviceInfo.WName1.TrimStart
 
                                         For nIdx = 0 To nCnt - 1
                                             If String.Compare(TDlg_SetWorldTime.cbWTime1.Items(nIdx), objDeviceInfo.WName2.ToString) = 0 Then
@@ -164,14 +164,14 @@ Partial Public Class DC_pagelog
                                                 Exit For
                                             End If
                                         Next nIdx
-                                        TDlg_SetWorldTime.cbWTime2.Text = objDeviceInfo.WName2.TrimStart.ToString
+                                        TDlg_SetWorldTime.cbWTime2.Text = objDeviceInfo.WName2.TrimStart
                                         For nIdx = 0 To nCnt - 1
                                             If String.Compare(TDlg_SetWorldTime.cbWTime1.Items(nIdx), objDeviceInfo.WName3.ToString) = 0 Then
                                                 TDlg_SetWorldTime.cbWTime3.SelectedItem = nIdx
                                                 Exit For
                                             End If
                                         Next nIdx
-                                        TDlg_SetWorldTime.cbWTime3.Text = objDeviceInfo.WName3.TrimStart.ToString
+                                        TDlg_SetWorldTime.cbWTime3.Text = objDeviceInfo.WName3.TrimStart
                                     End If
 
                                     ' NumericUpDown throws when Value is set outside its Minimum
@@ -262,7 +262,7 @@ ExitThisOpenBlock:
                                 strOpenErr.Append(m_strDevOpenErr)
                                 If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                           Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                          Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                          Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                     ' Cancel ends the retry loop. The dialog is still prepared
                                     ' afterwards, showing the defaults.
                                     bOpenDev = False : bResult = True
@@ -276,7 +276,7 @@ ExitThisOpenBlock:
                             strOpenErr.Append(m_strDevOpenErr)
                             If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                       Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                      Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                      Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                 bOpenDev = False : bResult = True
                                 '[Handles connection failed finished.]
                             End If
@@ -416,7 +416,7 @@ ExitThisOpenBlock:
                                 strOpenErr.Append(m_strDevOpenErr)
                                 If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                           Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                          Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                          Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                     ' Cancel ends the write loop without writing anything.
                                     ' TransferStatus is left unchanged.
                                     bOpenDev = False
@@ -430,7 +430,7 @@ ExitThisOpenBlock:
                             strOpenErr.Append(m_strDevOpenErr)
                             If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                       Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                      Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                      Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                 bOpenDev = False
                                 '[Handles connection failed finished.]
                             End If
