@@ -133,14 +133,12 @@ Partial Public Class DC_pagelog
     End Function
 
     Public Function AllowPageQuit() As Boolean
-        Dim bRet As Boolean = True
         If Check_Data_Value() = False Then
             Return False
         End If
         ' mnTool is disabled only through EnableCommItems(False), so leaving the page is refused
         ' while the page is locked for transfer.
-        bRet = mnTool.Enabled
-        Return bRet
+        Return mnTool.Enabled
     End Function
 
 #End Region

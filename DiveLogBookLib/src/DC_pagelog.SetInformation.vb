@@ -94,7 +94,7 @@ Partial Public Class DC_pagelog
                                 objCDI = New CConnectedDevInfo(objCDIs(0))
 
                                 If m_objComm.Open(objProductInfo, objModelInfo, objCDI, False) = True Then
-                                    objDevInfo = CType(m_objComm.GetDeviceInfo(False), CDeviceInfo)
+                                    objDevInfo = m_objComm.GetDeviceInfo(False)
                                     If Not (objDevInfo Is Nothing) Then
 
                                         ' Errors from the communication object are checked before
@@ -257,7 +257,7 @@ Partial Public Class DC_pagelog
                             objCDI = New CConnectedDevInfo(objCDIs(0))
 
                             If m_objComm.Open(objProductInfo, objModelInfo, objCDI, False) = True Then
-                                objDevInfo = CType(m_objComm.GetDeviceInfo(False), CDeviceInfo)
+                                objDevInfo = m_objComm.GetDeviceInfo(False)
                                 If objDevInfo IsNot Nothing Then
                                     If Not (objDevInfo.lastException Is Nothing) AndAlso (objDevInfo.lastException.ErrorCode <> 0) Then
                                         TransferStatus = objDevInfo.lastException.ErrorCode

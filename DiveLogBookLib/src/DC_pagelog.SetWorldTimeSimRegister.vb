@@ -45,7 +45,7 @@ Partial Public Class DC_pagelog
                 TDlg_SetWorldTime.cbModel.Items.Clear()
                 For i = 0 To objModel.GetUpperBound(0)
                     If Not objModel.GetValue(i) Is Nothing Then
-                        TDlg_SetWorldTime.cbModel.Items.Add(CType(objModel.GetValue(i), Object).Name.ToString)
+                        TDlg_SetWorldTime.cbModel.Items.Add(objModel.GetValue(i).Name.ToString)
                     End If
                 Next i
 
@@ -56,7 +56,7 @@ Partial Public Class DC_pagelog
                 ' case the device is not read, and the dialog opens with empty zone fields.
                 nChangedModelIndex = -1
                 For i = 0 To objModel.GetUpperBound(0)
-                    If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, strModel) = 0 Then
+                    If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(objModel.GetValue(i).Name.ToString, strModel) = 0 Then
                         nChangedModelIndex = i
                         TDlg_SetWorldTime.cbModel.SelectedItem = strModel
                         TDlg_SetWorldTime.cbModel.Text = strModel
@@ -129,7 +129,7 @@ Partial Public Class DC_pagelog
                         Dim objDeviceInfo As CDeviceInfo
 
                         ' Only the first connected device of the model is used.
-                        objConnectedDev = CType(m_objComm.EnumConnectedDev(objNewModel, False), Array)
+                        objConnectedDev = m_objComm.EnumConnectedDev(objNewModel, False)
 
                         If Not (objConnectedDev Is Nothing) AndAlso (objConnectedDev.GetLength(0) > 0) Then
                             objConnectedDevInfo = New CConnectedDevInfo(objConnectedDev(0))
@@ -312,7 +312,7 @@ ExitThisOpenBlock:
                 ' the earlier read.
                 If Not objModel Is Nothing Then
                     For i = 0 To objModel.GetUpperBound(0)
-                        If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, _
+                        If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(objModel.GetValue(i).Name.ToString, _
                             CStr(TDlg_SetWorldTime.cbModel.SelectedItem)) = 0 Then
                             nFindIndex = i
                             Exit For
@@ -332,7 +332,7 @@ ExitThisOpenBlock:
                     bOpenDev = True
                     objNewModel = New CModelInfo(objModel(nFindIndex))
                     objCurrProduct = m_objData.GetProduct(True)
-                    objNewProduct = objCurrProduct.GetProductInfo(CType(objModel.GetValue(nFindIndex), Object).Name.ToString, False)
+                    objNewProduct = objCurrProduct.GetProductInfo(objModel.GetValue(nFindIndex).Name.ToString, False)
                     ' Same retry loop as the read. Here every failure is recorded in
                     ' TransferStatus instead of being ignored.
                     Do
@@ -396,9 +396,7 @@ ExitThisOpenBlock:
 
                                 Else
                                     '[Get the Error Message here]
-                                    Dim nErr As Integer
-                                    nErr = m_objComm.lastException.ErrorCode
-                                    TransferStatus = nErr
+                                    TransferStatus = m_objComm.lastException.ErrorCode
                                 End If
 
                                 If m_objComm.IsOpened Then
