@@ -37,18 +37,18 @@ Partial Public Class DC_pagelog
         Me.EnableCommItems(False, True)
 
         Dim blnDisabled As Boolean
-        Dim astrSupportedModel As Array
+        Dim arySupportedModel As Array
         Dim allConnectedDev As Array
 
-        Dim strConnProtocol As String
+        Dim strPlugInFolder As String
         blnDisabled = False
-        strConnProtocol = m_objData.PlugInFolder
-        astrSupportedModel = m_objComm.EnumSupportedModel(strConnProtocol)
-        If (Nothing IsNot astrSupportedModel) Then
+        strPlugInFolder = m_objData.PlugInFolder
+        arySupportedModel = m_objComm.EnumSupportedModel(strPlugInFolder)
+        If (Nothing IsNot arySupportedModel) Then
             Dim nCount As Integer
             Dim strModelName As String
             Dim nModelIndex As Integer
-            Dim idxModel As CModelInfo
+            Dim curModel As CModelInfo
             Dim curProduct As CProduct
             Dim theInfo As CProductInfo
             Dim tmpProduct As CProduct
@@ -56,9 +56,9 @@ Partial Public Class DC_pagelog
             TDlg_SetTime.cbModel.Items.Clear()
             ' Null entries are skipped, so list positions can differ from array indexes. The model
             ' is therefore matched by name later, not by SelectedIndex.
-            For nCount = 0 To astrSupportedModel.GetUpperBound(0) Step 1
-                If (Nothing IsNot astrSupportedModel.GetValue(nCount)) Then
-                    TDlg_SetTime.cbModel.Items.Add(astrSupportedModel.GetValue(nCount).Name.ToString())
+            For nCount = 0 To arySupportedModel.GetUpperBound(0) Step 1
+                If (Nothing IsNot arySupportedModel.GetValue(nCount)) Then
+                    TDlg_SetTime.cbModel.Items.Add(arySupportedModel.GetValue(nCount).Name.ToString())
                 End If
             Next
 
@@ -68,10 +68,10 @@ Partial Public Class DC_pagelog
             TDlg_SetTime.cbModel.SelectedText = strModelName
 
             nModelIndex = -1
-            For nCount = 0 To astrSupportedModel.GetUpperBound(0) Step 1
+            For nCount = 0 To arySupportedModel.GetUpperBound(0) Step 1
                 ' The comparison is case-sensitive, so only an exact name match preselects a
                 ' model.
-                If (Nothing IsNot astrSupportedModel.GetValue(nCount)) AndAlso (0 = String.Compare(astrSupportedModel.GetValue(nCount).Name.ToString(), strModelName)) Then
+                If (Nothing IsNot arySupportedModel.GetValue(nCount)) AndAlso (0 = String.Compare(arySupportedModel.GetValue(nCount).Name.ToString(), strModelName)) Then
                     nModelIndex = nCount
                     TDlg_SetTime.cbModel.SelectedItem = strModelName
                     TDlg_SetTime.cbModel.Text = strModelName
@@ -90,17 +90,17 @@ Partial Public Class DC_pagelog
             TDlg_SetTime.OK_Button.Enabled = False
             ' A current model missing from the list leaves the time controls disabled.
             If (0 <= nModelIndex) Then
-                idxModel = New CModelInfo(astrSupportedModel(nModelIndex))
+                curModel = New CModelInfo(arySupportedModel(nModelIndex))
                 curProduct = m_objData.GetProduct(True)
-                theInfo = curProduct.GetProductInfo(astrSupportedModel.GetValue(nModelIndex).Name.ToString(), False)
+                theInfo = curProduct.GetProductInfo(arySupportedModel.GetValue(nModelIndex).Name.ToString(), False)
                 '-- enum connected devices --
-                allConnectedDev = m_objComm.EnumConnectedDev(idxModel, False)
+                allConnectedDev = m_objComm.EnumConnectedDev(curModel, False)
                 ' Only the first connected device is ever used.
                 If ((Nothing IsNot allConnectedDev) AndAlso (0 < allConnectedDev.GetLength(0))) Then
                     Dim connDev0 As CConnectedDevInfo
                     connDev0 = New CConnectedDevInfo(allConnectedDev(0))
 
-                    If (True = m_objComm.Open(theInfo, idxModel, connDev0, False)) Then
+                    If (True = m_objComm.Open(theInfo, curModel, connDev0, False)) Then
                         '-- get device info --
                         Dim aDeviceInfo As CDeviceInfo
                         aDeviceInfo = m_objComm.GetDeviceInfo(False)
@@ -129,7 +129,7 @@ Partial Public Class DC_pagelog
             If (Windows.Forms.DialogResult.OK = TDlg_SetTime.ShowDialog()) Then
                 Dim nModelIdx As Integer
                 Dim bSetByPCTime As Boolean
-                Dim nProtocolIdx As Integer
+                Dim nSupportedIdx As Integer
                 Dim bRetryDevice As Boolean
 
                 '-- check PC time --
@@ -140,9 +140,9 @@ Partial Public Class DC_pagelog
                     Return
                 End If
                 nModelIdx = -1
-                For nProtocolIdx = 0 To astrSupportedModel.GetUpperBound(0) Step 1
-                    If (Nothing IsNot astrSupportedModel.GetValue(nProtocolIdx)) AndAlso (0 = String.Compare(astrSupportedModel.GetValue(nProtocolIdx).Name.ToString(), CStr(TDlg_SetTime.cbModel.SelectedItem))) Then
-                        nModelIdx = nProtocolIdx
+                For nSupportedIdx = 0 To arySupportedModel.GetUpperBound(0) Step 1
+                    If (Nothing IsNot arySupportedModel.GetValue(nSupportedIdx)) AndAlso (0 = String.Compare(arySupportedModel.GetValue(nSupportedIdx).Name.ToString(), CStr(TDlg_SetTime.cbModel.SelectedItem))) Then
+                        nModelIdx = nSupportedIdx
                         Exit For
                     End If
                 Next
@@ -158,9 +158,9 @@ Partial Public Class DC_pagelog
                     Dim setModel As CModelInfo
                     Dim setProduct As CProduct
                     Dim setInfo As CProductInfo
-                    setModel = New CModelInfo(astrSupportedModel(nModelIdx))
+                    setModel = New CModelInfo(arySupportedModel(nModelIdx))
                     setProduct = m_objData.GetProduct(True)
-                    setInfo = setProduct.GetProductInfo(astrSupportedModel.GetValue(nModelIdx).Name.ToString(), False)
+                    setInfo = setProduct.GetProductInfo(arySupportedModel.GetValue(nModelIdx).Name.ToString(), False)
 
                     ' Any successful Open ends the loop, even if a later step records an error.
                     ' Only enumeration or Open failures offer a retry.
