@@ -356,12 +356,12 @@ Partial Public Class DC_list
                 Dim sbO2 As New StringBuilder
                 Dim sbHe As New StringBuilder
                 Dim sbN2 As New StringBuilder
-                Dim sbWarrningDeco As New StringBuilder
-                Dim sbWarrningDecostop As New StringBuilder
-                Dim sbWarrningPO2 As New StringBuilder
-                Dim sbWarrningOLI As New StringBuilder
-                Dim sbWarrningOver As New StringBuilder
-                Dim sbWarrningAscent As New StringBuilder
+                Dim sbWarningDeco As New StringBuilder
+                Dim sbWarningDecostop As New StringBuilder
+                Dim sbWarningPO2 As New StringBuilder
+                Dim sbWarningOLI As New StringBuilder
+                Dim sbWarningOver As New StringBuilder
+                Dim sbWarningAscent As New StringBuilder
                 Dim sbDepth As New StringBuilder
 
                 sbSerialNo.Append(m_objLocalize.GetDCString("ID_EXCELLIST_1"))
@@ -389,12 +389,12 @@ Partial Public Class DC_list
                 sbO2.Append(strGasMix1 & "1" & strGasMix3)
                 sbHe.Append(strGasMix1 & "2" & strGasMix3)
                 sbN2.Append(strGasMix1 & "3" & strGasMix3)
-                sbWarrningDeco.Append(m_objLocalize.GetDCString("ID_EXCELLIST_17"))
-                sbWarrningDecostop.Append(m_objLocalize.GetDCString("ID_EXCELLIST_18"))
-                sbWarrningPO2.Append(m_objLocalize.GetDCString("ID_EXCELLIST_19"))
-                sbWarrningOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_20"))
-                sbWarrningOver.Append(m_objLocalize.GetDCString("ID_EXCELLIST_21"))
-                sbWarrningAscent.Append(m_objLocalize.GetDCString("ID_EXCELLIST_22"))
+                sbWarningDeco.Append(m_objLocalize.GetDCString("ID_EXCELLIST_17"))
+                sbWarningDecostop.Append(m_objLocalize.GetDCString("ID_EXCELLIST_18"))
+                sbWarningPO2.Append(m_objLocalize.GetDCString("ID_EXCELLIST_19"))
+                sbWarningOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_20"))
+                sbWarningOver.Append(m_objLocalize.GetDCString("ID_EXCELLIST_21"))
+                sbWarningAscent.Append(m_objLocalize.GetDCString("ID_EXCELLIST_22"))
                 ' This label is discarded; sbDepth is cleared and reused as scratch when the depth
                 ' rows are built.
                 sbDepth.Append(m_objLocalize.GetDCString("ID_EXCELLIST_23"))
@@ -546,39 +546,39 @@ Partial Public Class DC_list
                     ' Each warning line gets the localized warning text when its flag is nonzero,
                     ' and an empty cell otherwise, so the dive columns stay aligned.
                     If objProfileData.WarningDeco = 0 Then
-                        sbWarrningDeco.Append(vbTab)
+                        sbWarningDeco.Append(vbTab)
                     Else
-                        sbWarrningDeco.Append(vbTab & strWarning)
+                        sbWarningDeco.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningDecoStop = 0 Then
-                        sbWarrningDecostop.Append(vbTab)
+                        sbWarningDecostop.Append(vbTab)
                     Else
-                        sbWarrningDecostop.Append(vbTab & strWarning)
+                        sbWarningDecostop.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningPO2 = 0 Then
-                        sbWarrningPO2.Append(vbTab)
+                        sbWarningPO2.Append(vbTab)
                     Else
-                        sbWarrningPO2.Append(vbTab & strWarning)
+                        sbWarningPO2.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningOLI = 0 Then
-                        sbWarrningOLI.Append(vbTab)
+                        sbWarningOLI.Append(vbTab)
                     Else
-                        sbWarrningOLI.Append(vbTab & strWarning)
+                        sbWarningOLI.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningOver = 0 Then
-                        sbWarrningOver.Append(vbTab)
+                        sbWarningOver.Append(vbTab)
                     Else
-                        sbWarrningOver.Append(vbTab & strWarning)
+                        sbWarningOver.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningAscent = 0 Then
-                        sbWarrningAscent.Append(vbTab)
+                        sbWarningAscent.Append(vbTab)
                     Else
-                        sbWarrningAscent.Append(vbTab & strWarning)
+                        sbWarningAscent.Append(vbTab & strWarning)
                     End If
 
                     ' The longest profile sets how many depth lines are emitted.
@@ -622,17 +622,17 @@ Partial Public Class DC_list
                 bufString.AppendLine()
                 bufString.Append(sbN2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningDeco.ToString)
+                bufString.Append(sbWarningDeco.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningDecostop.ToString)
+                bufString.Append(sbWarningDecostop.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningPO2.ToString)
+                bufString.Append(sbWarningPO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningOLI.ToString)
+                bufString.Append(sbWarningOLI.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningOver.ToString)
+                bufString.Append(sbWarningOver.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningAscent.ToString)
+                bufString.Append(sbWarningAscent.ToString)
                 bufString.AppendLine()
 
                 Dim strDepth As String = m_objLocalize.GetDCString("ID_EXCELLIST_23")
