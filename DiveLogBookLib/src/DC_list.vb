@@ -342,8 +342,8 @@ Partial Public Class DC_list
                 Dim sbDiveNo As New StringBuilder
                 Dim sbDate As New StringBuilder
                 Dim sbAltitude As New StringBuilder
-                Dim sbMode As New StringBuilder
                 Dim sbOLI As New StringBuilder
+                Dim sbPGT As New StringBuilder
                 Dim sbRmax As New StringBuilder
                 Dim sbRave As New StringBuilder
                 Dim sbTwmin As New StringBuilder
@@ -353,9 +353,9 @@ Partial Public Class DC_list
                 Dim sbSurfTime As New StringBuilder
                 Dim sbSafetyFactor As New StringBuilder
                 Dim sbFreq As New StringBuilder
-                Dim sbO2 As New StringBuilder
-                Dim sbHe As New StringBuilder
-                Dim sbN2 As New StringBuilder
+                Dim sbGas1FO2 As New StringBuilder
+                Dim sbGas2FO2 As New StringBuilder
+                Dim sbGas3FO2 As New StringBuilder
                 Dim sbWarningDeco As New StringBuilder
                 Dim sbWarningDecostop As New StringBuilder
                 Dim sbWarningPO2 As New StringBuilder
@@ -368,10 +368,10 @@ Partial Public Class DC_list
                 sbDiveNo.Append(m_objLocalize.GetDCString("ID_EXCELLIST_2"))
                 sbDate.Append(m_objLocalize.GetDCString("ID_EXCELLIST_3"))
                 sbAltitude.Append(m_objLocalize.GetDCString("ID_EXCELLIST_4"))
-                ' sbMode carries label 6 with OLI values, and sbOLI carries label 5 with PGT
+                ' sbOLI carries label 6 with OLI values, and sbPGT carries label 5 with PGT
                 ' values; the lines are emitted in that variable order.
-                sbMode.Append(m_objLocalize.GetDCString("ID_EXCELLIST_6"))
-                sbOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_5"))
+                sbOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_6"))
+                sbPGT.Append(m_objLocalize.GetDCString("ID_EXCELLIST_5"))
                 sbRmax.Append(m_objLocalize.GetDCString("ID_EXCELLIST_7"))
                 sbRave.Append(m_objLocalize.GetDCString("ID_EXCELLIST_8"))
                 sbTwmin.Append(m_objLocalize.GetDCString("ID_EXCELLIST_9"))
@@ -385,10 +385,10 @@ Partial Public Class DC_list
                 ' throws. The last "n" is replaced by 1, 2 and 3, so "Mix n" would give "Mix 1",
                 ' "Mix 2" and "Mix 3".
                 Dim strGasMix1 As String = strGasMix.Substring(0, strGasMix.LastIndexOf("n"))
-                Dim strGasMix3 As String = strGasMix.Substring(strGasMix.LastIndexOf("n") + 1)
-                sbO2.Append(strGasMix1 & "1" & strGasMix3)
-                sbHe.Append(strGasMix1 & "2" & strGasMix3)
-                sbN2.Append(strGasMix1 & "3" & strGasMix3)
+                Dim strGasMix2 As String = strGasMix.Substring(strGasMix.LastIndexOf("n") + 1)
+                sbGas1FO2.Append(strGasMix1 & "1" & strGasMix2)
+                sbGas2FO2.Append(strGasMix1 & "2" & strGasMix2)
+                sbGas3FO2.Append(strGasMix1 & "3" & strGasMix2)
                 sbWarningDeco.Append(m_objLocalize.GetDCString("ID_EXCELLIST_17"))
                 sbWarningDecostop.Append(m_objLocalize.GetDCString("ID_EXCELLIST_18"))
                 sbWarningPO2.Append(m_objLocalize.GetDCString("ID_EXCELLIST_19"))
@@ -431,11 +431,11 @@ Partial Public Class DC_list
                     sbAltitude.Append(vbTab & objProfileData.AltitudeRank.ToString)
                     ' Mode 4 dives show "-" in both of these lines.
                     If objProfileData.mode <> 4 Then
-                        sbMode.Append(vbTab & objProfileData.OLI.ToString())
-                        sbOLI.Append(vbTab & objProfileData.PGT.ToString)
+                        sbOLI.Append(vbTab & objProfileData.OLI.ToString())
+                        sbPGT.Append(vbTab & objProfileData.PGT.ToString)
                     Else
-                        sbMode.Append(vbTab & "-")
                         sbOLI.Append(vbTab & "-")
+                        sbPGT.Append(vbTab & "-")
                     End If
                     sbRmax.Append(vbTab & (objProfileData.MaxDepth).ToString("F1"))
                     sbRave.Append(vbTab & (objProfileData.AveDepth).ToString("F1"))
@@ -524,22 +524,22 @@ Partial Public Class DC_list
                         ' lines get an empty cell.
                         Select Case objProfileData.MIXMode
                             Case 1
-                                sbO2.Append(vbTab & (objProfileData(0)).ToString)
-                                sbHe.Append(vbTab)
-                                sbN2.Append(vbTab)
+                                sbGas1FO2.Append(vbTab & (objProfileData(0)).ToString)
+                                sbGas2FO2.Append(vbTab)
+                                sbGas3FO2.Append(vbTab)
                             Case 2
-                                sbO2.Append(vbTab & (objProfileData(0)).ToString)
-                                sbHe.Append(vbTab & (objProfileData(1)).ToString)
-                                sbN2.Append(vbTab)
+                                sbGas1FO2.Append(vbTab & (objProfileData(0)).ToString)
+                                sbGas2FO2.Append(vbTab & (objProfileData(1)).ToString)
+                                sbGas3FO2.Append(vbTab)
                             Case 3
-                                sbO2.Append(vbTab & (objProfileData(0)).ToString)
-                                sbHe.Append(vbTab & (objProfileData(1)).ToString)
-                                sbN2.Append(vbTab & (objProfileData(2)).ToString)
+                                sbGas1FO2.Append(vbTab & (objProfileData(0)).ToString)
+                                sbGas2FO2.Append(vbTab & (objProfileData(1)).ToString)
+                                sbGas3FO2.Append(vbTab & (objProfileData(2)).ToString)
                         End Select
                     Else
-                        sbO2.Append(vbTab)
-                        sbHe.Append(vbTab)
-                        sbN2.Append(vbTab)
+                        sbGas1FO2.Append(vbTab)
+                        sbGas2FO2.Append(vbTab)
+                        sbGas3FO2.Append(vbTab)
                     End If
 
                     Dim strWarning As String = m_objLocalize.GetDCString("ID_EXCELLIST_WARNING")
@@ -594,9 +594,9 @@ Partial Public Class DC_list
                 bufString.AppendLine()
                 bufString.Append(sbAltitude.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbMode.ToString)
-                bufString.AppendLine()
                 bufString.Append(sbOLI.ToString)
+                bufString.AppendLine()
+                bufString.Append(sbPGT.ToString)
                 bufString.AppendLine()
                 bufString.Append(sbRmax.ToString)
                 bufString.AppendLine()
@@ -616,11 +616,11 @@ Partial Public Class DC_list
                 bufString.AppendLine()
                 bufString.Append(sbFreq.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbO2.ToString)
+                bufString.Append(sbGas1FO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbHe.ToString)
+                bufString.Append(sbGas2FO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbN2.ToString)
+                bufString.Append(sbGas3FO2.ToString)
                 bufString.AppendLine()
                 bufString.Append(sbWarningDeco.ToString)
                 bufString.AppendLine()
