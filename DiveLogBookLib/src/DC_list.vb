@@ -146,7 +146,7 @@ Partial Public Class DC_list
             Dim objLogInfo As CLogInfo = m_objData.LogInfo(idxList)
             Dim liCur As ListViewItem = lvLogList.Items.Item(idxListView)
             ' Update Item Data
-            liCur.SubItems.Item(0).Text = "Dive " + CStr(objLogInfo.No.ToString())
+            liCur.SubItems.Item(0).Text = "Dive " + objLogInfo.No.ToString()
             liCur.SubItems.Item(1).Text = objLogInfo.Place.ToString()
             liCur.SubItems.Item(2).Text = objLogInfo.Site.ToString()
             ' Fixed width (4/2/2 digits) keeps the text order of this column equal to date order.
@@ -178,7 +178,7 @@ Partial Public Class DC_list
             End If
 
             If Not objLogInfo.Model Is Nothing Then
-                liCur.SubItems.Item(5).Text = objLogInfo.Model.ToString()
+                liCur.SubItems.Item(5).Text = objLogInfo.Model
             End If
 
             If bSelect Then
@@ -217,7 +217,7 @@ Partial Public Class DC_list
                 Dim objLogInfo As CLogInfo = m_objData.LogInfo(idx)
 
                 ' Create List Item
-                Dim liAdd As New ListViewItem("Dive " + CStr(objLogInfo.No.ToString()))
+                Dim liAdd As New ListViewItem("Dive " + objLogInfo.No.ToString())
                 liAdd.SubItems.Add(objLogInfo.Place.ToString())
                 liAdd.SubItems.Add(objLogInfo.Site.ToString())
                 liAdd.SubItems.Add(objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2"))
@@ -247,7 +247,7 @@ Partial Public Class DC_list
                 End If
 
                 If Not objLogInfo.Model Is Nothing Then
-                    liAdd.SubItems.Add(objLogInfo.Model.ToString())
+                    liAdd.SubItems.Add(objLogInfo.Model)
                 Else
                     ' An empty Model cell is still added so the data index always lands in the
                     ' same, last position.
@@ -426,8 +426,8 @@ Partial Public Class DC_list
                     Dim objProfileData As CLogData = m_objData.GetDataFileObjectAt(CType(idxList, UInteger))
                     sbSerialNo.Append(vbTab & objLogInfo.Model)
 
-                    sbDiveNo.Append(vbTab & CStr(objLogInfo.No.ToString()))
-                    sbDate.Append(vbTab & CStr(objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2")))
+                    sbDiveNo.Append(vbTab & objLogInfo.No.ToString())
+                    sbDate.Append(vbTab & objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2"))
                     sbAltitude.Append(vbTab & objProfileData.AltitudeRank.ToString)
                     ' Mode 4 dives show "-" in both of these lines.
                     If objProfileData.mode <> 4 Then
@@ -464,7 +464,7 @@ Partial Public Class DC_list
                     If Not freediveFLG AndAlso objProfileData.mode = 4 Then
 
                         Dim elapsedMinutes As Integer = CType(Fix(objProfileData.DiveTime / 60), Integer)
-                        Dim elapsedSeconds As Integer = CType((objProfileData.DiveTime Mod 60), Integer)
+                        Dim elapsedSeconds As Integer = objProfileData.DiveTime Mod 60
                         ElapsedTime = String.Format("{0}'{1:00}", elapsedMinutes, elapsedSeconds)
                     Else
                         ElapsedTime = (objProfileData.DiveTime).ToString()
@@ -472,7 +472,7 @@ Partial Public Class DC_list
                     sbElapsedTime.Append(vbTab & ElapsedTime)
 
                     ' Neither part is zero-padded, so hour 9, minute 5 gives "9:5".
-                    sbEntryTime.Append(vbTab & (objProfileData.EntryTimeHour).ToString & ":" & (CType(objProfileData.EntryTimeMin, Integer)).ToString)
+                    sbEntryTime.Append(vbTab & (objProfileData.EntryTimeHour).ToString & ":" & (objProfileData.EntryTimeMin).ToString)
 
                     ' DiveTime is added as seconds for mode 4 and as minutes otherwise. Only hour
                     ' and minute are written, so an exit past midnight wraps. An invalid date or
@@ -509,7 +509,7 @@ Partial Public Class DC_list
                     Else
                         tmpSrfm = "00"
                     End If
-                    sbSurfTime.Append(vbTab & tmpSrfh.ToString() & ":" & tmpSrfm.ToString())
+                    sbSurfTime.Append(vbTab & tmpSrfh & ":" & tmpSrfm)
 
                     If objProfileData.mode <> 4 Then
                         sbSafetyFactor.Append(vbTab & objProfileData.SafetyFactor.ToString)
