@@ -65,7 +65,7 @@ Public Class CEnvData
             ' Integer default of 0.
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.UnitLength)
+                    Return IObj.UnitLength
                 Catch ex As COMException
                     raise("IEnvData_get_UnitLength", ex)
                 Finally
@@ -88,7 +88,7 @@ Public Class CEnvData
         Get
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.UnitTemp)
+                    Return IObj.UnitTemp
                 Catch ex As COMException
                     raise("IEnvData_get_UnitTemp", ex)
                 Finally
@@ -111,7 +111,7 @@ Public Class CEnvData
         Get
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.UnitPressure)
+                    Return IObj.UnitPressure
                 Catch ex As COMException
                     raise("IEnvData_get_UnitPressure", ex)
                 Finally
@@ -134,7 +134,7 @@ Public Class CEnvData
         Get
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.UnitVolume)
+                    Return IObj.UnitVolume
                 Catch ex As COMException
                     raise("IEnvData_get_UnitVolume", ex)
                 Finally
@@ -157,7 +157,7 @@ Public Class CEnvData
         Get
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.UnitWeight)
+                    Return IObj.UnitWeight
                 Catch ex As COMException
                     raise("IEnvData_get_UnitWeight", ex)
                 Finally
@@ -209,7 +209,7 @@ Public Class CEnvData
         Get
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.OffsetDiveTH)
+                    Return IObj.OffsetDiveTH
                 Catch ex As COMException
                     raise("IEnvData_get_OffsetDiveTH", ex)
                 Finally
@@ -232,7 +232,7 @@ Public Class CEnvData
         Get
             If Not (dcObj Is Nothing) Then
                 Try
-                    Return CInt(IObj.OffsetDiveTM)
+                    Return IObj.OffsetDiveTM
                 Catch ex As COMException
                     raise("IEnvData_get_OffsetDiveTM", ex)
                 Finally
@@ -258,7 +258,7 @@ Public Class CEnvData
             Dim nRtn As Integer = 0
             If Not (dcObj Is Nothing) Then
                 Try
-                    nRtn = CInt(IObj.MaxDepth)
+                    nRtn = IObj.MaxDepth
                     Return nRtn
                 Catch ex As COMException
                     raise("IEnvData_get_MaxDepth", ex)
