@@ -714,18 +714,18 @@ Public Class DC_frame
         Dim ret As Boolean = True
 
         ' Sections are numbered from 1: MAKER_1, MAKER_2, and so on.
-        Dim section As Object = SECTION_WEB_MAKER & "_" & index.ToString()
+        Dim section As String = SECTION_WEB_MAKER & "_" & index.ToString()
 
-        makerInfo.Name = GetWebSiteIniString(CStr(section), KEY_WEB_MAKER_NAME, "")
-        makerInfo.ToolTip = GetWebSiteIniString(CStr(section), KEY_WEB_TOOL_TIP, "")
-        makerInfo.BtnImage = GetWebSiteIniString(CStr(section), KEY_WEB_BTNIMAGE, "")
-        makerInfo.WebSite = GetWebSiteIniString(CStr(section), KEY_WEB_SITE, "")
+        makerInfo.Name = GetWebSiteIniString(section, KEY_WEB_MAKER_NAME, "")
+        makerInfo.ToolTip = GetWebSiteIniString(section, KEY_WEB_TOOL_TIP, "")
+        makerInfo.BtnImage = GetWebSiteIniString(section, KEY_WEB_BTNIMAGE, "")
+        makerInfo.WebSite = GetWebSiteIniString(section, KEY_WEB_SITE, "")
         ' A section is used only when all four keys are non-empty.
         If (makerInfo.Name.Length = 0 Or makerInfo.ToolTip.Length = 0 Or _
             makerInfo.BtnImage.Length = 0 Or makerInfo.WebSite.Length = 0) Then
             ret = False
         End If
-        makerInfo.BtnImage = IO.Path.Combine(My.Application.Info.DirectoryPath.ToString, makerInfo.BtnImage)
+        makerInfo.BtnImage = IO.Path.Combine(My.Application.Info.DirectoryPath, makerInfo.BtnImage)
         Return ret
     End Function
 
