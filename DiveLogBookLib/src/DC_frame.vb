@@ -219,9 +219,9 @@ Public Class DC_frame
             End If
         End If
         If Not m_bRequestExit Then
-            Dim m_objCalc As New CDCCalc(False)
-            If Not m_objCalc.lastException Is Nothing Then
-                If Not (m_objCalc.lastException.ErrorCode = 0) Then
+            Dim objCalc As New CDCCalc(False)
+            If Not objCalc.lastException Is Nothing Then
+                If Not (objCalc.lastException.ErrorCode = 0) Then
                     m_bRequestExit = True
                 End If
             End If
