@@ -570,7 +570,7 @@ Partial Public Class DC_pagelog
                                 If m_objComm.IsOpened Then
                                     ' A close error is recorded only when no earlier error exists,
                                     ' so the first error is the one kept.
-                                    If m_objComm.Close(False) = False AndAlso 0 = TransferStatus Then
+                                    If m_objComm.Close(False) = False AndAlso Transfer_Status.DEVICE_NONE = TransferStatus Then
                                         TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -598,7 +598,7 @@ Partial Public Class DC_pagelog
 
                     ' The idle icon comes back only when no error was recorded. Otherwise the
                     ' transfer icon stays shown.
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
 
@@ -611,7 +611,7 @@ Partial Public Class DC_pagelog
 
             ' TransferStatus is 0 only when no error was recorded. After an error the menus stay
             ' disabled here.
-            If 0 = TransferStatus Then
+            If Transfer_Status.DEVICE_NONE = TransferStatus Then
                 Application.DoEvents()
 
                 'Enable Menu, Toolbar, KeyEvent

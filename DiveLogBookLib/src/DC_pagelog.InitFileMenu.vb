@@ -31,7 +31,7 @@ Partial Public Class DC_pagelog
         End Get
         Set(ByVal value As Integer)
             m_TransferErrNum = value
-            If m_TransferErrNum = 0 Then
+            If m_TransferErrNum = Transfer_Status.DEVICE_NONE Then
                 tbbDevStatus.Image = My.Resources.lg_trn
                 EnableCommItems(True, False)
             Else

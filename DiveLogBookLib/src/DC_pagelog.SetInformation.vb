@@ -193,7 +193,7 @@ Partial Public Class DC_pagelog
 
                     ' The icon goes back to its idle image only when no transfer error is
                     ' recorded. After an error it keeps showing the transfer direction.
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
@@ -220,7 +220,7 @@ Partial Public Class DC_pagelog
                     System.Windows.Forms.Application.DoEvents()
                     ' The close error is stored only while TransferStatus is still 0, so the first
                     ' error recorded is the one kept.
-                    If Not m_objComm.Close(False) AndAlso (0 = TransferStatus) Then
+                    If Not m_objComm.Close(False) AndAlso (Transfer_Status.DEVICE_NONE = TransferStatus) Then
                         TransferStatus = m_objComm.lastException.ErrorCode
                     End If
                 End If
@@ -312,7 +312,7 @@ Partial Public Class DC_pagelog
 ' Closing the device does not depend on which path got here.
 CloseComm:
                                 If m_objComm.IsOpened Then
-                                    If Not m_objComm.Close(False) AndAlso (0 = TransferStatus) Then
+                                    If Not m_objComm.Close(False) AndAlso (Transfer_Status.DEVICE_NONE = TransferStatus) Then
                                         TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -338,14 +338,14 @@ CloseComm:
                         End If
                     Loop While (blnRet)
 
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
             Else
                 If (m_objComm.IsOpened) Then
                     System.Windows.Forms.Application.DoEvents()
-                    If Not m_objComm.Close(False) AndAlso (0 = TransferStatus) Then
+                    If Not m_objComm.Close(False) AndAlso (Transfer_Status.DEVICE_NONE = TransferStatus) Then
                         TransferStatus = m_objComm.lastException.ErrorCode
                     End If
                 End If
@@ -353,7 +353,7 @@ CloseComm:
 
             ' On a transfer error the communication items stay as EnableCommItems(False, True)
             ' left them.
-            If 0 <> TransferStatus Then
+            If Transfer_Status.DEVICE_NONE <> TransferStatus Then
                 ' The status button is clicked only while the toolbar is hidden.
                 If Not tbToolBar.Visible Then tbbDevStatus.PerformClick()
             Else

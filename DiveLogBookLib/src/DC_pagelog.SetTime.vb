@@ -136,7 +136,7 @@ Partial Public Class DC_pagelog
                 If (True = TDlg_SetTime.ckbPCTime.Checked) AndAlso (Now < New Date(2008, 1, 1) OrElse Now > New Date(2099, 12, 31)) Then
                     MessageBox.Show(m_objLocalize.GetDCString("ID_MSG_TIME_SETTING_INCORRECT"), m_objLocalize.GetDCString("ID_MSGBOX_TITLE"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     ' The toolbar is restored only if no earlier transfer error is pending.
-                    If (0 = Me.TransferStatus) Then Application.DoEvents() : Me.EnableCommItems(True, False)
+                    If (Transfer_Status.DEVICE_NONE = Me.TransferStatus) Then Application.DoEvents() : Me.EnableCommItems(True, False)
                     Return
                 End If
                 nModelIdx = -1
@@ -220,7 +220,7 @@ Partial Public Class DC_pagelog
                                 If (True = m_objComm.IsOpened) Then
                                     ' A close failure is recorded only when no earlier error
                                     ' exists, so the first error code is kept.
-                                    If (False = m_objComm.Close(False) AndAlso 0 = Me.TransferStatus) Then
+                                    If (False = m_objComm.Close(False) AndAlso Transfer_Status.DEVICE_NONE = Me.TransferStatus) Then
                                         Me.TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -245,13 +245,13 @@ Partial Public Class DC_pagelog
                         End If
                     Loop While (True = bRetryDevice)
                     ' On error the transfer icon is left in place.
-                    If (0 = Me.TransferStatus) Then
+                    If (Transfer_Status.DEVICE_NONE = Me.TransferStatus) Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
             End If
 
-            If (0 = Me.TransferStatus) Then
+            If (Transfer_Status.DEVICE_NONE = Me.TransferStatus) Then
                 Application.DoEvents()
                 EnableCommItems(True, False)
             Else

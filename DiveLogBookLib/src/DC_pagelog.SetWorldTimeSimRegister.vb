@@ -249,7 +249,7 @@ ExitThisOpenBlock:
                                 End If
 
                                 If m_objComm.IsOpened Then
-                                    If Not m_objComm.Close(False) AndAlso 0 = TransferStatus Then
+                                    If Not m_objComm.Close(False) AndAlso Transfer_Status.DEVICE_NONE = TransferStatus Then
                                     End If
                                 End If
                                 ' Ends the loop after any successful open, even if reading the
@@ -285,7 +285,7 @@ ExitThisOpenBlock:
 
                     ' The transfer icon comes back only when no error is pending. Otherwise the
                     ' status stays on the device icon.
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
 
                     End If
@@ -297,7 +297,7 @@ ExitThisOpenBlock:
             Application.DoEvents()
             ' The dialog is shown only when no transfer error is pending. On a nonzero status,
             ' nothing is written.
-            If 0 = TransferStatus AndAlso TDlg_SetWorldTime.ShowDialog() = DialogResult.OK Then
+            If Transfer_Status.DEVICE_NONE = TransferStatus AndAlso TDlg_SetWorldTime.ShowDialog() = DialogResult.OK Then
                 Dim objNewModel As CModelInfo
                 Dim objCurrProduct As CProduct
                 Dim objNewProduct As CProductInfo
@@ -402,7 +402,7 @@ ExitThisOpenBlock:
                                 If m_objComm.IsOpened Then
                                     ' A failed close is recorded only when no earlier error was
                                     ' set. This keeps the first error code in TransferStatus.
-                                    If Not m_objComm.Close(False) AndAlso 0 = TransferStatus Then
+                                    If Not m_objComm.Close(False) AndAlso Transfer_Status.DEVICE_NONE = TransferStatus Then
                                         TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -435,7 +435,7 @@ ExitThisOpenBlock:
                         End If
                     Loop While (bOpenDev = True)
 
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
@@ -443,7 +443,7 @@ ExitThisOpenBlock:
 
             ' On an error the items stay disabled. When the toolbar is hidden, the status button's
             ' Click handler is invoked here.
-            If 0 = TransferStatus Then
+            If Transfer_Status.DEVICE_NONE = TransferStatus Then
                 Application.DoEvents()
                 EnableCommItems(True, False)
             Else
