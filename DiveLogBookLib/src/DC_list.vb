@@ -155,22 +155,22 @@ Partial Public Class DC_list
             If Not m_objLocalize Is Nothing Then
                 ' Mode codes 1, 2 and 4 have labels; every other value, including 3, shows "-".
                 Select Case objLogInfo.Mode
-                    Case 1
+                    Case DIVEMODE.DM_DIVE
                         liCur.SubItems.Item(4).Text = m_objLocalize.GetDCString("ID_MODE_DIVE")
-                    Case 2
+                    Case DIVEMODE.DM_GAUGE
                         liCur.SubItems.Item(4).Text = m_objLocalize.GetDCString("ID_MODE_GAGE")
-                    Case 4
+                    Case DIVEMODE.DM_FREE
                         liCur.SubItems.Item(4).Text = m_objLocalize.GetDCString("ID_MODE_FREE")
                     Case Else
                         liCur.SubItems.Item(4).Text = "-"
                 End Select
             Else
                 Select Case objLogInfo.Mode
-                    Case 1
+                    Case DIVEMODE.DM_DIVE
                         liCur.SubItems.Item(4).Text = "DIVE"
-                    Case 2
+                    Case DIVEMODE.DM_GAUGE
                         liCur.SubItems.Item(4).Text = "GAGE"
-                    Case 4
+                    Case DIVEMODE.DM_FREE
                         liCur.SubItems.Item(4).Text = "FREE"
                     Case Else
                         liCur.SubItems.Item(4).Text = "-"
@@ -224,22 +224,22 @@ Partial Public Class DC_list
 
                 If Not m_objLocalize Is Nothing Then
                     Select Case objLogInfo.Mode
-                        Case 1
+                        Case DIVEMODE.DM_DIVE
                             liAdd.SubItems.Add(m_objLocalize.GetDCString("ID_MODE_DIVE"))
-                        Case 2
+                        Case DIVEMODE.DM_GAUGE
                             liAdd.SubItems.Add(m_objLocalize.GetDCString("ID_MODE_GAGE"))
-                        Case 4
+                        Case DIVEMODE.DM_FREE
                             liAdd.SubItems.Add(m_objLocalize.GetDCString("ID_MODE_FREE"))
                         Case Else
                             liAdd.SubItems.Add("-")
                     End Select
                 Else
                     Select Case objLogInfo.Mode
-                        Case 1
+                        Case DIVEMODE.DM_DIVE
                             liAdd.SubItems.Add("DIVE")
-                        Case 2
+                        Case DIVEMODE.DM_GAUGE
                             liAdd.SubItems.Add("GAGE")
-                        Case 4
+                        Case DIVEMODE.DM_FREE
                             liAdd.SubItems.Add("FREE")
                         Case Else
                             liAdd.SubItems.Add("-")
@@ -408,7 +408,7 @@ Partial Public Class DC_list
                     Dim liSel As ListViewItem = lvLogList.SelectedItems(idxSelected)
                     idxList = CInt(Val(liSel.SubItems.Item(liSel.SubItems.Count - 1).Text))
                     Dim objLogInfo As CLogInfo = m_objData.LogInfo(idxList)
-                    If objLogInfo.Mode <> 4 Then
+                    If objLogInfo.Mode <> DIVEMODE.DM_FREE Then
                         freediveFLG = False
                         Exit For
                     End If
@@ -430,7 +430,7 @@ Partial Public Class DC_list
                     sbDate.Append(vbTab & objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2"))
                     sbAltitude.Append(vbTab & objProfileData.AltitudeRank.ToString)
                     ' Mode 4 dives show "-" in both of these lines.
-                    If objProfileData.mode <> 4 Then
+                    If objProfileData.mode <> DIVEMODE.DM_FREE Then
                         sbOLI.Append(vbTab & objProfileData.OLI.ToString())
                         sbPGT.Append(vbTab & objProfileData.PGT.ToString)
                     Else
@@ -461,7 +461,7 @@ Partial Public Class DC_list
                     ' In a mixed selection, mode 4 times (seconds) are shown as minutes'seconds:
                     ' 125 gives Fix(125 / 60) = 2 and 125 Mod 60 = 5, so "2'05". Otherwise the raw
                     ' value is written.
-                    If Not freediveFLG AndAlso objProfileData.mode = 4 Then
+                    If Not freediveFLG AndAlso objProfileData.mode = DIVEMODE.DM_FREE Then
 
                         Dim elapsedMinutes As Integer = CType(Fix(objProfileData.DiveTime / 60), Integer)
                         Dim elapsedSeconds As Integer = objProfileData.DiveTime Mod 60
@@ -479,7 +479,7 @@ Partial Public Class DC_list
                     ' time makes the DateTime constructor throw.
                     If objProfileData.Year > 0 AndAlso objProfileData.Month > 0 AndAlso objProfileData.Day > 0 Then
                         Dim dtExitTime As New DateTime(objProfileData.Year, objProfileData.Month, objProfileData.Day, objProfileData.EntryTimeHour, objProfileData.EntryTimeMin, 0, 0)
-                        If objProfileData.mode = 4 Then
+                        If objProfileData.mode = DIVEMODE.DM_FREE Then
                             dtExitTime = dtExitTime.AddSeconds(objProfileData.DiveTime)
                         Else
                             dtExitTime = dtExitTime.AddMinutes(objProfileData.DiveTime)
@@ -511,7 +511,7 @@ Partial Public Class DC_list
                     End If
                     sbSurfTime.Append(vbTab & tmpSrfh & ":" & tmpSrfm)
 
-                    If objProfileData.mode <> 4 Then
+                    If objProfileData.mode <> DIVEMODE.DM_FREE Then
                         sbSafetyFactor.Append(vbTab & objProfileData.SafetyFactor.ToString)
                     Else
                         sbSafetyFactor.Append(vbTab & "-")
@@ -519,7 +519,7 @@ Partial Public Class DC_list
 
                     sbFreq.Append(vbTab & (objProfileData.Sampling).ToString)
 
-                    If objProfileData.mode <> 4 Then
+                    If objProfileData.mode <> DIVEMODE.DM_FREE Then
                         ' MIXMode tells how many gas values (indexer 0 to 2) to write. Unused gas
                         ' lines get an empty cell.
                         Select Case objProfileData.MIXMode

@@ -267,11 +267,11 @@ Partial Public Class DC_pagelog
             nMode = 0
             Select Case My.Forms.FDlg_AddData.cbMode.Text
                 Case FDlg_AddData.m_modeDive
-                    nMode = 1
+                    nMode = DC_typesLib.DIVEMODE.DM_DIVE
                 Case FDlg_AddData.m_modeGage
-                    nMode = 2
+                    nMode = DC_typesLib.DIVEMODE.DM_GAUGE
                 Case FDlg_AddData.m_modeFree
-                    nMode = 4
+                    nMode = DC_typesLib.DIVEMODE.DM_FREE
             End Select
             objLog = m_objData.MakeNewDataFileObject(My.Forms.FDlg_AddData.cbModel.Text, nMode)
             m_objData.ListFromSelectIndexNo(-2)
