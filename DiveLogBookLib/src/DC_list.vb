@@ -6,7 +6,7 @@ Imports DC_commLib
 
 Partial Public Class DC_list
 
-#Region "Member Valiable"
+#Region "Member Variable"
     Private m_objData As CDCData
     Private m_objLocalize As CDCLocalize
 

@@ -3,7 +3,7 @@ Imports System.Web
 Public Class DC_site
    Inherits System.Windows.Forms.UserControl
 
-#Region "Constractor"
+#Region "Constructor"
    Public Sub New()
 
       ' この呼び出しは、Windows フォーム デザイナで必要です。
