@@ -6,7 +6,7 @@ Imports DC_commLib
 
 Partial Public Class DC_list
 
-#Region "Member Valiable"
+#Region "Member Variable"
     Private m_objData As CDCData
     Private m_objLocalize As CDCLocalize
 
@@ -146,7 +146,7 @@ Partial Public Class DC_list
             Dim objLogInfo As CLogInfo = m_objData.LogInfo(idxList)
             Dim liCur As ListViewItem = lvLogList.Items.Item(idxListView)
             ' Update Item Data
-            liCur.SubItems.Item(0).Text = "Dive " + CStr(objLogInfo.No.ToString())
+            liCur.SubItems.Item(0).Text = "Dive " + objLogInfo.No.ToString()
             liCur.SubItems.Item(1).Text = objLogInfo.Place.ToString()
             liCur.SubItems.Item(2).Text = objLogInfo.Site.ToString()
             ' Fixed width (4/2/2 digits) keeps the text order of this column equal to date order.
@@ -155,22 +155,22 @@ Partial Public Class DC_list
             If Not m_objLocalize Is Nothing Then
                 ' Mode codes 1, 2 and 4 have labels; every other value, including 3, shows "-".
                 Select Case objLogInfo.Mode
-                    Case 1
+                    Case DIVEMODE.DM_DIVE
                         liCur.SubItems.Item(4).Text = m_objLocalize.GetDCString("ID_MODE_DIVE")
-                    Case 2
+                    Case DIVEMODE.DM_GAUGE
                         liCur.SubItems.Item(4).Text = m_objLocalize.GetDCString("ID_MODE_GAGE")
-                    Case 4
+                    Case DIVEMODE.DM_FREE
                         liCur.SubItems.Item(4).Text = m_objLocalize.GetDCString("ID_MODE_FREE")
                     Case Else
                         liCur.SubItems.Item(4).Text = "-"
                 End Select
             Else
                 Select Case objLogInfo.Mode
-                    Case 1
+                    Case DIVEMODE.DM_DIVE
                         liCur.SubItems.Item(4).Text = "DIVE"
-                    Case 2
+                    Case DIVEMODE.DM_GAUGE
                         liCur.SubItems.Item(4).Text = "GAGE"
-                    Case 4
+                    Case DIVEMODE.DM_FREE
                         liCur.SubItems.Item(4).Text = "FREE"
                     Case Else
                         liCur.SubItems.Item(4).Text = "-"
@@ -178,7 +178,7 @@ Partial Public Class DC_list
             End If
 
             If Not objLogInfo.Model Is Nothing Then
-                liCur.SubItems.Item(5).Text = objLogInfo.Model.ToString()
+                liCur.SubItems.Item(5).Text = objLogInfo.Model
             End If
 
             If bSelect Then
@@ -217,29 +217,29 @@ Partial Public Class DC_list
                 Dim objLogInfo As CLogInfo = m_objData.LogInfo(idx)
 
                 ' Create List Item
-                Dim liAdd As New ListViewItem("Dive " + CStr(objLogInfo.No.ToString()))
+                Dim liAdd As New ListViewItem("Dive " + objLogInfo.No.ToString())
                 liAdd.SubItems.Add(objLogInfo.Place.ToString())
                 liAdd.SubItems.Add(objLogInfo.Site.ToString())
                 liAdd.SubItems.Add(objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2"))
 
                 If Not m_objLocalize Is Nothing Then
                     Select Case objLogInfo.Mode
-                        Case 1
+                        Case DIVEMODE.DM_DIVE
                             liAdd.SubItems.Add(m_objLocalize.GetDCString("ID_MODE_DIVE"))
-                        Case 2
+                        Case DIVEMODE.DM_GAUGE
                             liAdd.SubItems.Add(m_objLocalize.GetDCString("ID_MODE_GAGE"))
-                        Case 4
+                        Case DIVEMODE.DM_FREE
                             liAdd.SubItems.Add(m_objLocalize.GetDCString("ID_MODE_FREE"))
                         Case Else
                             liAdd.SubItems.Add("-")
                     End Select
                 Else
                     Select Case objLogInfo.Mode
-                        Case 1
+                        Case DIVEMODE.DM_DIVE
                             liAdd.SubItems.Add("DIVE")
-                        Case 2
+                        Case DIVEMODE.DM_GAUGE
                             liAdd.SubItems.Add("GAGE")
-                        Case 4
+                        Case DIVEMODE.DM_FREE
                             liAdd.SubItems.Add("FREE")
                         Case Else
                             liAdd.SubItems.Add("-")
@@ -247,7 +247,7 @@ Partial Public Class DC_list
                 End If
 
                 If Not objLogInfo.Model Is Nothing Then
-                    liAdd.SubItems.Add(objLogInfo.Model.ToString())
+                    liAdd.SubItems.Add(objLogInfo.Model)
                 Else
                     ' An empty Model cell is still added so the data index always lands in the
                     ' same, last position.
@@ -342,8 +342,8 @@ Partial Public Class DC_list
                 Dim sbDiveNo As New StringBuilder
                 Dim sbDate As New StringBuilder
                 Dim sbAltitude As New StringBuilder
-                Dim sbMode As New StringBuilder
                 Dim sbOLI As New StringBuilder
+                Dim sbPGT As New StringBuilder
                 Dim sbRmax As New StringBuilder
                 Dim sbRave As New StringBuilder
                 Dim sbTwmin As New StringBuilder
@@ -353,25 +353,25 @@ Partial Public Class DC_list
                 Dim sbSurfTime As New StringBuilder
                 Dim sbSafetyFactor As New StringBuilder
                 Dim sbFreq As New StringBuilder
-                Dim sbO2 As New StringBuilder
-                Dim sbHe As New StringBuilder
-                Dim sbN2 As New StringBuilder
-                Dim sbWarrningDeco As New StringBuilder
-                Dim sbWarrningDecostop As New StringBuilder
-                Dim sbWarrningPO2 As New StringBuilder
-                Dim sbWarrningOLI As New StringBuilder
-                Dim sbWarrningOver As New StringBuilder
-                Dim sbWarrningAscent As New StringBuilder
+                Dim sbGas1FO2 As New StringBuilder
+                Dim sbGas2FO2 As New StringBuilder
+                Dim sbGas3FO2 As New StringBuilder
+                Dim sbWarningDeco As New StringBuilder
+                Dim sbWarningDecostop As New StringBuilder
+                Dim sbWarningPO2 As New StringBuilder
+                Dim sbWarningOLI As New StringBuilder
+                Dim sbWarningOver As New StringBuilder
+                Dim sbWarningAscent As New StringBuilder
                 Dim sbDepth As New StringBuilder
 
                 sbSerialNo.Append(m_objLocalize.GetDCString("ID_EXCELLIST_1"))
                 sbDiveNo.Append(m_objLocalize.GetDCString("ID_EXCELLIST_2"))
                 sbDate.Append(m_objLocalize.GetDCString("ID_EXCELLIST_3"))
                 sbAltitude.Append(m_objLocalize.GetDCString("ID_EXCELLIST_4"))
-                ' sbMode carries label 6 with OLI values, and sbOLI carries label 5 with PGT
+                ' sbOLI carries label 6 with OLI values, and sbPGT carries label 5 with PGT
                 ' values; the lines are emitted in that variable order.
-                sbMode.Append(m_objLocalize.GetDCString("ID_EXCELLIST_6"))
-                sbOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_5"))
+                sbOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_6"))
+                sbPGT.Append(m_objLocalize.GetDCString("ID_EXCELLIST_5"))
                 sbRmax.Append(m_objLocalize.GetDCString("ID_EXCELLIST_7"))
                 sbRave.Append(m_objLocalize.GetDCString("ID_EXCELLIST_8"))
                 sbTwmin.Append(m_objLocalize.GetDCString("ID_EXCELLIST_9"))
@@ -385,16 +385,16 @@ Partial Public Class DC_list
                 ' throws. The last "n" is replaced by 1, 2 and 3, so "Mix n" would give "Mix 1",
                 ' "Mix 2" and "Mix 3".
                 Dim strGasMix1 As String = strGasMix.Substring(0, strGasMix.LastIndexOf("n"))
-                Dim strGasMix3 As String = strGasMix.Substring(strGasMix.LastIndexOf("n") + 1)
-                sbO2.Append(strGasMix1 & "1" & strGasMix3)
-                sbHe.Append(strGasMix1 & "2" & strGasMix3)
-                sbN2.Append(strGasMix1 & "3" & strGasMix3)
-                sbWarrningDeco.Append(m_objLocalize.GetDCString("ID_EXCELLIST_17"))
-                sbWarrningDecostop.Append(m_objLocalize.GetDCString("ID_EXCELLIST_18"))
-                sbWarrningPO2.Append(m_objLocalize.GetDCString("ID_EXCELLIST_19"))
-                sbWarrningOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_20"))
-                sbWarrningOver.Append(m_objLocalize.GetDCString("ID_EXCELLIST_21"))
-                sbWarrningAscent.Append(m_objLocalize.GetDCString("ID_EXCELLIST_22"))
+                Dim strGasMix2 As String = strGasMix.Substring(strGasMix.LastIndexOf("n") + 1)
+                sbGas1FO2.Append(strGasMix1 & "1" & strGasMix2)
+                sbGas2FO2.Append(strGasMix1 & "2" & strGasMix2)
+                sbGas3FO2.Append(strGasMix1 & "3" & strGasMix2)
+                sbWarningDeco.Append(m_objLocalize.GetDCString("ID_EXCELLIST_17"))
+                sbWarningDecostop.Append(m_objLocalize.GetDCString("ID_EXCELLIST_18"))
+                sbWarningPO2.Append(m_objLocalize.GetDCString("ID_EXCELLIST_19"))
+                sbWarningOLI.Append(m_objLocalize.GetDCString("ID_EXCELLIST_20"))
+                sbWarningOver.Append(m_objLocalize.GetDCString("ID_EXCELLIST_21"))
+                sbWarningAscent.Append(m_objLocalize.GetDCString("ID_EXCELLIST_22"))
                 ' This label is discarded; sbDepth is cleared and reused as scratch when the depth
                 ' rows are built.
                 sbDepth.Append(m_objLocalize.GetDCString("ID_EXCELLIST_23"))
@@ -408,7 +408,7 @@ Partial Public Class DC_list
                     Dim liSel As ListViewItem = lvLogList.SelectedItems(idxSelected)
                     idxList = CInt(Val(liSel.SubItems.Item(liSel.SubItems.Count - 1).Text))
                     Dim objLogInfo As CLogInfo = m_objData.LogInfo(idxList)
-                    If objLogInfo.Mode <> 4 Then
+                    If objLogInfo.Mode <> DIVEMODE.DM_FREE Then
                         freediveFLG = False
                         Exit For
                     End If
@@ -426,16 +426,16 @@ Partial Public Class DC_list
                     Dim objProfileData As CLogData = m_objData.GetDataFileObjectAt(CType(idxList, UInteger))
                     sbSerialNo.Append(vbTab & objLogInfo.Model)
 
-                    sbDiveNo.Append(vbTab & CStr(objLogInfo.No.ToString()))
-                    sbDate.Append(vbTab & CStr(objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2")))
+                    sbDiveNo.Append(vbTab & objLogInfo.No.ToString())
+                    sbDate.Append(vbTab & objLogInfo.Year.ToString("D4") & "/" & objLogInfo.Month.ToString("D2") & "/" & objLogInfo.Day.ToString("D2"))
                     sbAltitude.Append(vbTab & objProfileData.AltitudeRank.ToString)
                     ' Mode 4 dives show "-" in both of these lines.
-                    If objProfileData.mode <> 4 Then
-                        sbMode.Append(vbTab & objProfileData.OLI.ToString())
-                        sbOLI.Append(vbTab & objProfileData.PGT.ToString)
+                    If objProfileData.mode <> DIVEMODE.DM_FREE Then
+                        sbOLI.Append(vbTab & objProfileData.OLI.ToString())
+                        sbPGT.Append(vbTab & objProfileData.PGT.ToString)
                     Else
-                        sbMode.Append(vbTab & "-")
                         sbOLI.Append(vbTab & "-")
+                        sbPGT.Append(vbTab & "-")
                     End If
                     sbRmax.Append(vbTab & (objProfileData.MaxDepth).ToString("F1"))
                     sbRave.Append(vbTab & (objProfileData.AveDepth).ToString("F1"))
@@ -461,10 +461,10 @@ Partial Public Class DC_list
                     ' In a mixed selection, mode 4 times (seconds) are shown as minutes'seconds:
                     ' 125 gives Fix(125 / 60) = 2 and 125 Mod 60 = 5, so "2'05". Otherwise the raw
                     ' value is written.
-                    If Not freediveFLG AndAlso objProfileData.mode = 4 Then
+                    If Not freediveFLG AndAlso objProfileData.mode = DIVEMODE.DM_FREE Then
 
                         Dim elapsedMinutes As Integer = CType(Fix(objProfileData.DiveTime / 60), Integer)
-                        Dim elapsedSeconds As Integer = CType((objProfileData.DiveTime Mod 60), Integer)
+                        Dim elapsedSeconds As Integer = objProfileData.DiveTime Mod 60
                         ElapsedTime = String.Format("{0}'{1:00}", elapsedMinutes, elapsedSeconds)
                     Else
                         ElapsedTime = (objProfileData.DiveTime).ToString()
@@ -472,14 +472,14 @@ Partial Public Class DC_list
                     sbElapsedTime.Append(vbTab & ElapsedTime)
 
                     ' Neither part is zero-padded, so hour 9, minute 5 gives "9:5".
-                    sbEntryTime.Append(vbTab & (objProfileData.EntryTimeHour).ToString & ":" & (CType(objProfileData.EntryTimeMin, Integer)).ToString)
+                    sbEntryTime.Append(vbTab & (objProfileData.EntryTimeHour).ToString & ":" & (objProfileData.EntryTimeMin).ToString)
 
                     ' DiveTime is added as seconds for mode 4 and as minutes otherwise. Only hour
                     ' and minute are written, so an exit past midnight wraps. An invalid date or
                     ' time makes the DateTime constructor throw.
                     If objProfileData.Year > 0 AndAlso objProfileData.Month > 0 AndAlso objProfileData.Day > 0 Then
                         Dim dtExitTime As New DateTime(objProfileData.Year, objProfileData.Month, objProfileData.Day, objProfileData.EntryTimeHour, objProfileData.EntryTimeMin, 0, 0)
-                        If objProfileData.mode = 4 Then
+                        If objProfileData.mode = DIVEMODE.DM_FREE Then
                             dtExitTime = dtExitTime.AddSeconds(objProfileData.DiveTime)
                         Else
                             dtExitTime = dtExitTime.AddMinutes(objProfileData.DiveTime)
@@ -509,9 +509,9 @@ Partial Public Class DC_list
                     Else
                         tmpSrfm = "00"
                     End If
-                    sbSurfTime.Append(vbTab & tmpSrfh.ToString() & ":" & tmpSrfm.ToString())
+                    sbSurfTime.Append(vbTab & tmpSrfh & ":" & tmpSrfm)
 
-                    If objProfileData.mode <> 4 Then
+                    If objProfileData.mode <> DIVEMODE.DM_FREE Then
                         sbSafetyFactor.Append(vbTab & objProfileData.SafetyFactor.ToString)
                     Else
                         sbSafetyFactor.Append(vbTab & "-")
@@ -519,66 +519,66 @@ Partial Public Class DC_list
 
                     sbFreq.Append(vbTab & (objProfileData.Sampling).ToString)
 
-                    If objProfileData.mode <> 4 Then
+                    If objProfileData.mode <> DIVEMODE.DM_FREE Then
                         ' MIXMode tells how many gas values (indexer 0 to 2) to write. Unused gas
                         ' lines get an empty cell.
                         Select Case objProfileData.MIXMode
                             Case 1
-                                sbO2.Append(vbTab & (objProfileData(0)).ToString)
-                                sbHe.Append(vbTab)
-                                sbN2.Append(vbTab)
+                                sbGas1FO2.Append(vbTab & (objProfileData(0)).ToString)
+                                sbGas2FO2.Append(vbTab)
+                                sbGas3FO2.Append(vbTab)
                             Case 2
-                                sbO2.Append(vbTab & (objProfileData(0)).ToString)
-                                sbHe.Append(vbTab & (objProfileData(1)).ToString)
-                                sbN2.Append(vbTab)
+                                sbGas1FO2.Append(vbTab & (objProfileData(0)).ToString)
+                                sbGas2FO2.Append(vbTab & (objProfileData(1)).ToString)
+                                sbGas3FO2.Append(vbTab)
                             Case 3
-                                sbO2.Append(vbTab & (objProfileData(0)).ToString)
-                                sbHe.Append(vbTab & (objProfileData(1)).ToString)
-                                sbN2.Append(vbTab & (objProfileData(2)).ToString)
+                                sbGas1FO2.Append(vbTab & (objProfileData(0)).ToString)
+                                sbGas2FO2.Append(vbTab & (objProfileData(1)).ToString)
+                                sbGas3FO2.Append(vbTab & (objProfileData(2)).ToString)
                         End Select
                     Else
-                        sbO2.Append(vbTab)
-                        sbHe.Append(vbTab)
-                        sbN2.Append(vbTab)
+                        sbGas1FO2.Append(vbTab)
+                        sbGas2FO2.Append(vbTab)
+                        sbGas3FO2.Append(vbTab)
                     End If
 
                     Dim strWarning As String = m_objLocalize.GetDCString("ID_EXCELLIST_WARNING")
                     ' Each warning line gets the localized warning text when its flag is nonzero,
                     ' and an empty cell otherwise, so the dive columns stay aligned.
                     If objProfileData.WarningDeco = 0 Then
-                        sbWarrningDeco.Append(vbTab)
+                        sbWarningDeco.Append(vbTab)
                     Else
-                        sbWarrningDeco.Append(vbTab & strWarning)
+                        sbWarningDeco.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningDecoStop = 0 Then
-                        sbWarrningDecostop.Append(vbTab)
+                        sbWarningDecostop.Append(vbTab)
                     Else
-                        sbWarrningDecostop.Append(vbTab & strWarning)
+                        sbWarningDecostop.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningPO2 = 0 Then
-                        sbWarrningPO2.Append(vbTab)
+                        sbWarningPO2.Append(vbTab)
                     Else
-                        sbWarrningPO2.Append(vbTab & strWarning)
+                        sbWarningPO2.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningOLI = 0 Then
-                        sbWarrningOLI.Append(vbTab)
+                        sbWarningOLI.Append(vbTab)
                     Else
-                        sbWarrningOLI.Append(vbTab & strWarning)
+                        sbWarningOLI.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningOver = 0 Then
-                        sbWarrningOver.Append(vbTab)
+                        sbWarningOver.Append(vbTab)
                     Else
-                        sbWarrningOver.Append(vbTab & strWarning)
+                        sbWarningOver.Append(vbTab & strWarning)
                     End If
 
                     If objProfileData.WarningAscent = 0 Then
-                        sbWarrningAscent.Append(vbTab)
+                        sbWarningAscent.Append(vbTab)
                     Else
-                        sbWarrningAscent.Append(vbTab & strWarning)
+                        sbWarningAscent.Append(vbTab & strWarning)
                     End If
 
                     ' The longest profile sets how many depth lines are emitted.
@@ -594,9 +594,9 @@ Partial Public Class DC_list
                 bufString.AppendLine()
                 bufString.Append(sbAltitude.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbMode.ToString)
-                bufString.AppendLine()
                 bufString.Append(sbOLI.ToString)
+                bufString.AppendLine()
+                bufString.Append(sbPGT.ToString)
                 bufString.AppendLine()
                 bufString.Append(sbRmax.ToString)
                 bufString.AppendLine()
@@ -616,23 +616,23 @@ Partial Public Class DC_list
                 bufString.AppendLine()
                 bufString.Append(sbFreq.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbO2.ToString)
+                bufString.Append(sbGas1FO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbHe.ToString)
+                bufString.Append(sbGas2FO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbN2.ToString)
+                bufString.Append(sbGas3FO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningDeco.ToString)
+                bufString.Append(sbWarningDeco.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningDecostop.ToString)
+                bufString.Append(sbWarningDecostop.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningPO2.ToString)
+                bufString.Append(sbWarningPO2.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningOLI.ToString)
+                bufString.Append(sbWarningOLI.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningOver.ToString)
+                bufString.Append(sbWarningOver.ToString)
                 bufString.AppendLine()
-                bufString.Append(sbWarrningAscent.ToString)
+                bufString.Append(sbWarningAscent.ToString)
                 bufString.AppendLine()
 
                 Dim strDepth As String = m_objLocalize.GetDCString("ID_EXCELLIST_23")

@@ -45,7 +45,7 @@ Partial Public Class DC_pagelog
                 TDlg_SetWorldTime.cbModel.Items.Clear()
                 For i = 0 To objModel.GetUpperBound(0)
                     If Not objModel.GetValue(i) Is Nothing Then
-                        TDlg_SetWorldTime.cbModel.Items.Add(CType(objModel.GetValue(i), Object).Name.ToString)
+                        TDlg_SetWorldTime.cbModel.Items.Add(objModel.GetValue(i).Name.ToString)
                     End If
                 Next i
 
@@ -56,7 +56,7 @@ Partial Public Class DC_pagelog
                 ' case the device is not read, and the dialog opens with empty zone fields.
                 nChangedModelIndex = -1
                 For i = 0 To objModel.GetUpperBound(0)
-                    If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, strModel) = 0 Then
+                    If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(objModel.GetValue(i).Name.ToString, strModel) = 0 Then
                         nChangedModelIndex = i
                         TDlg_SetWorldTime.cbModel.SelectedItem = strModel
                         TDlg_SetWorldTime.cbModel.Text = strModel
@@ -129,7 +129,7 @@ Partial Public Class DC_pagelog
                         Dim objDeviceInfo As CDeviceInfo
 
                         ' Only the first connected device of the model is used.
-                        objConnectedDev = CType(m_objComm.EnumConnectedDev(objNewModel, False), Array)
+                        objConnectedDev = m_objComm.EnumConnectedDev(objNewModel, False)
 
                         If Not (objConnectedDev Is Nothing) AndAlso (objConnectedDev.GetLength(0) > 0) Then
                             objConnectedDevInfo = New CConnectedDevInfo(objConnectedDev(0))
@@ -156,7 +156,7 @@ Partial Public Class DC_pagelog
                                         ' The text is set even when no list entry matched. The
                                         ' device's own name, with leading spaces trimmed, still
                                         ' appears in the box.
-                                        TDlg_SetWorldTime.cbWTime1.Text = objDeviceInfo.WName1.TrimStart.ToString
+                                        TDlg_SetWorldTime.cbWTime1.Text = objDeviceInfo.WName1.TrimStart
 
                                         For nIdx = 0 To nCnt - 1
                                             If String.Compare(TDlg_SetWorldTime.cbWTime1.Items(nIdx), objDeviceInfo.WName2.ToString) = 0 Then
@@ -164,14 +164,14 @@ Partial Public Class DC_pagelog
                                                 Exit For
                                             End If
                                         Next nIdx
-                                        TDlg_SetWorldTime.cbWTime2.Text = objDeviceInfo.WName2.TrimStart.ToString
+                                        TDlg_SetWorldTime.cbWTime2.Text = objDeviceInfo.WName2.TrimStart
                                         For nIdx = 0 To nCnt - 1
                                             If String.Compare(TDlg_SetWorldTime.cbWTime1.Items(nIdx), objDeviceInfo.WName3.ToString) = 0 Then
                                                 TDlg_SetWorldTime.cbWTime3.SelectedItem = nIdx
                                                 Exit For
                                             End If
                                         Next nIdx
-                                        TDlg_SetWorldTime.cbWTime3.Text = objDeviceInfo.WName3.TrimStart.ToString
+                                        TDlg_SetWorldTime.cbWTime3.Text = objDeviceInfo.WName3.TrimStart
                                     End If
 
                                     ' NumericUpDown throws when Value is set outside its Minimum
@@ -249,7 +249,7 @@ ExitThisOpenBlock:
                                 End If
 
                                 If m_objComm.IsOpened Then
-                                    If Not m_objComm.Close(False) AndAlso 0 = TransferStatus Then
+                                    If Not m_objComm.Close(False) AndAlso Transfer_Status.DEVICE_NONE = TransferStatus Then
                                     End If
                                 End If
                                 ' Ends the loop after any successful open, even if reading the
@@ -262,7 +262,7 @@ ExitThisOpenBlock:
                                 strOpenErr.Append(m_strDevOpenErr)
                                 If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                           Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                          Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                          Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                     ' Cancel ends the retry loop. The dialog is still prepared
                                     ' afterwards, showing the defaults.
                                     bOpenDev = False : bResult = True
@@ -276,7 +276,7 @@ ExitThisOpenBlock:
                             strOpenErr.Append(m_strDevOpenErr)
                             If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                       Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                      Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                      Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                 bOpenDev = False : bResult = True
                                 '[Handles connection failed finished.]
                             End If
@@ -285,7 +285,7 @@ ExitThisOpenBlock:
 
                     ' The transfer icon comes back only when no error is pending. Otherwise the
                     ' status stays on the device icon.
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
 
                     End If
@@ -297,7 +297,7 @@ ExitThisOpenBlock:
             Application.DoEvents()
             ' The dialog is shown only when no transfer error is pending. On a nonzero status,
             ' nothing is written.
-            If 0 = TransferStatus AndAlso TDlg_SetWorldTime.ShowDialog() = DialogResult.OK Then
+            If Transfer_Status.DEVICE_NONE = TransferStatus AndAlso TDlg_SetWorldTime.ShowDialog() = DialogResult.OK Then
                 Dim objNewModel As CModelInfo
                 Dim objCurrProduct As CProduct
                 Dim objNewProduct As CProductInfo
@@ -312,7 +312,7 @@ ExitThisOpenBlock:
                 ' the earlier read.
                 If Not objModel Is Nothing Then
                     For i = 0 To objModel.GetUpperBound(0)
-                        If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(CType(objModel.GetValue(i), Object).Name.ToString, _
+                        If Not objModel.GetValue(i) Is Nothing AndAlso String.Compare(objModel.GetValue(i).Name.ToString, _
                             CStr(TDlg_SetWorldTime.cbModel.SelectedItem)) = 0 Then
                             nFindIndex = i
                             Exit For
@@ -332,7 +332,7 @@ ExitThisOpenBlock:
                     bOpenDev = True
                     objNewModel = New CModelInfo(objModel(nFindIndex))
                     objCurrProduct = m_objData.GetProduct(True)
-                    objNewProduct = objCurrProduct.GetProductInfo(CType(objModel.GetValue(nFindIndex), Object).Name.ToString, False)
+                    objNewProduct = objCurrProduct.GetProductInfo(objModel.GetValue(nFindIndex).Name.ToString, False)
                     ' Same retry loop as the read. Here every failure is recorded in
                     ' TransferStatus instead of being ignored.
                     Do
@@ -396,15 +396,13 @@ ExitThisOpenBlock:
 
                                 Else
                                     '[Get the Error Message here]
-                                    Dim nErr As Integer
-                                    nErr = m_objComm.lastException.ErrorCode
-                                    TransferStatus = nErr
+                                    TransferStatus = m_objComm.lastException.ErrorCode
                                 End If
 
                                 If m_objComm.IsOpened Then
                                     ' A failed close is recorded only when no earlier error was
                                     ' set. This keeps the first error code in TransferStatus.
-                                    If Not m_objComm.Close(False) AndAlso 0 = TransferStatus Then
+                                    If Not m_objComm.Close(False) AndAlso Transfer_Status.DEVICE_NONE = TransferStatus Then
                                         TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -416,7 +414,7 @@ ExitThisOpenBlock:
                                 strOpenErr.Append(m_strDevOpenErr)
                                 If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                           Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                          Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                          Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                     ' Cancel ends the write loop without writing anything.
                                     ' TransferStatus is left unchanged.
                                     bOpenDev = False
@@ -430,14 +428,14 @@ ExitThisOpenBlock:
                             strOpenErr.Append(m_strDevOpenErr)
                             If MsgBox(strOpenErr.ToString, MsgBoxStyle.RetryCancel _
                                       Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, _
-                                      Me.TopLevelControl.Text.ToString) = MsgBoxResult.Cancel Then
+                                      Me.TopLevelControl.Text) = MsgBoxResult.Cancel Then
                                 bOpenDev = False
                                 '[Handles connection failed finished.]
                             End If
                         End If
                     Loop While (bOpenDev = True)
 
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
@@ -445,7 +443,7 @@ ExitThisOpenBlock:
 
             ' On an error the items stay disabled. When the toolbar is hidden, the status button's
             ' Click handler is invoked here.
-            If 0 = TransferStatus Then
+            If Transfer_Status.DEVICE_NONE = TransferStatus Then
                 Application.DoEvents()
                 EnableCommItems(True, False)
             Else

@@ -31,7 +31,7 @@ Partial Public Class DC_pagelog
         End Get
         Set(ByVal value As Integer)
             m_TransferErrNum = value
-            If m_TransferErrNum = 0 Then
+            If m_TransferErrNum = Transfer_Status.DEVICE_NONE Then
                 tbbDevStatus.Image = My.Resources.lg_trn
                 EnableCommItems(True, False)
             Else
@@ -128,19 +128,17 @@ Partial Public Class DC_pagelog
         dcGraph.InitializeDC(m_objData, dcLocalize, Nothing, My.Settings.gV_GraphScrollMode)
         dcGraphPgt.InitializeDC(dcLocalize)
         ' Setup file object to backup/restore DC library setup parameter
-        m_objPaseSetup = New CDCPageSetupRegs(False)
+        m_objPageSetup = New CDCPageSetupRegs(False)
         dcDiveInfo.UpdateRegistrationList()
     End Function
 
     Public Function AllowPageQuit() As Boolean
-        Dim bRet As Boolean = True
         If Check_Data_Value() = False Then
             Return False
         End If
         ' mnTool is disabled only through EnableCommItems(False), so leaving the page is refused
         ' while the page is locked for transfer.
-        bRet = mnTool.Enabled
-        Return bRet
+        Return mnTool.Enabled
     End Function
 
 #End Region
@@ -198,7 +196,7 @@ Partial Public Class DC_pagelog
         Dim wbPrint As WebBrowser
         For i = 0 To objTemplate.TemplateCount - 1
             ' A copy goes to the list, so the file is released at once.
-            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnaiFile(i).ToString())
+            Using imgThumb As Image = Image.FromFile(objTemplate.ThumbnailFile(i))
                 My.Forms.FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
             End Using
         Next
@@ -217,8 +215,8 @@ Partial Public Class DC_pagelog
             If strTemplate.Length > 0 Then
                 ' The current page setup is backed up before Clear, so it can be put back after
                 ' printing.
-                m_objPaseSetup.Backup()
-                m_objPaseSetup.Clear()
+                m_objPageSetup.Backup()
+                m_objPageSetup.Clear()
                 strHtml = m_objData.DataFolder & m_PrnHTMLFileName
                 m_objData.MakePrintForm(strTemplate, strHtml, dcDiveList.GetSelectedFirstDiveNo(), My.Forms.FDlg_SelPrnTmpl.chkPrintMap.Checked, objLog)
                 strGraph = m_objData.DataFolder & m_PrnGraphFileName
@@ -232,7 +230,7 @@ Partial Public Class DC_pagelog
                 ' unobserved. Printing itself happens in PrintDiveDocument once the page has
                 ' loaded.
                 AddHandler wbPrint.DocumentCompleted, AddressOf PrintDiveDocument
-                wbPrint.Url = New Uri(strHtml.ToString(), UriKind.Absolute)
+                wbPrint.Url = New Uri(strHtml, UriKind.Absolute)
             End If
         End If
     End Sub
@@ -269,11 +267,11 @@ Partial Public Class DC_pagelog
             nMode = 0
             Select Case My.Forms.FDlg_AddData.cbMode.Text
                 Case FDlg_AddData.m_modeDive
-                    nMode = 1
+                    nMode = DC_typesLib.DIVEMODE.DM_DIVE
                 Case FDlg_AddData.m_modeGage
-                    nMode = 2
+                    nMode = DC_typesLib.DIVEMODE.DM_GAUGE
                 Case FDlg_AddData.m_modeFree
-                    nMode = 4
+                    nMode = DC_typesLib.DIVEMODE.DM_FREE
             End Select
             objLog = m_objData.MakeNewDataFileObject(My.Forms.FDlg_AddData.cbModel.Text, nMode)
             m_objData.ListFromSelectIndexNo(-2)

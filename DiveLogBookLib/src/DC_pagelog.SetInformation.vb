@@ -94,7 +94,7 @@ Partial Public Class DC_pagelog
                                 objCDI = New CConnectedDevInfo(objCDIs(0))
 
                                 If m_objComm.Open(objProductInfo, objModelInfo, objCDI, False) = True Then
-                                    objDevInfo = CType(m_objComm.GetDeviceInfo(False), CDeviceInfo)
+                                    objDevInfo = m_objComm.GetDeviceInfo(False)
                                     If Not (objDevInfo Is Nothing) Then
 
                                         ' Errors from the communication object are checked before
@@ -113,15 +113,15 @@ Partial Public Class DC_pagelog
                                                     ' goes in after the eighth character, so
                                                     ' "ABCDEFGHIJ" shows as "ABCDEFGH IJ". Values of 8
                                                     ' characters or fewer leave the field as it was.
-                                                    TDlg_SetInfo.mtxName.Text = objDevInfo.Name.ToString().Insert(8, " ")
+                                                    TDlg_SetInfo.mtxName.Text = objDevInfo.Name.Insert(8, " ")
                                                 End If
 
                                                 If objDevInfo.LicenseID.Length > 8 Then
-                                                    TDlg_SetInfo.mtxLicenseID.Text = objDevInfo.LicenseID.ToString().Insert(8, " ")
+                                                    TDlg_SetInfo.mtxLicenseID.Text = objDevInfo.LicenseID.Insert(8, " ")
                                                 End If
 
                                                 If objDevInfo.UserDefine.Length > 8 Then
-                                                    TDlg_SetInfo.mtxUserDefine.Text = objDevInfo.UserDefine.ToString().Insert(8, " ")
+                                                    TDlg_SetInfo.mtxUserDefine.Text = objDevInfo.UserDefine.Insert(8, " ")
                                                 End If
 
                                                 TDlg_SetInfo.rbDiveMode.Checked = True
@@ -171,7 +171,7 @@ Partial Public Class DC_pagelog
                                     ' The style flags are added together. Only a Cancel answer
                                     ' ends the retry loop; any other answer scans for the device
                                     ' again.
-                                    If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                                    If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                         blnRet = False
                                         blnErr = True
                                     End If
@@ -181,7 +181,7 @@ Partial Public Class DC_pagelog
                                 Dim sbMsg As StringBuilder = New StringBuilder()
                                 sbMsg.Append(m_strDevOpenErr)
 
-                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                     blnRet = False
                                     blnErr = True
                                 End If
@@ -193,7 +193,7 @@ Partial Public Class DC_pagelog
 
                     ' The icon goes back to its idle image only when no transfer error is
                     ' recorded. After an error it keeps showing the transfer direction.
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
@@ -220,7 +220,7 @@ Partial Public Class DC_pagelog
                     System.Windows.Forms.Application.DoEvents()
                     ' The close error is stored only while TransferStatus is still 0, so the first
                     ' error recorded is the one kept.
-                    If Not m_objComm.Close(False) AndAlso (0 = TransferStatus) Then
+                    If Not m_objComm.Close(False) AndAlso (Transfer_Status.DEVICE_NONE = TransferStatus) Then
                         TransferStatus = m_objComm.lastException.ErrorCode
                     End If
                 End If
@@ -257,7 +257,7 @@ Partial Public Class DC_pagelog
                             objCDI = New CConnectedDevInfo(objCDIs(0))
 
                             If m_objComm.Open(objProductInfo, objModelInfo, objCDI, False) = True Then
-                                objDevInfo = CType(m_objComm.GetDeviceInfo(False), CDeviceInfo)
+                                objDevInfo = m_objComm.GetDeviceInfo(False)
                                 If objDevInfo IsNot Nothing Then
                                     If Not (objDevInfo.lastException Is Nothing) AndAlso (objDevInfo.lastException.ErrorCode <> 0) Then
                                         TransferStatus = objDevInfo.lastException.ErrorCode
@@ -312,7 +312,7 @@ Partial Public Class DC_pagelog
 ' Closing the device does not depend on which path got here.
 CloseComm:
                                 If m_objComm.IsOpened Then
-                                    If Not m_objComm.Close(False) AndAlso (0 = TransferStatus) Then
+                                    If Not m_objComm.Close(False) AndAlso (Transfer_Status.DEVICE_NONE = TransferStatus) Then
                                         TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -323,7 +323,7 @@ CloseComm:
                                 System.Windows.Forms.Application.DoEvents()
                                 Dim sbMsg As StringBuilder = New StringBuilder()
                                 sbMsg.Append(m_strDevOpenErr)
-                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                                If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                     blnRet = False
                                 End If
                             End If
@@ -332,20 +332,20 @@ CloseComm:
                             Dim sbMsg As StringBuilder = New StringBuilder()
                             sbMsg.Append(m_strDevOpenErr)
 
-                            If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text.ToString()) Then
+                            If vbCancel = MsgBox(sbMsg.ToString(), vbCritical + vbYesNo + vbOKCancel + vbQuestion + vbMsgBoxSetForeground, Me.TopLevelControl.Text) Then
                                 blnRet = False
                             End If
                         End If
                     Loop While (blnRet)
 
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
                 End If
             Else
                 If (m_objComm.IsOpened) Then
                     System.Windows.Forms.Application.DoEvents()
-                    If Not m_objComm.Close(False) AndAlso (0 = TransferStatus) Then
+                    If Not m_objComm.Close(False) AndAlso (Transfer_Status.DEVICE_NONE = TransferStatus) Then
                         TransferStatus = m_objComm.lastException.ErrorCode
                     End If
                 End If
@@ -353,7 +353,7 @@ CloseComm:
 
             ' On a transfer error the communication items stay as EnableCommItems(False, True)
             ' left them.
-            If 0 <> TransferStatus Then
+            If Transfer_Status.DEVICE_NONE <> TransferStatus Then
                 ' The status button is clicked only while the toolbar is hidden.
                 If Not tbToolBar.Visible Then tbbDevStatus.PerformClick()
             Else

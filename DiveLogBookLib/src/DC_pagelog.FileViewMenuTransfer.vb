@@ -71,7 +71,7 @@ Partial Public Class DC_pagelog
 		FDlg_SelPrnTmpl.ilPrnTmpl.Images.Clear()
 		' Images and list items are added in the same template order, so item i shows thumbnail i.
 		For iIndex = 0 To objPrnTemplate.TemplateCount - 1
-			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnaiFile(iIndex).ToString)
+			Using imgThumb As Image = Image.FromFile(objPrnTemplate.ThumbnailFile(iIndex))
 				FDlg_SelPrnTmpl.ilPrnTmpl.Images.Add(New Bitmap(imgThumb))
 			End Using
 		Next
@@ -92,9 +92,9 @@ Partial Public Class DC_pagelog
 			If (strHTMLFile.Length > 0) Then
 
 				'Backup Page setup
-				m_objPaseSetup.Backup()
-				'Clear pase setup reg.
-				m_objPaseSetup.Clear()
+				m_objPageSetup.Backup()
+				'Clear page setup reg.
+				m_objPageSetup.Clear()
 
 				'MakePrintForm
 				strPrnHTMLFile = (m_objData.DataFolder & m_PrnHTMLFileName)
@@ -134,8 +134,8 @@ Partial Public Class DC_pagelog
 
 		'Page Setup UI
 		wbPrint.ShowPageSetupDialog()
-		'Clear pase setup reg.
-		m_objPaseSetup.Clear()
+		'Clear page setup reg.
+		m_objPageSetup.Clear()
 
 		'Print UI
 		wbPrint.ShowPrintDialog()
@@ -159,8 +159,8 @@ Partial Public Class DC_pagelog
 
 		'Page Setup UI
 		wbPrint.ShowPageSetupDialog()
-		'Clear pase setup reg.
-		m_objPaseSetup.Clear()
+		'Clear page setup reg.
+		m_objPageSetup.Clear()
 
 		'Print UI
 		wbPrint.ShowPrintPreviewDialog()
@@ -256,8 +256,8 @@ Partial Public Class DC_pagelog
 
 		'Check m_ObjData object
 		If (m_objData Is Nothing) = False Then
-			FDlg_Option.TxOptionPath.Text = m_objData.DataFolder.ToString
-			FDlg_Option.m_defFolder = m_objData.DefaultDataFolder.ToString()
+			FDlg_Option.TxOptionPath.Text = m_objData.DataFolder
+			FDlg_Option.m_defFolder = m_objData.DefaultDataFolder
 			FDlg_Option.m_objLocalize = m_objLocalize
 			If FDlg_Option.ShowDialog = Windows.Forms.DialogResult.OK Then
 				'Check folder path
@@ -266,7 +266,7 @@ Partial Public Class DC_pagelog
 					' were written.
 					DeletePrintFile()
 
-					m_objData.DataFolder = FDlg_Option.TxOptionPath.Text.ToString
+					m_objData.DataFolder = FDlg_Option.TxOptionPath.Text
 
 					' From here on m_objData is Nothing. RestartDC is raised last, so no code in
 					' this handler uses it afterward.
@@ -570,7 +570,7 @@ Partial Public Class DC_pagelog
                                 If m_objComm.IsOpened Then
                                     ' A close error is recorded only when no earlier error exists,
                                     ' so the first error is the one kept.
-                                    If m_objComm.Close(False) = False AndAlso 0 = TransferStatus Then
+                                    If m_objComm.Close(False) = False AndAlso Transfer_Status.DEVICE_NONE = TransferStatus Then
                                         TransferStatus = m_objComm.lastException.ErrorCode
                                     End If
                                 End If
@@ -578,7 +578,7 @@ Partial Public Class DC_pagelog
                                 Dim _msg As New System.Text.StringBuilder
                                 _msg.Append(m_strDevOpenErr)
                                 ' Cancel ends the loop, and Retry enumerates the devices again.
-                                If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text.ToString()) = MsgBoxResult.Cancel) Then
+                                If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text) = MsgBoxResult.Cancel) Then
                                     bResult = False
                                     bGoDownload = False
                                 End If
@@ -588,7 +588,7 @@ Partial Public Class DC_pagelog
                             Dim _msg As New System.Text.StringBuilder
                             _msg.Append(m_strDevOpenErr)
                             ' Cancel ends the loop, and Retry enumerates the devices again.
-                            If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text.ToString()) = MsgBoxResult.Cancel) Then
+                            If (MsgBox(_msg.ToString(), MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, TopLevelControl.Text) = MsgBoxResult.Cancel) Then
                                 bResult = False
                                 bGoDownload = False
                             End If
@@ -598,7 +598,7 @@ Partial Public Class DC_pagelog
 
                     ' The idle icon comes back only when no error was recorded. Otherwise the
                     ' transfer icon stays shown.
-                    If 0 = TransferStatus Then
+                    If Transfer_Status.DEVICE_NONE = TransferStatus Then
                         tbbDevStatus.Image = My.Resources.lg_trn
                     End If
 
@@ -611,7 +611,7 @@ Partial Public Class DC_pagelog
 
             ' TransferStatus is 0 only when no error was recorded. After an error the menus stay
             ' disabled here.
-            If 0 = TransferStatus Then
+            If Transfer_Status.DEVICE_NONE = TransferStatus Then
                 Application.DoEvents()
 
                 'Enable Menu, Toolbar, KeyEvent

@@ -183,14 +183,14 @@ Partial Public Class DC_pagelog
         End If
         MsgBox(msg.ToString, MsgBoxStyle.MsgBoxSetForeground Or _
         MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation _
-        , Me.TopLevelControl.Text.ToString)
+        , Me.TopLevelControl.Text)
 
         ' The status is cleared after the message is shown, so the same error is reported only
         ' once and the next click exits early.
         TransferStatus = Transfer_Status.DEVICE_NONE
         tbbDevStatus.Checked = False
     End Sub
-    Private Sub dcGraph_SeleChangeProfileData(ByVal sender As Object, ByVal e As DiveLogBookLib.GraphEventArgs) Handles dcGraph.SelChangeProfile
+    Private Sub dcGraph_SelChangeProfile(ByVal sender As Object, ByVal e As DiveLogBookLib.GraphEventArgs) Handles dcGraph.SelChangeProfile
         ' "F1" rounds to one decimal, so 12.36 shows as "12.4".
         dcCalcResult.tbCurDepth.Text = e.depth.ToString("F1")
         dcCalcResult.tbMaxDepth.Text = e.maxDepth.ToString("F1")
@@ -311,13 +311,13 @@ Partial Public Class DC_pagelog
 
     ''' <summary>
     ''' One interval after printing, the timer disposes the printing browser and only then calls
-    ''' Restore on m_objPaseSetup. When there is no browser, it stops without Restore.
+    ''' Restore on m_objPageSetup. When there is no browser, it stops without Restore.
     ''' </summary>
     Private Sub timerPrintDisposed_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerPrintDisposed.Tick
         If Not (m_WBPrinting Is Nothing) Then
             m_WBPrinting.Dispose()
             timerPrintDisposed.Stop()
-            m_objPaseSetup.Restore()
+            m_objPageSetup.Restore()
         Else
             timerPrintDisposed.Stop()
         End If
