@@ -51,7 +51,7 @@ Public Class CDCData
         Catch ex As System.Runtime.InteropServices.COMException
             ' Unlike SaveLogData, lastException is set here only when the error is not displayed.
             If bDispErr Then
-                raise("IData_New", (ex))
+                raise("IData_New", ex)
             Else
                 lastException = ex
             End If
@@ -89,7 +89,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_Initial", (ex))
+                raise("IData_Initial", ex)
 
             Finally
 
@@ -114,7 +114,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_Terminate", (ex))
+                raise("IData_Terminate", ex)
 
             Finally
 
@@ -137,7 +137,7 @@ Public Class CDCData
                     strPlugInFolder = IObj.PlugInFolder
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_get_PlugInFolder", (ex))
+                    raise("IData_get_PlugInFolder", ex)
 
                 Finally
 
@@ -162,7 +162,7 @@ Public Class CDCData
                 bIsSameStartTimeLogDataExisting = IObj.IsSameStartTimeLogDataExisting(objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_IsSameStartTimeLogDataExisting", (ex))
+                raise("IData_IsSameStartTimeLogDataExisting", ex)
 
             Finally
 
@@ -194,7 +194,7 @@ Public Class CDCData
             Catch ex As System.Runtime.InteropServices.COMException
                 lastException = ex
                 If bDispErr Then
-                    raise("IData_SaveLogData", (ex))
+                    raise("IData_SaveLogData", ex)
                 End If
 
             Finally
@@ -231,7 +231,7 @@ Public Class CDCData
                 lastException = ex
 
                 If bDispErr Then
-                    raise("IData_UpdateLogData", (ex))
+                    raise("IData_UpdateLogData", ex)
                 End If
 
             Finally
@@ -268,7 +268,7 @@ Public Class CDCData
                 lastException = ex
 
                 If bDispErr Then
-                    raise("IData_GetProduct", (ex))
+                    raise("IData_GetProduct", ex)
                 End If
 
             Finally
@@ -293,7 +293,7 @@ Public Class CDCData
                     lDataFileCount = IObj.DataFileCount
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_DataFileCount", (ex))
+                    raise("IData_DataFileCount", ex)
 
                 Finally
 
@@ -320,7 +320,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_LogInfo", (ex))
+                raise("IData_LogInfo", ex)
 
             Finally
 
@@ -347,7 +347,7 @@ Public Class CDCData
                     End If
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_DefaultDataFolder", (ex))
+                    raise("IData_DefaultDataFolder", ex)
 
                 Finally
 
@@ -371,7 +371,7 @@ Public Class CDCData
                     End If
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_get_DataFolder", (ex))
+                    raise("IData_get_DataFolder", ex)
 
                 Finally
 
@@ -393,7 +393,7 @@ Public Class CDCData
                     End If
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_put_DataFolder", (ex))
+                    raise("IData_put_DataFolder", ex)
 
                 Finally
 
@@ -416,7 +416,7 @@ Public Class CDCData
                     lNextDiveNo = IObj.NextDiveNo
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_get_NextDiveNo", (ex))
+                    raise("IData_get_NextDiveNo", ex)
 
                 Finally
 
@@ -435,7 +435,7 @@ Public Class CDCData
                     IObj.NextDiveNo = value
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_put_NextDiveNo", (ex))
+                    raise("IData_put_NextDiveNo", ex)
 
                 Finally
 
@@ -461,7 +461,7 @@ Public Class CDCData
                 objLogData = New CLogData(IObj.GetDataFileObject(strFileName))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetDataFileObject", (ex))
+                raise("IData_GetDataFileObject", ex)
 
             Finally
 
@@ -487,7 +487,7 @@ Public Class CDCData
                 objLogData = New CLogData(IObj.GetDataFileObjectAt(nIndex))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetDataFileObject", (ex))
+                raise("IData_GetDataFileObject", ex)
 
             Finally
 
@@ -516,7 +516,7 @@ Public Class CDCData
                 IObj.RemoveDataFile(nIndex.ToString)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_RemoveDataFile", (ex))
+                raise("IData_RemoveDataFile", ex)
 
             Finally
 
@@ -552,7 +552,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
                 If bDispErr Then
-                    raise("IData_ImportDataFile", (ex))
+                    raise("IData_ImportDataFile", ex)
                 Else
                     lastException = ex
                 End If
@@ -583,7 +583,7 @@ Public Class CDCData
                 objGarbage = New CGarbage(IObj.GetGarbage())
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetGarbage", (ex))
+                raise("IData_GetGarbage", ex)
 
             Finally
 
@@ -620,7 +620,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_MakeNewDataFileObject", (ex))
+                raise("IData_MakeNewDataFileObject", ex)
 
             Finally
 
@@ -649,7 +649,7 @@ Public Class CDCData
                 objSimulate = New CSimulate(IObj.GetSimulate())
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_getSimulate", (ex))
+                raise("IData_getSimulate", ex)
 
             Finally
 
@@ -680,7 +680,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
                 If bDispErr Then
-                    raise("IData_GetRegistrationList", (ex))
+                    raise("IData_GetRegistrationList", ex)
                 End If
 
             Finally
@@ -711,7 +711,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_GetGearList", (ex))
+                raise("IData_GetGearList", ex)
 
             Finally
 
@@ -739,7 +739,7 @@ Public Class CDCData
                 objEnvData = New CEnvData(IObj.GetEnvData())
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetEnvData", (ex))
+                raise("IData_GetEnvData", ex)
 
             Finally
 
@@ -774,7 +774,7 @@ Public Class CDCData
                 objPrintTemplate = New CPrintTemplate(IObj.GetPrintTemplate(strCulture))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetPrintTemplate", (ex))
+                raise("IData_GetPrintTemplate", ex)
 
             Finally
 
@@ -808,7 +808,7 @@ Public Class CDCData
                                  bMapPrint, objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_MakePrintForm", (ex))
+                raise("IData_MakePrintForm", ex)
 
             End Try
         End If
@@ -838,7 +838,7 @@ Public Class CDCData
                 objPrintTemplate = New CPrintTemplate(IObj.GetSimPrintTemplate(strCulture))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetSimPrintTemplate", (ex))
+                raise("IData_GetSimPrintTemplate", ex)
 
             Finally
 
@@ -869,7 +869,7 @@ Public Class CDCData
                 IObj.MakeSimPrintForm(Template, PrintForm, strSimName, objSimIniData.IObj, objSimData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_MakeSimPrintForm", (ex))
+                raise("IData_MakeSimPrintForm", ex)
 
             End Try
         End If
@@ -898,7 +898,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_GetAirConsumption", (ex))
+                raise("IData_GetAirConsumption", ex)
 
             End Try
 
@@ -931,7 +931,7 @@ Public Class CDCData
                                        plMaxDiveTime)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetFreeDiveTotal", (ex))
+                raise("IData_GetFreeDiveTotal", ex)
             End Try
         End If
     End Sub
@@ -953,7 +953,7 @@ Public Class CDCData
                 objCustomWorldTimes = New CCustomWorldTimes(IObj.GetCustomWorldTimes)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetCustomWorldTimes", (ex))
+                raise("IData_GetCustomWorldTimes", ex)
 
             Finally
 
@@ -983,7 +983,7 @@ Public Class CDCData
                     End If
                 End If
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_FindPrevDiveIndex", (ex))
+                raise("IData_FindPrevDiveIndex", ex)
             End Try
         End If
     End Function
@@ -1014,7 +1014,7 @@ Public Class CDCData
                     End If
                 End If
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_FindNextDiveIndex", (ex))
+                raise("IData_FindNextDiveIndex", ex)
             End Try
         End If
     End Function
@@ -1063,7 +1063,7 @@ Public Class CDCData
                 IObj.GetSurfTime(lLogListIndex, lPreLogListIndex, lDesat, lSurfaceHour, lSurfaceMinute)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetSurfTime", (ex))
+                raise("IData_GetSurfTime", ex)
             End Try
         End If
     End Sub
@@ -1222,7 +1222,7 @@ Public Class CDCData
                     End If
                 Loop
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_UpdatePGTList", (ex))
+                raise("IData_UpdatePGTList", ex)
             End Try
         End If
     End Sub
@@ -1338,7 +1338,7 @@ Public Class CDCData
                 IObj.ListFromSelectIndexNo(SelectIndexNo)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_ListFromSelectIndexNo", (ex))
+                raise("IData_ListFromSelectIndexNo", ex)
 
             End Try
         End If
@@ -1361,7 +1361,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_SetCurrentProduct", (ex))
+                raise("IData_SetCurrentProduct", ex)
 
             End Try
 
@@ -1390,7 +1390,7 @@ Public Class CDCData
                 CheckSampling = IObj.CheckSampling(lSampling, lDiveMode, objProductInfo.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_CheckSampling", (ex))
+                raise("IData_CheckSampling", ex)
 
             End Try
         End If
@@ -1408,7 +1408,7 @@ Public Class CDCData
                 IObj.ResetModel(ModelName)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_ResetModel", (ex))
+                raise("IData_ResetModel", ex)
 
             End Try
 
@@ -1430,7 +1430,7 @@ Public Class CDCData
                 GetMaker = IObj.GetMaker(ModelName)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetMaker", (ex))
+                raise("IData_GetMaker", ex)
 
             End Try
 
