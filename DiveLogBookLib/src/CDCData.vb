@@ -85,7 +85,7 @@ Public Class CDCData
                     ClearLastException()
                 End If
 
-                IObj.Initial(ModelName.ToString)
+                IObj.Initial(ModelName)
 
             Catch ex As System.Runtime.InteropServices.COMException
 
@@ -511,9 +511,8 @@ Public Class CDCData
                     ClearLastException()
                 End If
 
-                ' The index is passed to the component as its decimal text. The function always
-                ' returns 0, whatever the outcome.
-                IObj.RemoveDataFile(nIndex.ToString)
+                ' The function always returns 0, whatever the outcome.
+                IObj.RemoveDataFile(nIndex)
 
             Catch ex As System.Runtime.InteropServices.COMException
                 raise("IData_RemoveDataFile", ex)
@@ -548,7 +547,7 @@ Public Class CDCData
 
                 ' The component fills LogDatas through the ByRef argument. It stays Nothing when
                 ' there is no component or the import fails.
-                IObj.ImportDataFile(FileName.ToString, LogDatas)
+                IObj.ImportDataFile(FileName, LogDatas)
 
             Catch ex As System.Runtime.InteropServices.COMException
                 If bDispErr Then
@@ -615,8 +614,7 @@ Public Class CDCData
                     ClearLastException()
                 End If
 
-                ' The mode is passed as its decimal text.
-                objLogData = New CLogData(IObj.MakeNewDataFileObject(strModel.ToString, lMode.ToString))
+                objLogData = New CLogData(IObj.MakeNewDataFileObject(strModel, lMode))
 
             Catch ex As System.Runtime.InteropServices.COMException
 
@@ -804,7 +802,7 @@ Public Class CDCData
 
             ' This does not clear lastException first, unlike the data-access methods.
             Try
-                IObj.MakePrintForm(Template.ToString, PrintForm.ToString, lNo, _
+                IObj.MakePrintForm(Template, PrintForm, lNo, _
                                  bMapPrint, objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
