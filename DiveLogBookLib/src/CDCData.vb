@@ -885,14 +885,14 @@ Public Class CDCData
     ' 機能説明 : 
     ' 備考     : 
     ' -----------------------------------------------------------------------------
-    Public Sub GetAirConsumption(ByVal IMode As Integer, ByRef AirComsumption As Integer, ByRef Surface As Double, ByVal objLogData As CLogData)
+    Public Sub GetAirConsumption(ByVal lTankNo As Integer, ByRef AirConsumption As Integer, ByRef Surface As Double, ByVal objLogData As CLogData)
 
         If Not dcObj Is Nothing Then
             Try
 
                 ' The ByRef outputs are left unchanged when there is no component or the call
                 ' fails.
-                IObj.GetAirConsumption(IMode, AirComsumption, Surface, objLogData.IObj)
+                IObj.GetAirConsumption(lTankNo, AirConsumption, Surface, objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
 
