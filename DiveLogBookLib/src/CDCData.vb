@@ -1279,15 +1279,15 @@ Public Class CDCData
         ' With no profile samples, PGTStart and OLIStart are left as read.
         If (LogData.ProfileDataCount > 0) Then
             Dim SG As CDCCalcGetOLISurfaceParam = Nothing
-            ' Despite its name, iHour holds the whole surface interval in minutes. For example, 1
-            ' h 5 min gives 1 * 60 + 5 = 65.
-            Dim iHour As Integer = lSurfaceHour * 60 + lSurfaceMinute
+            ' iSurfaceTotalMin holds the whole surface interval in minutes. For example, 1 h 5
+            ' min gives 1 * 60 + 5 = 65.
+            Dim iSurfaceTotalMin As Integer = lSurfaceHour * 60 + lSurfaceMinute
             ' Only intervals longer than 10 minutes go through the surface steps. Intervals of 1
             ' to 10 minutes fall to the Else branch and copy the previous end values unchanged.
-            If (iHour > 10) Then
-                ' GetOLISurface is called iHour - 10 times, so 65 minutes gives 55 calls. Only the
-                ' last result in SG is kept and copied into the start values below.
-                For i = 10 To iHour - 1
+            If (iSurfaceTotalMin > 10) Then
+                ' GetOLISurface is called iSurfaceTotalMin - 10 times, so 65 minutes gives 55
+                ' calls. Only the last result in SG is kept and copied into the start values below.
+                For i = 10 To iSurfaceTotalMin - 1
                     SG = Nothing
                     SG = objDCDataCalc.GetOLISurface(LogData.AltitudeRank, LogData.MIXMode, True)
                 Next
@@ -1295,7 +1295,7 @@ Public Class CDCData
                     LogData.PGTStart(i) = SG.PGTSend(i)
                 Next
                 LogData.OLIStart = SG.OLISend
-            ElseIf (0 = iHour) Then
+            ElseIf (0 = iSurfaceTotalMin) Then
                 ' This is the previous dive's end time. Free-mode DiveTime is added as seconds and
                 ' other modes as minutes, so 10:00 plus 45 gives 10:45 outside free mode and
                 ' 10:00:45 in free mode.
