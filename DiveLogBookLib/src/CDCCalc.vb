@@ -36,9 +36,8 @@ Public Class CDCCalc
     End Property
 
     ''' <summary>
-    ''' Returns True only when the component accepted the data. strModel and objCalcInitData must
-    ''' not be Nothing: the NullReferenceException from ToString or IObj is not a COMException and
-    ''' is not caught.
+    ''' Returns True only when the component accepted the data. objCalcInitData must not be
+    ''' Nothing: the NullReferenceException from its IObj is not a COMException and is not caught.
     ''' </summary>
     Public Function Initialize( _
         ByVal strModel As String, _
@@ -53,7 +52,7 @@ Public Class CDCCalc
                 If Not lastException Is Nothing Then
                     Me.ClearLastException()
                 End If
-                IObj.Initialize(strModel.ToString, objCalcInitData.IObj)
+                IObj.Initialize(strModel, objCalcInitData.IObj)
                 bRC = True
                 Exit Try
             Catch ex As System.Runtime.InteropServices.COMException
@@ -86,7 +85,7 @@ Public Class CDCCalc
                 If Not lastException Is Nothing Then
                     Me.ClearLastException()
                 End If
-                IObj.InitializeForSimulate(strModel.ToString, objCalcInitData.IObj, nInitMode)
+                IObj.InitializeForSimulate(strModel, objCalcInitData.IObj, nInitMode)
                 bRC = True
                 Exit Try
             Catch ex As System.Runtime.InteropServices.COMException
