@@ -134,7 +134,7 @@ Public Class CDCComm
         If (dcObj IsNot Nothing) AndAlso (IsValidFileNameOrPath(PluginFolderName)) Then
             Try
                 ' The COM method fills the return array through its by-reference second argument.
-                Call IObj.EnumSupportedModel(PluginFolderName.ToString, EnumSupportedModel)
+                Call IObj.EnumSupportedModel(PluginFolderName, EnumSupportedModel)
             Catch ex As System.Runtime.InteropServices.COMException
                 raise("IDevice_EnumSupportedModel", ex)
             Finally
@@ -225,8 +225,7 @@ Public Class CDCComm
         If dcObj IsNot Nothing Then
             Try
                 If lastException IsNot Nothing Then Call ClearLastException()
-                ' SyncTime goes to COM as the text "True" or "False".
-                Call IObj.SetDataTimeInfo(DateTimeInfo.ToString, SyncTime.ToString)
+                Call IObj.SetDataTimeInfo(DateTimeInfo, SyncTime)
             Catch ex As System.Runtime.InteropServices.COMException
                 raise("IDevice_SetDataTimeInfo", ex)
             Finally
@@ -273,7 +272,7 @@ Public Class CDCComm
             ' Without a COM object, the property returns 0, the Integer default.
             If dcObj IsNot Nothing Then
                 Try
-                    CacheErrorReason = CInt(IObj.CacheErrorReason)
+                    CacheErrorReason = IObj.CacheErrorReason
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("IDevice_CacheErrorReason", ex)
                 Finally
@@ -291,7 +290,7 @@ Public Class CDCComm
             ' Without a COM object, the property returns False, the Boolean default.
             If dcObj IsNot Nothing Then
                 Try
-                    IsOpened = CBool(IObj.IsOpened)
+                    IsOpened = IObj.IsOpened
                 Catch ex As System.Runtime.InteropServices.COMException
                     raise("IDevice_IsOpened", ex)
                 Finally
@@ -331,7 +330,7 @@ Public Class CDCComm
         If dcObj IsNot Nothing Then
             Try
                 If lastException IsNot Nothing Then Call ClearLastException()
-                GetPossibilityUserText = CStr(IObj.GetPossibilityUserText())
+                GetPossibilityUserText = IObj.GetPossibilityUserText()
             Catch ex As System.Runtime.InteropServices.COMException
                 If (bDispErr = True) Then
                     raise("IDevice_GetPossibilityUserText", ex)
