@@ -306,10 +306,7 @@ Public Class CRegistrationList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				' Only COMException is caught, so a Nothing bstrName throws NullReferenceException
-				' from ToString straight to the caller. CInt(lKindIndex.ToString) gives back the
-				' same integer, e.g. 3 becomes "3" and then 3.
-				IObj.AddItem(CInt(lKindIndex.ToString), bstrName.ToString)
+				IObj.AddItem(lKindIndex, bstrName)
 			Catch exc As COMException
 				Me.raise("IRegistrationList_AddItem", exc)
 			Finally
@@ -323,8 +320,7 @@ Public Class CRegistrationList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				' A Nothing bstrNewName throws NullReferenceException, which is not caught here.
-				IObj.ChangeItem(CInt(lKindIndex.ToString), CInt(lIndex.ToString), bstrNewName.ToString)
+				IObj.ChangeItem(lKindIndex, lIndex, bstrNewName)
 			Catch exc As COMException
 				Me.raise("IRegistrationList_ChangeItem", exc)
 			Finally
@@ -338,7 +334,7 @@ Public Class CRegistrationList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				IObj.DeleteItem(CInt(lKindIndex.ToString), CInt(lIndex.ToString))
+				IObj.DeleteItem(lKindIndex, lIndex)
 			Catch exc As COMException
 				Me.raise("IRegistrationList_DeleteItem", exc)
 			Finally
@@ -415,7 +411,7 @@ Public Class CRegistrationData
 			Dim Str As String = ""
 			If Not dcObj Is Nothing Then
 				Try
-					Str = IObj.Item(CInt(n.ToString))
+					Str = IObj.Item(n)
 				Catch exc As COMException
 					Me.raise("IRegistrationData_get_Item", exc)
 				Finally
@@ -426,8 +422,6 @@ Public Class CRegistrationData
 		Set(ByVal Value As String)
 			If Not dcObj Is Nothing Then
 				Try
-					' The setter passes n straight through. The getter's CInt(n.ToString) yields
-					' the same value.
 					IObj.Item(n) = Value
 				Catch exc As COMException
 					Me.raise("IRegistrationData_put_Item", exc)
@@ -512,7 +506,7 @@ Public Class CGearList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				IObj.DeleteItem(CInt(Index.ToString))
+				IObj.DeleteItem(Index)
 			Catch exc As COMException
 				Me.raise("IGearList_DeleteItem", exc)
 			Finally
@@ -527,7 +521,7 @@ Public Class CGearList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				IObj.ChangeItem(CInt(lIndex.ToString), bstrNewName.ToString)
+				IObj.ChangeItem(lIndex, bstrNewName)
 			Catch exc As COMException
 				Me.raise("IGearList_ChangeItem", exc)
 			Finally
@@ -537,8 +531,7 @@ Public Class CGearList
 	End Function
 
 	''' <summary>
-	''' Returns what IObj.RegistItem reports, or 0 when dcObj is Nothing or the call fails. A
-	''' Nothing bstrName throws NullReferenceException, which is not caught here.
+	''' Returns what IObj.RegistItem reports, or 0 when dcObj is Nothing or the call fails.
 	''' </summary>
 	Public Function RegistItem(ByVal bstrName As String, ByVal arItemName As System.Array) As Integer
 		Dim nRes As Integer = 0
@@ -548,9 +541,7 @@ Public Class CGearList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				' Passing the array as Object lets COM interop marshal it as a VARIANT holding a
-				' SAFEARRAY.
-				nRes = IObj.RegistItem(bstrName.ToString, CType(arItemName, Object))
+				nRes = IObj.RegistItem(bstrName, arItemName)
 			Catch exc As COMException
 				Me.raise("IGearList_RegistItem", exc)
 			Finally
@@ -628,7 +619,7 @@ Public Class CGearData
 			Dim Str As String = ""
 			If Not dcObj Is Nothing Then
 				Try
-					Str = IObj.Item(CInt(n.ToString))
+					Str = IObj.Item(n)
 				Catch exc As COMException
 					Me.raise("IGearData_get_Item", exc)
 				Finally
