@@ -252,7 +252,7 @@ Public Class CRegistrationList
 					End If
 					' Each read builds a new wrapper around the returned object. The result is
 					' Nothing when dcObj is Nothing or the call fails.
-					rd = New CRegistrationData(CType(IObj.KindData(nIdx), DC_typesLib.RegistrationData))
+					rd = New CRegistrationData(IObj.KindData(nIdx))
 				Catch exc As COMException
 					Me.raise("IRegistrationList_get_KindData", exc)
 				Finally
@@ -264,21 +264,20 @@ Public Class CRegistrationList
 
 	Public ReadOnly Property Visible(ByVal nIdx As Integer) As Boolean
 		Get
-			Dim bBool As Integer = 0
+			Dim bBool As Boolean = False
 			If Not dcObj Is Nothing Then
 				Try
 					If Not lastException Is Nothing Then
 						ClearLastException()
 					End If
-					' CInt(True) is -1 and CBool(-1) is True. When dcObj is Nothing, or after a
-					' failure if raise returns, bBool stays 0, which reads as False.
-					bBool = CInt(IObj.Visible(nIdx))
+					' When dcObj is Nothing, or after a failure if raise returns, bBool stays False.
+					bBool = IObj.Visible(nIdx)
 				Catch exc As COMException
 					Me.raise("IRegistrationList_get_Visible", exc)
 				Finally
 				End Try
 			End If
-			Visible = CBool(bBool)
+			Visible = bBool
 		End Get
 	End Property
 
@@ -296,7 +295,7 @@ Public Class CRegistrationList
 				Finally
 				End Try
 			End If
-			Return CStr(Str)
+			Return Str
 		End Get
 	End Property
 
@@ -387,7 +386,7 @@ Public Class CRegistrationData
 				End Try
 			End If
 			' Returns an empty string, not Nothing, when dcObj is Nothing or the call fails.
-			KindName = CStr(Str)
+			KindName = Str
 		End Get
 	End Property
 
@@ -417,7 +416,7 @@ Public Class CRegistrationData
 				Finally
 				End Try
 			End If
-			Item = CStr(Str)
+			Item = Str
 		End Get
 		Set(ByVal Value As String)
 			If Not dcObj Is Nothing Then
@@ -486,7 +485,7 @@ Public Class CGearList
 					If Not lastException Is Nothing Then
 						ClearLastException()
 					End If
-					ndata = New CGearData(CType(IObj.Item(nIdx), DC_typesLib.GearData))
+					ndata = New CGearData(IObj.Item(nIdx))
 				Catch exc As COMException
 					Me.raise("IGearList_Item", exc)
 				Finally
@@ -593,7 +592,7 @@ Public Class CGearData
 				Finally
 				End Try
 			End If
-			Name = CStr(Str)
+			Name = Str
 		End Get
 	End Property
 
@@ -610,7 +609,7 @@ Public Class CGearData
 				Finally
 				End Try
 			End If
-			Count = CStr(Str)
+			Count = Str
 		End Get
 	End Property
 
@@ -625,7 +624,7 @@ Public Class CGearData
 				Finally
 				End Try
 			End If
-			Item = CStr(Str)
+			Item = Str
 		End Get
 		Set(ByVal Value As String)
 			If Not dcObj Is Nothing Then
