@@ -11,7 +11,7 @@ Public Class CDCPageSetupRegs
 
     Private Const REGS_PAGESETUP As String = "Software\Microsoft\Internet Explorer\PageSetup"
     Private Const PS_HEADER As String = "header"
-    Private Const PS_HOOTER As String = "footer"
+    Private Const PS_FOOTER As String = "footer"
     Private Const PS_MARGIN_LEFT As String = "margin_left"
     Private Const PS_MARGIN_TOP As String = "margin_top"
     Private Const PS_MARGIN_RIGHT As String = "margin_right"
@@ -36,7 +36,7 @@ Public Class CDCPageSetupRegs
         Dim regs As RegistryKey = Registry.CurrentUser.OpenSubKey(REGS_PAGESETUP)
         If regs IsNot Nothing Then
             m_header = regs.GetValue(PS_HEADER, "")
-            m_footer = regs.GetValue(PS_HOOTER, "")
+            m_footer = regs.GetValue(PS_FOOTER, "")
             m_margin_left = regs.GetValue(PS_MARGIN_LEFT, "0")
             m_margin_top = regs.GetValue(PS_MARGIN_TOP, "0")
             m_margin_right = regs.GetValue(PS_MARGIN_RIGHT, "0")
@@ -68,7 +68,7 @@ Public Class CDCPageSetupRegs
         Dim regs As RegistryKey = Registry.CurrentUser.OpenSubKey(REGS_PAGESETUP, True)
         If regs IsNot Nothing Then
             regs.SetValue(PS_HEADER, header)
-            regs.SetValue(PS_HOOTER, footer)
+            regs.SetValue(PS_FOOTER, footer)
             regs.SetValue(PS_MARGIN_LEFT, mleft)
             regs.SetValue(PS_MARGIN_TOP, mtop)
             regs.SetValue(PS_MARGIN_RIGHT, mright)
