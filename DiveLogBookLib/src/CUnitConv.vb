@@ -16,10 +16,10 @@ Public Class CUnitConv
         Return 5 * (f - 32) / 9
     End Function
 
-    Function litter2cuft(ByVal l As Double) As Double
+    Function liter2cuft(ByVal l As Double) As Double
         Return l * 0.0353
     End Function
-    Function cuft2litter(ByVal c As Double) As Double
+    Function cuft2liter(ByVal c As Double) As Double
         Return c * 28.3168466
     End Function
 

@@ -1949,8 +1949,8 @@ Partial Public Class DC_graph
                 Else
                     Dim objUC As New CUnitConv
                     Dim dOP, ss As Double
-                    ss = objUC.litter2cuft(d3)
-                    d5 = objUC.litter2cuft(d5)
+                    ss = objUC.liter2cuft(d3)
+                    d5 = objUC.liter2cuft(d5)
                     ' A zero OP is replaced by the start pressure, and this write goes into the
                     ' shared simulation data.
                     If 0 = simInit.OP(mix) Then

@@ -469,7 +469,7 @@ Partial Public Class DC_loginfo
         Select Case strKind
             Case "DEPTH" : Return If(bBack, m_objUnitCnv.ft2m(dValue), m_objUnitCnv.m2ft(dValue))
             Case "TEMP" : Return If(bBack, m_objUnitCnv.F2C(dValue), m_objUnitCnv.C2F(dValue))
-            Case "CAPACITY" : Return If(bBack, m_objUnitCnv.cuft2litter(dValue), m_objUnitCnv.litter2cuft(dValue))
+            Case "CAPACITY" : Return If(bBack, m_objUnitCnv.cuft2liter(dValue), m_objUnitCnv.liter2cuft(dValue))
             Case "PRESSURE" : Return If(bBack, m_objUnitCnv.psi2bar(dValue), m_objUnitCnv.bar2psi(dValue))
             Case Else : Return If(bBack, m_objUnitCnv.lb2kg(dValue), m_objUnitCnv.kg2lb(dValue))
         End Select

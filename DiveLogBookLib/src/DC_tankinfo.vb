@@ -159,14 +159,14 @@ Public Class DC_tankinfo
 
                     Me.txTank.MaxLength = 4
                     Me.txTank.Text = CInt(m_TankSize / 100).ToString
-                    tmpSndDepth = CDbl(Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
+                    tmpSndDepth = CDbl(Me.m_objUnitCnv.liter2cuft(m_TankSize) / 100).ToString("F2")
                     Me.txTank.Text = tmpSndDepth.ToString("F2")
 
                     Me.txTank.Text = txTank.Text.Substring(0, 4)
                     If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "."c.ToString Then
                         Me.txTank.Text = Me.txTank.Text.Substring(0, Me.txTank.Text.Length - 1)
                     End If
-                    Me.txSAC.Text = CStr(CDbl(Me.m_objUnitCnv.litter2cuft(m_SACRate) / 100).ToString("F2"))
+                    Me.txSAC.Text = CStr(CDbl(Me.m_objUnitCnv.liter2cuft(m_SACRate) / 100).ToString("F2"))
                     Me.txSAC.Text = txSAC.Text.Substring(0, 4)
                     If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "."c.ToString Then
                         Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
@@ -247,14 +247,14 @@ Public Class DC_tankinfo
 
                 ' The entered value is scaled by 100 before conversion so it compares with the
                 ' stored litres ×100.
-                If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> CInt(m_TankSize) Then
-                    m_TankSize = CInt(Me.m_objUnitCnv.cuft2litter(maxVol * 100))
+                If Me.m_objUnitCnv.cuft2liter(maxVol * 100) <> CInt(m_TankSize) Then
+                    m_TankSize = CInt(Me.m_objUnitCnv.cuft2liter(maxVol * 100))
                 End If
 
             End If
             ' The box is always rebuilt from m_TankSize, so rejected input reverts to the last
             ' accepted value.
-            Me.txTank.Text = CDbl(Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
+            Me.txTank.Text = CDbl(Me.m_objUnitCnv.liter2cuft(m_TankSize) / 100).ToString("F2")
             Me.txTank.Text = txTank.Text.Substring(0, 4)
             If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "."c.ToString Then
                 Me.txTank.Text = Me.txTank.Text.Substring(0, Me.txTank.Text.Length - 1)
@@ -374,12 +374,12 @@ Public Class DC_tankinfo
         Else
             If Me.txSAC.Text.Contains(","c.ToString) = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
 
-                If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> m_SACRate Then
-                    m_SACRate = Me.m_objUnitCnv.cuft2litter(maxVol * 100)
+                If Me.m_objUnitCnv.cuft2liter(maxVol * 100) <> m_SACRate Then
+                    m_SACRate = Me.m_objUnitCnv.cuft2liter(maxVol * 100)
                 End If
 
             End If
-            Me.txSAC.Text = CDbl(Me.m_objUnitCnv.litter2cuft(m_SACRate) / 100).ToString("F2")
+            Me.txSAC.Text = CDbl(Me.m_objUnitCnv.liter2cuft(m_SACRate) / 100).ToString("F2")
             Me.txSAC.Text = txSAC.Text.Substring(0, 4)
             If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "."c.ToString Then
                 Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
