@@ -41,9 +41,9 @@ Public Class CDC
         lastException = ex
 
         Dim title As String = "DC Error"
-        Dim msgbox As New CDCLocalize(True, False)
-        If Not msgbox Is Nothing Then
-            title = msgbox.GetDCString("ID_MSGBOX_TITLE")
+        Dim objLocalize As New CDCLocalize(True, False)
+        If Not objLocalize Is Nothing Then
+            title = objLocalize.GetDCString("ID_MSGBOX_TITLE")
         End If
 
         Dim sb As New StringBuilder
@@ -59,9 +59,9 @@ Public Class CDC
     Protected Function raise(ByVal msg As String) As Boolean
         Dim title As String = "DC Error"
 
-        Dim msgbox As New CDCLocalize(True, False)
-        If Not msgbox Is Nothing Then
-            title = msgbox.GetDCString("ID_MSGBOX_TITLE")
+        Dim objLocalize As New CDCLocalize(True, False)
+        If Not objLocalize Is Nothing Then
+            title = objLocalize.GetDCString("ID_MSGBOX_TITLE")
         End If
 
         Dim sb As New StringBuilder
@@ -79,9 +79,9 @@ Public Class CDC
 
         Dim title As String = "DC Error"
 
-        Dim msgbox As New CDCLocalize(True, False)
-        If Not msgbox Is Nothing Then
-            title = msgbox.GetDCString("ID_MSGBOX_TITLE")
+        Dim objLocalize As New CDCLocalize(True, False)
+        If Not objLocalize Is Nothing Then
+            title = objLocalize.GetDCString("ID_MSGBOX_TITLE")
         End If
 
         Dim sb As New StringBuilder
@@ -115,9 +115,9 @@ Public Class CDC
         If (Not lastException Is Nothing) Then
             If (lastException.ErrorCode <> 0) Then
                 Dim title As String = "DiveLogBook"
-                Dim msgbox As New CDCLocalize(True, False)
-                If Not msgbox Is Nothing Then
-                    title = msgbox.GetDCString("ID_MSGBOX_TITLE")
+                Dim objLocalize As New CDCLocalize(True, False)
+                If Not objLocalize Is Nothing Then
+                    title = objLocalize.GetDCString("ID_MSGBOX_TITLE")
                 End If
                 Dim txt As String
                 Dim sb As New StringBuilder
@@ -125,7 +125,7 @@ Public Class CDC
                 txt = Me.ErrCodeToLocalizeKey(lastException.ErrorCode)
                 ' An empty key means no localized text, so the raw ErrorCode is shown instead.
                 If (txt.Length > 0) Then
-                    sb.Append(msgbox.GetDCString(txt))
+                    sb.Append(objLocalize.GetDCString(txt))
                 Else
                     sb.Append("Technical code: ")
                     sb.Append(lastException.ErrorCode)
