@@ -51,7 +51,7 @@ Public Class CDCData
         Catch ex As System.Runtime.InteropServices.COMException
             ' Unlike SaveLogData, lastException is set here only when the error is not displayed.
             If bDispErr Then
-                raise("IData_New", (ex))
+                raise("IData_New", ex)
             Else
                 lastException = ex
             End If
@@ -85,11 +85,11 @@ Public Class CDCData
                     ClearLastException()
                 End If
 
-                IObj.Initial(ModelName.ToString)
+                IObj.Initial(ModelName)
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_Initial", (ex))
+                raise("IData_Initial", ex)
 
             Finally
 
@@ -114,7 +114,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_Terminate", (ex))
+                raise("IData_Terminate", ex)
 
             Finally
 
@@ -137,7 +137,7 @@ Public Class CDCData
                     strPlugInFolder = IObj.PlugInFolder
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_get_PlugInFolder", (ex))
+                    raise("IData_get_PlugInFolder", ex)
 
                 Finally
 
@@ -162,7 +162,7 @@ Public Class CDCData
                 bIsSameStartTimeLogDataExisting = IObj.IsSameStartTimeLogDataExisting(objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_IsSameStartTimeLogDataExisting", (ex))
+                raise("IData_IsSameStartTimeLogDataExisting", ex)
 
             Finally
 
@@ -194,7 +194,7 @@ Public Class CDCData
             Catch ex As System.Runtime.InteropServices.COMException
                 lastException = ex
                 If bDispErr Then
-                    raise("IData_SaveLogData", (ex))
+                    raise("IData_SaveLogData", ex)
                 End If
 
             Finally
@@ -231,7 +231,7 @@ Public Class CDCData
                 lastException = ex
 
                 If bDispErr Then
-                    raise("IData_UpdateLogData", (ex))
+                    raise("IData_UpdateLogData", ex)
                 End If
 
             Finally
@@ -268,7 +268,7 @@ Public Class CDCData
                 lastException = ex
 
                 If bDispErr Then
-                    raise("IData_GetProduct", (ex))
+                    raise("IData_GetProduct", ex)
                 End If
 
             Finally
@@ -293,7 +293,7 @@ Public Class CDCData
                     lDataFileCount = IObj.DataFileCount
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_DataFileCount", (ex))
+                    raise("IData_DataFileCount", ex)
 
                 Finally
 
@@ -320,7 +320,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_LogInfo", (ex))
+                raise("IData_LogInfo", ex)
 
             Finally
 
@@ -347,7 +347,7 @@ Public Class CDCData
                     End If
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_DefaultDataFolder", (ex))
+                    raise("IData_DefaultDataFolder", ex)
 
                 Finally
 
@@ -371,7 +371,7 @@ Public Class CDCData
                     End If
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_get_DataFolder", (ex))
+                    raise("IData_get_DataFolder", ex)
 
                 Finally
 
@@ -393,7 +393,7 @@ Public Class CDCData
                     End If
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_put_DataFolder", (ex))
+                    raise("IData_put_DataFolder", ex)
 
                 Finally
 
@@ -416,7 +416,7 @@ Public Class CDCData
                     lNextDiveNo = IObj.NextDiveNo
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_get_NextDiveNo", (ex))
+                    raise("IData_get_NextDiveNo", ex)
 
                 Finally
 
@@ -435,7 +435,7 @@ Public Class CDCData
                     IObj.NextDiveNo = value
 
                 Catch ex As System.Runtime.InteropServices.COMException
-                    raise("IData_put_NextDiveNo", (ex))
+                    raise("IData_put_NextDiveNo", ex)
 
                 Finally
 
@@ -461,7 +461,7 @@ Public Class CDCData
                 objLogData = New CLogData(IObj.GetDataFileObject(strFileName))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetDataFileObject", (ex))
+                raise("IData_GetDataFileObject", ex)
 
             Finally
 
@@ -487,7 +487,7 @@ Public Class CDCData
                 objLogData = New CLogData(IObj.GetDataFileObjectAt(nIndex))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetDataFileObject", (ex))
+                raise("IData_GetDataFileObject", ex)
 
             Finally
 
@@ -511,12 +511,11 @@ Public Class CDCData
                     ClearLastException()
                 End If
 
-                ' The index is passed to the component as its decimal text. The function always
-                ' returns 0, whatever the outcome.
-                IObj.RemoveDataFile(nIndex.ToString)
+                ' The function always returns 0, whatever the outcome.
+                IObj.RemoveDataFile(nIndex)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_RemoveDataFile", (ex))
+                raise("IData_RemoveDataFile", ex)
 
             Finally
 
@@ -548,11 +547,11 @@ Public Class CDCData
 
                 ' The component fills LogDatas through the ByRef argument. It stays Nothing when
                 ' there is no component or the import fails.
-                IObj.ImportDataFile(FileName.ToString, LogDatas)
+                IObj.ImportDataFile(FileName, LogDatas)
 
             Catch ex As System.Runtime.InteropServices.COMException
                 If bDispErr Then
-                    raise("IData_ImportDataFile", (ex))
+                    raise("IData_ImportDataFile", ex)
                 Else
                     lastException = ex
                 End If
@@ -583,7 +582,7 @@ Public Class CDCData
                 objGarbage = New CGarbage(IObj.GetGarbage())
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetGarbage", (ex))
+                raise("IData_GetGarbage", ex)
 
             Finally
 
@@ -615,12 +614,11 @@ Public Class CDCData
                     ClearLastException()
                 End If
 
-                ' The mode is passed as its decimal text.
-                objLogData = New CLogData(IObj.MakeNewDataFileObject(strModel.ToString, lMode.ToString))
+                objLogData = New CLogData(IObj.MakeNewDataFileObject(strModel, lMode))
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_MakeNewDataFileObject", (ex))
+                raise("IData_MakeNewDataFileObject", ex)
 
             Finally
 
@@ -649,7 +647,7 @@ Public Class CDCData
                 objSimulate = New CSimulate(IObj.GetSimulate())
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_getSimulate", (ex))
+                raise("IData_getSimulate", ex)
 
             Finally
 
@@ -680,7 +678,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
                 If bDispErr Then
-                    raise("IData_GetRegistrationList", (ex))
+                    raise("IData_GetRegistrationList", ex)
                 End If
 
             Finally
@@ -711,7 +709,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_GetGearList", (ex))
+                raise("IData_GetGearList", ex)
 
             Finally
 
@@ -739,7 +737,7 @@ Public Class CDCData
                 objEnvData = New CEnvData(IObj.GetEnvData())
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetEnvData", (ex))
+                raise("IData_GetEnvData", ex)
 
             Finally
 
@@ -774,7 +772,7 @@ Public Class CDCData
                 objPrintTemplate = New CPrintTemplate(IObj.GetPrintTemplate(strCulture))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetPrintTemplate", (ex))
+                raise("IData_GetPrintTemplate", ex)
 
             Finally
 
@@ -804,11 +802,11 @@ Public Class CDCData
 
             ' This does not clear lastException first, unlike the data-access methods.
             Try
-                IObj.MakePrintForm(Template.ToString, PrintForm.ToString, lNo, _
+                IObj.MakePrintForm(Template, PrintForm, lNo, _
                                  bMapPrint, objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_MakePrintForm", (ex))
+                raise("IData_MakePrintForm", ex)
 
             End Try
         End If
@@ -838,7 +836,7 @@ Public Class CDCData
                 objPrintTemplate = New CPrintTemplate(IObj.GetSimPrintTemplate(strCulture))
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetSimPrintTemplate", (ex))
+                raise("IData_GetSimPrintTemplate", ex)
 
             Finally
 
@@ -869,7 +867,7 @@ Public Class CDCData
                 IObj.MakeSimPrintForm(Template, PrintForm, strSimName, objSimIniData.IObj, objSimData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_MakeSimPrintForm", (ex))
+                raise("IData_MakeSimPrintForm", ex)
 
             End Try
         End If
@@ -887,18 +885,18 @@ Public Class CDCData
     ' 機能説明 : 
     ' 備考     : 
     ' -----------------------------------------------------------------------------
-    Public Sub GetAirConsumption(ByVal IMode As Integer, ByRef AirComsumption As Integer, ByRef Surface As Double, ByVal objLogData As CLogData)
+    Public Sub GetAirConsumption(ByVal lTankNo As Integer, ByRef AirConsumption As Integer, ByRef Surface As Double, ByVal objLogData As CLogData)
 
         If Not dcObj Is Nothing Then
             Try
 
                 ' The ByRef outputs are left unchanged when there is no component or the call
                 ' fails.
-                IObj.GetAirConsumption(IMode, AirComsumption, Surface, objLogData.IObj)
+                IObj.GetAirConsumption(lTankNo, AirConsumption, Surface, objLogData.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_GetAirConsumption", (ex))
+                raise("IData_GetAirConsumption", ex)
 
             End Try
 
@@ -931,7 +929,7 @@ Public Class CDCData
                                        plMaxDiveTime)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetFreeDiveTotal", (ex))
+                raise("IData_GetFreeDiveTotal", ex)
             End Try
         End If
     End Sub
@@ -953,7 +951,7 @@ Public Class CDCData
                 objCustomWorldTimes = New CCustomWorldTimes(IObj.GetCustomWorldTimes)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetCustomWorldTimes", (ex))
+                raise("IData_GetCustomWorldTimes", ex)
 
             Finally
 
@@ -983,7 +981,7 @@ Public Class CDCData
                     End If
                 End If
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_FindPrevDiveIndex", (ex))
+                raise("IData_FindPrevDiveIndex", ex)
             End Try
         End If
     End Function
@@ -1014,7 +1012,7 @@ Public Class CDCData
                     End If
                 End If
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_FindNextDiveIndex", (ex))
+                raise("IData_FindNextDiveIndex", ex)
             End Try
         End If
     End Function
@@ -1063,7 +1061,7 @@ Public Class CDCData
                 IObj.GetSurfTime(lLogListIndex, lPreLogListIndex, lDesat, lSurfaceHour, lSurfaceMinute)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetSurfTime", (ex))
+                raise("IData_GetSurfTime", ex)
             End Try
         End If
     End Sub
@@ -1222,7 +1220,7 @@ Public Class CDCData
                     End If
                 Loop
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_UpdatePGTList", (ex))
+                raise("IData_UpdatePGTList", ex)
             End Try
         End If
     End Sub
@@ -1281,15 +1279,15 @@ Public Class CDCData
         ' With no profile samples, PGTStart and OLIStart are left as read.
         If (LogData.ProfileDataCount > 0) Then
             Dim SG As CDCCalcGetOLISurfaceParam = Nothing
-            ' Despite its name, iHour holds the whole surface interval in minutes. For example, 1
-            ' h 5 min gives 1 * 60 + 5 = 65.
-            Dim iHour As Integer = lSurfaceHour * 60 + lSurfaceMinute
+            ' iSurfaceTotalMin holds the whole surface interval in minutes. For example, 1 h 5
+            ' min gives 1 * 60 + 5 = 65.
+            Dim iSurfaceTotalMin As Integer = lSurfaceHour * 60 + lSurfaceMinute
             ' Only intervals longer than 10 minutes go through the surface steps. Intervals of 1
             ' to 10 minutes fall to the Else branch and copy the previous end values unchanged.
-            If (iHour > 10) Then
-                ' GetOLISurface is called iHour - 10 times, so 65 minutes gives 55 calls. Only the
-                ' last result in SG is kept and copied into the start values below.
-                For i = 10 To iHour - 1
+            If (iSurfaceTotalMin > 10) Then
+                ' GetOLISurface is called iSurfaceTotalMin - 10 times, so 65 minutes gives 55
+                ' calls. Only the last result in SG is kept and copied into the start values below.
+                For i = 10 To iSurfaceTotalMin - 1
                     SG = Nothing
                     SG = objDCDataCalc.GetOLISurface(LogData.AltitudeRank, LogData.MIXMode, True)
                 Next
@@ -1297,7 +1295,7 @@ Public Class CDCData
                     LogData.PGTStart(i) = SG.PGTSend(i)
                 Next
                 LogData.OLIStart = SG.OLISend
-            ElseIf (0 = iHour) Then
+            ElseIf (0 = iSurfaceTotalMin) Then
                 ' This is the previous dive's end time. Free-mode DiveTime is added as seconds and
                 ' other modes as minutes, so 10:00 plus 45 gives 10:45 outside free mode and
                 ' 10:00:45 in free mode.
@@ -1338,7 +1336,7 @@ Public Class CDCData
                 IObj.ListFromSelectIndexNo(SelectIndexNo)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_ListFromSelectIndexNo", (ex))
+                raise("IData_ListFromSelectIndexNo", ex)
 
             End Try
         End If
@@ -1361,7 +1359,7 @@ Public Class CDCData
 
             Catch ex As System.Runtime.InteropServices.COMException
 
-                raise("IData_SetCurrentProduct", (ex))
+                raise("IData_SetCurrentProduct", ex)
 
             End Try
 
@@ -1390,7 +1388,7 @@ Public Class CDCData
                 CheckSampling = IObj.CheckSampling(lSampling, lDiveMode, objProductInfo.IObj)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_CheckSampling", (ex))
+                raise("IData_CheckSampling", ex)
 
             End Try
         End If
@@ -1408,7 +1406,7 @@ Public Class CDCData
                 IObj.ResetModel(ModelName)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_ResetModel", (ex))
+                raise("IData_ResetModel", ex)
 
             End Try
 
@@ -1430,7 +1428,7 @@ Public Class CDCData
                 GetMaker = IObj.GetMaker(ModelName)
 
             Catch ex As System.Runtime.InteropServices.COMException
-                raise("IData_GetMaker", (ex))
+                raise("IData_GetMaker", ex)
 
             End Try
 

@@ -252,7 +252,7 @@ Public Class CRegistrationList
 					End If
 					' Each read builds a new wrapper around the returned object. The result is
 					' Nothing when dcObj is Nothing or the call fails.
-					rd = New CRegistrationData(CType(IObj.KindData(nIdx), DC_typesLib.RegistrationData))
+					rd = New CRegistrationData(IObj.KindData(nIdx))
 				Catch exc As COMException
 					Me.raise("IRegistrationList_get_KindData", exc)
 				Finally
@@ -264,21 +264,20 @@ Public Class CRegistrationList
 
 	Public ReadOnly Property Visible(ByVal nIdx As Integer) As Boolean
 		Get
-			Dim bBool As Integer = 0
+			Dim bBool As Boolean = False
 			If Not dcObj Is Nothing Then
 				Try
 					If Not lastException Is Nothing Then
 						ClearLastException()
 					End If
-					' CInt(True) is -1 and CBool(-1) is True. When dcObj is Nothing, or after a
-					' failure if raise returns, bBool stays 0, which reads as False.
-					bBool = CInt(IObj.Visible(nIdx))
+					' When dcObj is Nothing, or after a failure if raise returns, bBool stays False.
+					bBool = IObj.Visible(nIdx)
 				Catch exc As COMException
 					Me.raise("IRegistrationList_get_Visible", exc)
 				Finally
 				End Try
 			End If
-			Visible = CBool(bBool)
+			Visible = bBool
 		End Get
 	End Property
 
@@ -296,7 +295,7 @@ Public Class CRegistrationList
 				Finally
 				End Try
 			End If
-			Return CStr(Str)
+			Return Str
 		End Get
 	End Property
 
@@ -306,10 +305,7 @@ Public Class CRegistrationList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				' Only COMException is caught, so a Nothing bstrName throws NullReferenceException
-				' from ToString straight to the caller. CInt(lKindIndex.ToString) gives back the
-				' same integer, e.g. 3 becomes "3" and then 3.
-				IObj.AddItem(CInt(lKindIndex.ToString), bstrName.ToString)
+				IObj.AddItem(lKindIndex, bstrName)
 			Catch exc As COMException
 				Me.raise("IRegistrationList_AddItem", exc)
 			Finally
@@ -323,8 +319,7 @@ Public Class CRegistrationList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				' A Nothing bstrNewName throws NullReferenceException, which is not caught here.
-				IObj.ChangeItem(CInt(lKindIndex.ToString), CInt(lIndex.ToString), bstrNewName.ToString)
+				IObj.ChangeItem(lKindIndex, lIndex, bstrNewName)
 			Catch exc As COMException
 				Me.raise("IRegistrationList_ChangeItem", exc)
 			Finally
@@ -338,7 +333,7 @@ Public Class CRegistrationList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				IObj.DeleteItem(CInt(lKindIndex.ToString), CInt(lIndex.ToString))
+				IObj.DeleteItem(lKindIndex, lIndex)
 			Catch exc As COMException
 				Me.raise("IRegistrationList_DeleteItem", exc)
 			Finally
@@ -391,7 +386,7 @@ Public Class CRegistrationData
 				End Try
 			End If
 			' Returns an empty string, not Nothing, when dcObj is Nothing or the call fails.
-			KindName = CStr(Str)
+			KindName = Str
 		End Get
 	End Property
 
@@ -415,19 +410,17 @@ Public Class CRegistrationData
 			Dim Str As String = ""
 			If Not dcObj Is Nothing Then
 				Try
-					Str = IObj.Item(CInt(n.ToString))
+					Str = IObj.Item(n)
 				Catch exc As COMException
 					Me.raise("IRegistrationData_get_Item", exc)
 				Finally
 				End Try
 			End If
-			Item = CStr(Str)
+			Item = Str
 		End Get
 		Set(ByVal Value As String)
 			If Not dcObj Is Nothing Then
 				Try
-					' The setter passes n straight through. The getter's CInt(n.ToString) yields
-					' the same value.
 					IObj.Item(n) = Value
 				Catch exc As COMException
 					Me.raise("IRegistrationData_put_Item", exc)
@@ -492,7 +485,7 @@ Public Class CGearList
 					If Not lastException Is Nothing Then
 						ClearLastException()
 					End If
-					ndata = New CGearData(CType(IObj.Item(nIdx), DC_typesLib.GearData))
+					ndata = New CGearData(IObj.Item(nIdx))
 				Catch exc As COMException
 					Me.raise("IGearList_Item", exc)
 				Finally
@@ -512,7 +505,7 @@ Public Class CGearList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				IObj.DeleteItem(CInt(Index.ToString))
+				IObj.DeleteItem(Index)
 			Catch exc As COMException
 				Me.raise("IGearList_DeleteItem", exc)
 			Finally
@@ -527,7 +520,7 @@ Public Class CGearList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				IObj.ChangeItem(CInt(lIndex.ToString), bstrNewName.ToString)
+				IObj.ChangeItem(lIndex, bstrNewName)
 			Catch exc As COMException
 				Me.raise("IGearList_ChangeItem", exc)
 			Finally
@@ -537,8 +530,7 @@ Public Class CGearList
 	End Function
 
 	''' <summary>
-	''' Returns what IObj.RegistItem reports, or 0 when dcObj is Nothing or the call fails. A
-	''' Nothing bstrName throws NullReferenceException, which is not caught here.
+	''' Returns what IObj.RegistItem reports, or 0 when dcObj is Nothing or the call fails.
 	''' </summary>
 	Public Function RegistItem(ByVal bstrName As String, ByVal arItemName As System.Array) As Integer
 		Dim nRes As Integer = 0
@@ -548,9 +540,7 @@ Public Class CGearList
 				If Not lastException Is Nothing Then
 					ClearLastException()
 				End If
-				' Passing the array as Object lets COM interop marshal it as a VARIANT holding a
-				' SAFEARRAY.
-				nRes = IObj.RegistItem(bstrName.ToString, CType(arItemName, Object))
+				nRes = IObj.RegistItem(bstrName, arItemName)
 			Catch exc As COMException
 				Me.raise("IGearList_RegistItem", exc)
 			Finally
@@ -602,7 +592,7 @@ Public Class CGearData
 				Finally
 				End Try
 			End If
-			Name = CStr(Str)
+			Name = Str
 		End Get
 	End Property
 
@@ -619,7 +609,7 @@ Public Class CGearData
 				Finally
 				End Try
 			End If
-			Count = CStr(Str)
+			Count = Str
 		End Get
 	End Property
 
@@ -628,13 +618,13 @@ Public Class CGearData
 			Dim Str As String = ""
 			If Not dcObj Is Nothing Then
 				Try
-					Str = IObj.Item(CInt(n.ToString))
+					Str = IObj.Item(n)
 				Catch exc As COMException
 					Me.raise("IGearData_get_Item", exc)
 				Finally
 				End Try
 			End If
-			Item = CStr(Str)
+			Item = Str
 		End Get
 		Set(ByVal Value As String)
 			If Not dcObj Is Nothing Then
