@@ -27,7 +27,7 @@ Partial Class DC_calcresult
         Me.lbNDL = New System.Windows.Forms.Label
         Me.lbDiveTime = New System.Windows.Forms.Label
         Me.tbRP = New System.Windows.Forms.TextBox
-        Me.tbOLI = New System.Windows.Forms.TextBox
+        Me.tbPGT = New System.Windows.Forms.TextBox
         Me.tbCurDepth = New System.Windows.Forms.TextBox
         Me.tbMaxDepth = New System.Windows.Forms.TextBox
         Me.tbNDL = New System.Windows.Forms.TextBox
@@ -47,7 +47,7 @@ Partial Class DC_calcresult
         Me.pnlCalcRes.Controls.Add(Me.lbNDL)
         Me.pnlCalcRes.Controls.Add(Me.lbDiveTime)
         Me.pnlCalcRes.Controls.Add(Me.tbRP)
-        Me.pnlCalcRes.Controls.Add(Me.tbOLI)
+        Me.pnlCalcRes.Controls.Add(Me.tbPGT)
         Me.pnlCalcRes.Controls.Add(Me.tbCurDepth)
         Me.pnlCalcRes.Controls.Add(Me.tbMaxDepth)
         Me.pnlCalcRes.Controls.Add(Me.tbNDL)
@@ -136,14 +136,14 @@ Partial Class DC_calcresult
         Me.tbRP.TabIndex = 11
         Me.tbRP.Visible = False
         '
-        'tbOLI
+        'tbPGT
         '
-        Me.tbOLI.Font = New System.Drawing.Font("Lucida Sans Unicode", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.tbOLI.Location = New System.Drawing.Point(112, 89)
-        Me.tbOLI.Name = "tbOLI"
-        Me.tbOLI.ReadOnly = True
-        Me.tbOLI.Size = New System.Drawing.Size(74, 21)
-        Me.tbOLI.TabIndex = 9
+        Me.tbPGT.Font = New System.Drawing.Font("Lucida Sans Unicode", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbPGT.Location = New System.Drawing.Point(112, 89)
+        Me.tbPGT.Name = "tbPGT"
+        Me.tbPGT.ReadOnly = True
+        Me.tbPGT.Size = New System.Drawing.Size(74, 21)
+        Me.tbPGT.TabIndex = 9
         '
         'tbCurDepth
         '
@@ -201,7 +201,7 @@ Partial Class DC_calcresult
     End Sub
     Friend WithEvents pnlCalcRes As System.Windows.Forms.Panel
     Friend WithEvents lbDiveTime As System.Windows.Forms.Label
-    Friend WithEvents tbOLI As System.Windows.Forms.TextBox
+    Friend WithEvents tbPGT As System.Windows.Forms.TextBox
     Friend WithEvents tbCurDepth As System.Windows.Forms.TextBox
     Friend WithEvents tbMaxDepth As System.Windows.Forms.TextBox
     Friend WithEvents tbNDL As System.Windows.Forms.TextBox

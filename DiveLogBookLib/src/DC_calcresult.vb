@@ -59,12 +59,12 @@ Public Class DC_calcresult
             lbNDL.Visible = True
             tbNDL.Visible = True
             lbPGT.Visible = True
-            tbOLI.Visible = True
+            tbPGT.Visible = True
         Else
             lbNDL.Visible = False
             tbNDL.Visible = False
             lbPGT.Visible = False
-            tbOLI.Visible = False
+            tbPGT.Visible = False
         End If
     End Sub
 End Class

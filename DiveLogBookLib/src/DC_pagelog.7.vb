@@ -194,7 +194,7 @@ Partial Public Class DC_pagelog
         ' "F1" rounds to one decimal, so 12.36 shows as "12.4".
         dcCalcResult.tbCurDepth.Text = e.depth.ToString("F1")
         dcCalcResult.tbMaxDepth.Text = e.maxDepth.ToString("F1")
-        dcCalcResult.tbOLI.Text = e.PGT.ToString()
+        dcCalcResult.tbPGT.Text = e.PGT.ToString()
         dcCalcResult.tbNDL.Text = e.NDL.ToString()
 
         ' e.second is a total number of seconds. For example, 3725 displays as "01:02:05".

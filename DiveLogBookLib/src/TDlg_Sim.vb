@@ -263,7 +263,7 @@ Public Class TDlg_Sim
     Private Sub dcGraph_SelChangeSimProfile(ByVal sender As Object, ByVal e As SimulationEventArgs) Handles dcGraph.SelChangeSimProfile
         dcCalcResult.tbCurDepth.Text = e.depth.ToString("F1")
         dcCalcResult.tbMaxDepth.Text = e.maxDepth.ToString("F1")
-        dcCalcResult.tbOLI.Text = e.PGT.ToString()
+        dcCalcResult.tbPGT.Text = e.PGT.ToString()
         dcCalcResult.tbNDL.Text = e.NDL.ToString()
         dcCalcResult.tbDiveTime.Text = New TimeSpan(0, 0, e.second).ToString()
         dcCalcResult.tbRP.Text = e.resP.ToString("F0")
