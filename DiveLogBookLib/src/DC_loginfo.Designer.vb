@@ -57,7 +57,7 @@ Partial Class DC_loginfo
         Me.txOLI = New System.Windows.Forms.TextBox
         Me.txPGT = New System.Windows.Forms.TextBox
         Me.txSafetyFactor = New System.Windows.Forms.TextBox
-        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.pnlWaterType = New System.Windows.Forms.Panel
         Me.lbFreshWater = New System.Windows.Forms.Label
         Me.lbSeaWater = New System.Windows.Forms.Label
         Me.rbFreshWater = New System.Windows.Forms.RadioButton
@@ -162,7 +162,7 @@ Partial Class DC_loginfo
         Me.pnlComment.SuspendLayout()
         Me.pnlGearInfo.SuspendLayout()
         Me.pnlLogInfo.SuspendLayout()
-        Me.Panel1.SuspendLayout()
+        Me.pnlWaterType.SuspendLayout()
         Me.pnlDiveInfo.SuspendLayout()
         Me.ToolStrip1.SuspendLayout()
         CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -696,7 +696,7 @@ Partial Class DC_loginfo
         Me.pnlLogInfo.Controls.Add(Me.txOLI)
         Me.pnlLogInfo.Controls.Add(Me.txPGT)
         Me.pnlLogInfo.Controls.Add(Me.txSafetyFactor)
-        Me.pnlLogInfo.Controls.Add(Me.Panel1)
+        Me.pnlLogInfo.Controls.Add(Me.pnlWaterType)
         Me.pnlLogInfo.Controls.Add(Me.cmbSampling)
         Me.pnlLogInfo.Controls.Add(Me.cmbAltRank)
         Me.pnlLogInfo.Controls.Add(Me.txFreeMaxDepth)
@@ -792,16 +792,16 @@ Partial Class DC_loginfo
         Me.txSafetyFactor.TabIndex = 22
         Me.txSafetyFactor.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'Panel1
+        'pnlWaterType
         '
-        Me.Panel1.Controls.Add(Me.lbFreshWater)
-        Me.Panel1.Controls.Add(Me.lbSeaWater)
-        Me.Panel1.Controls.Add(Me.rbFreshWater)
-        Me.Panel1.Controls.Add(Me.rbSeaWater)
-        Me.Panel1.Location = New System.Drawing.Point(113, 120)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(199, 26)
-        Me.Panel1.TabIndex = 72
+        Me.pnlWaterType.Controls.Add(Me.lbFreshWater)
+        Me.pnlWaterType.Controls.Add(Me.lbSeaWater)
+        Me.pnlWaterType.Controls.Add(Me.rbFreshWater)
+        Me.pnlWaterType.Controls.Add(Me.rbSeaWater)
+        Me.pnlWaterType.Location = New System.Drawing.Point(113, 120)
+        Me.pnlWaterType.Name = "pnlWaterType"
+        Me.pnlWaterType.Size = New System.Drawing.Size(199, 26)
+        Me.pnlWaterType.TabIndex = 72
         '
         'lbFreshWater
         '
@@ -1838,8 +1838,8 @@ Partial Class DC_loginfo
         Me.pnlGearInfo.PerformLayout()
         Me.pnlLogInfo.ResumeLayout(False)
         Me.pnlLogInfo.PerformLayout()
-        Me.Panel1.ResumeLayout(False)
-        Me.Panel1.PerformLayout()
+        Me.pnlWaterType.ResumeLayout(False)
+        Me.pnlWaterType.PerformLayout()
         Me.pnlDiveInfo.ResumeLayout(False)
         Me.pnlDiveInfo.PerformLayout()
         Me.ToolStrip1.ResumeLayout(False)

@@ -40,7 +40,7 @@ Partial Public Class DC_loginfo
     Friend WithEvents lbDiveNum As System.Windows.Forms.Label
     Friend WithEvents cmbAltRank As System.Windows.Forms.ComboBox
     Friend WithEvents cmbSampling As System.Windows.Forms.ComboBox
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlWaterType As System.Windows.Forms.Panel
     Friend WithEvents liGearInfo As System.Windows.Forms.ListBox
     Friend WithEvents lbFreshWater As System.Windows.Forms.Label
     Friend WithEvents lbSeaWater As System.Windows.Forms.Label
@@ -297,7 +297,7 @@ Partial Public Class DC_loginfo
         txFO2_3.ReadOnly = Not (bEdit AndAlso m_tankUsed2)
         cmbAltRank.Enabled = bEdit
         cmbSampling.Enabled = bEdit
-        Panel1.Enabled = bEdit
+        pnlWaterType.Enabled = bEdit
 
         ' A free dive shows the day's free-dive totals where the gases are shown otherwise.
         If bFree Then m_objData.GetFreeDiveTotal(CUInt(idxLogList), nCount, dMaxDepth, nMaxTime)
