@@ -39,7 +39,7 @@ Partial Public Class DC_graph
         WornFinished
     End Enum
     ''' <summary>
-    ''' These are the log Mode values; 1 and 4 appear as bare numbers elsewhere.
+    ''' These are the log Mode values.
     ''' </summary>
     Enum DIVE_MODE
         dive = &H1
@@ -669,8 +669,8 @@ Partial Public Class DC_graph
             End If
 
             If m_objLog IsNot Nothing Then
-                ' Mode 4 equals DIVE_MODE.free. Free-dive logs get no PO2 scale.
-                If m_objLog.Mode <> 4 Then
+                ' Free-dive logs get no PO2 scale.
+                If m_objLog.Mode <> DIVE_MODE.free Then
                     g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(CInt(rc.Width + 10), gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
                 End If
             Else
@@ -696,7 +696,7 @@ Partial Public Class DC_graph
         g.RotateTransform(270)
 
         If m_objLog IsNot Nothing Then
-            If m_objLog.Mode <> 4 Then
+            If m_objLog.Mode <> DIVE_MODE.free Then
                 g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
             Else
                 g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, (rcBack.Width + 15), rcBack.Height, MARGIN_LEFT), sf)
@@ -1012,9 +1012,8 @@ Partial Public Class DC_graph
         d1 = (depth1 * 10)
         d2 = (depth2 * 10)
 
-        ' Mode 1 is DIVE_MODE.dive. Gauge and free-dive logs therefore never produce warnings;
-        ' simulations always can.
-        If m_graphMode = GRAPH_MODE.Simulation OrElse m_objLog.Mode = 1 Then
+        ' Gauge and free-dive logs never produce warnings; simulations always can.
+        If m_graphMode = GRAPH_MODE.Simulation OrElse m_objLog.Mode = DIVE_MODE.dive Then
             '警告状態 (上昇速度)
             'if check 2011.04.26
             Dim speed As Integer
@@ -2145,9 +2144,8 @@ Partial Public Class DC_graph
 
         If m_graphMode = GRAPH_MODE.Log Then
             If m_objLog IsNot Nothing Then
-                ' Mode 4 is DIVE_MODE.free. For free-dive logs Tissue is returned as Nothing
-                ' rather than empty.
-                If (m_objLog.Mode() = 4) Then           ' #0093
+                ' For free-dive logs Tissue is returned as Nothing rather than empty.
+                If (m_objLog.Mode() = DIVE_MODE.free) Then           ' #0093
                     Tissue = Nothing
                     Exit Sub
                 End If
