@@ -176,7 +176,7 @@ Partial Public Class DC_graph
     Dim m_desat As Integer           ' 浸水時間(min)
     Dim m_simMixMode As Integer
     Dim m_rgnData As Drawing.Region = Nothing
-    Dim m_maxPageTime As Integer = GRIDE_HI_FT_L
+    Dim m_maxPageTime As Integer = MAX_PAGE_TIME
 
     Dim m_Finished As DIVE_STATUS
     Dim m_PrevWarnFlag As UInt32 = 0
@@ -354,7 +354,7 @@ Partial Public Class DC_graph
                 m_timeGrideWidth = GRIDE_WIDTH
                 m_timeGrideWidth_M = GRIDE_WIDTH_M
                 m_timeGrideWidth_L = GRIDE_WIDTH_L
-                m_maxPageTime = GRIDE_HI_FT_L
+                m_maxPageTime = MAX_PAGE_TIME
             End If
 
             ' if check 2011.7.21
@@ -460,7 +460,7 @@ Partial Public Class DC_graph
 
 
         g.TranslateTransform(rc.Left, rc.Top)
-        rcBack = New Rectangle(0 - FRAME_WIDTH, 0, rc.Width + 1 + MAX_PAGE_LINE, rc.Height + 1 + FRAME_WIDTH)
+        rcBack = New Rectangle(0 - FRAME_WIDTH, 0, rc.Width + 1 + 2 * FRAME_WIDTH, rc.Height + 1 + FRAME_WIDTH)
         brushGrad2 = New Drawing2D.LinearGradientBrush(rcBack, Color.Yellow, Color.DarkOrange, Drawing2D.LinearGradientMode.ForwardDiagonal)
         g.FillRectangle(brushGrad2, rcBack)
 
@@ -1018,10 +1018,9 @@ Partial Public Class DC_graph
             'if check 2011.04.26
             Dim speed As Integer
             ' d1 and d2 are depths in decimetres. The allowed ascent rate depends on the depth
-            ' reached: 80 above 6 m (the value of MARGIN_BOTTOM), 160 from 18 m down, and 120 in
-            ' between, in dm/min.
+            ' reached: 80 above 6 m, 160 from 18 m down, and 120 in between, in dm/min.
             If d2 < 60.0# Then
-                speed = MARGIN_BOTTOM
+                speed = 8 * 10
             ElseIf d2 >= 180.0# Then
                 speed = 16 * 10
             Else
