@@ -538,7 +538,7 @@ Partial Public Class DC_graph
         Dim dSpanY As Double
         Dim sPO2 As String
         Dim brGrideBorder As Brush
-        height = CInt(Math.Truncate(rc.Height))
+        height = rc.Height
 
         Dim p As New Pen(Color.DarkCyan, 1)         ' ペンオブジェクト
         sfMinutesM = m_timeGrideWidth_M / m_samplingTime
@@ -580,7 +580,7 @@ Partial Public Class DC_graph
         End If
 
         For idxPos As Double = 0 To m_countPerPage Step sfMinutes
-            gridePos = CInt((CDbl(idxPos) * m_spanX))     ' 座標
+            gridePos = CInt(idxPos * m_spanX)     ' 座標
 
             If (0 = (idxPos Mod sfMinutesM)) Or (0 = (idxPos Mod sfMinutesL)) Then
                 ' No interior line is drawn at the page edges, where the frame already is; the
@@ -671,10 +671,10 @@ Partial Public Class DC_graph
             If m_objLog IsNot Nothing Then
                 ' Free-dive logs get no PO2 scale.
                 If m_objLog.Mode <> DIVE_MODE.free Then
-                    g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(CInt(rc.Width + 10), gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                    g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(rc.Width + 10, gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
                 End If
             Else
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(CInt(rc.Width + 10), gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(rc.Width + 10, gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
             End If
             ' 最下段の目盛はDrawしない(ドットのみ印字)
             If idxDepth <> sfDepth Then
@@ -682,7 +682,7 @@ Partial Public Class DC_graph
                     g.DrawLine(p, 0, gridePosY, rc.Width, gridePosY)
                 End If
                 g.DrawLine(pOffset, -1, gridePosY, -1 - grideHeight, gridePosY)
-                g.DrawLine(pOffset, CInt(rc.Width + 1), gridePosY, CInt(rc.Width + grideHeight + 1), gridePosY)
+                g.DrawLine(pOffset, rc.Width + 1, gridePosY, rc.Width + grideHeight + 1, gridePosY)
             End If
         Next idxDepth
 
@@ -731,7 +731,7 @@ Partial Public Class DC_graph
         ' no shift.
         Dim offsetY As Integer = (m_currentPageY - 1) * rc.Height * -1
         If 0 <> offsetY Then
-            g.TranslateTransform(0, (offsetY))
+            g.TranslateTransform(0, offsetY)
         End If
 
         Dim first As UInteger = m_countPerPage * (m_currentPageX - 1)
@@ -751,8 +751,8 @@ Partial Public Class DC_graph
                 Call DrawWarning(g, m_profileData(idxTime), m_profileData(idxTime + 1), False)
             End If
 
-            p0 = New Point(CInt((m_profileData(idxTime).pos.X * m_spanX)), CInt((CDbl(m_profileData(idxTime).pos.Y) * m_spanY)))
-            p1 = New Point(CInt((m_profileData(idxTime + 1).pos.X * m_spanX)), CInt((CDbl(m_profileData(idxTime + 1).pos.Y) * m_spanY)))
+            p0 = New Point(CInt(m_profileData(idxTime).pos.X * m_spanX), CInt(m_profileData(idxTime).pos.Y * m_spanY))
+            p1 = New Point(CInt(m_profileData(idxTime + 1).pos.X * m_spanX), CInt(m_profileData(idxTime + 1).pos.Y * m_spanY))
 
             g.DrawLine(p, p0, p1)
 
@@ -778,7 +778,7 @@ Partial Public Class DC_graph
         ' not stack controls on the form.
         If m_profileData(index).BookMarkFlag <> Nothing Then
             Dim offsetY As Integer = (m_currentPageY - 1) * rc.Height
-            Dim pBmark As Point = New Point(CInt(m_profileData(index).pos.X * m_spanX + rc.Left), CInt(CDbl(m_profileData(index).pos.Y) * m_spanY + rc.Top))
+            Dim pBmark As Point = New Point(CInt(m_profileData(index).pos.X * m_spanX + rc.Left), CInt(m_profileData(index).pos.Y * m_spanY + rc.Top))
             ' Markers are placed only when their point falls inside the depth page being shown.
             If (offsetY + rc.Top <= pBmark.Y) And ((offsetY + rc.Top + rc.Height) >= pBmark.Y) Then
                 Me.SuspendLayout()
@@ -865,7 +865,7 @@ Partial Public Class DC_graph
             ' A band is closed each time the tank changes. The next band starts at the previous
             ' sample so neighbouring bands meet.
             If mix <> GetMix(idx + first) Then
-                FillUseTankRect(g, CInt(x1 * m_spanX), CInt(CInt(idx - 1) * m_spanX), CInt(mix))
+                FillUseTankRect(g, CInt(x1 * m_spanX), CInt((idx - 1) * m_spanX), mix)
                 x1 = (idx - 1)
                 mix = GetMix(idx + first)
             End If
@@ -873,7 +873,7 @@ Partial Public Class DC_graph
 
         ' The final band is extended one pixel to reach the last sample. Zero-length bands are
         ' skipped.
-        If x1 <> idx - 1 Then FillUseTankRect(g, CInt(x1 * m_spanX), CInt((idx - 1) * m_spanX + 1), CInt(mix))
+        If x1 <> idx - 1 Then FillUseTankRect(g, CInt(x1 * m_spanX), CInt((idx - 1) * m_spanX + 1), mix)
         g.ResetTransform()
 
     End Sub
@@ -1066,7 +1066,7 @@ Partial Public Class DC_graph
 
             ' The deco band is drawn only when the deco flag is set and PGT is 9. DECO_STOP is
             ' added when the next sample is shallower than the stop depth.
-            If DecoFlg <> Nothing And PGT = (9) Then
+            If DecoFlg <> Nothing And PGT = 9 Then
                 Dim y As Integer
                 y = CInt(DecoStopDepth * 100 * m_spanY)
 
@@ -1677,7 +1677,7 @@ Partial Public Class DC_graph
             End If
         Else
             If Nothing IsNot m_objSim Then
-                dMaxTime = CInt(m_objSim.ProfileCount * m_samplingTime)
+                dMaxTime = m_objSim.ProfileCount * m_samplingTime
             End If
         End If
         Return dMaxTime
@@ -1827,7 +1827,7 @@ Partial Public Class DC_graph
             Case PAGE_CHG.NextTimePage
                 ' Time pages stop at m_maxPageTime and depth pages at MAX_PAGE_DEPTH (5 × 40 m by
                 ' default). The graph is redrawn only when the page actually changes.
-                If m_currentPageX < (m_maxPageTime) Then
+                If m_currentPageX < m_maxPageTime Then
                     m_currentPageX += 1
                 End If
             Case PAGE_CHG.PrevDepthPage
@@ -1855,7 +1855,7 @@ Partial Public Class DC_graph
         ' A nonzero ProfileCount counts as True. The result is the last tank's FO2, not its tank
         ' number.
         If m_objSim.ProfileCount Then
-            lastFO2 = m_FO2(GetMix((m_objSim.ProfileCount - 1)))
+            lastFO2 = m_FO2(GetMix(m_objSim.ProfileCount - 1))
         End If
         Return lastFO2
     End Function
@@ -2303,7 +2303,7 @@ Partial Public Class DC_graph
             Dim mouseY As Integer = (e.Y - pbGraphArea.Padding.Top)
 
 
-            If Not (m_rcGraph.Contains(CInt(mouseX), CInt(mouseY))) Then
+            If Not (m_rcGraph.Contains(mouseX, mouseY)) Then
                 If m_graphMode = GRAPH_MODE.Log Then
                     Exit Sub
                 ElseIf m_graphMode = GRAPH_MODE.Simulation Then
@@ -2326,7 +2326,7 @@ Partial Public Class DC_graph
             End If
 
 
-            If m_rcGraph.Contains(CInt(mouseX), CInt(mouseY)) Then
+            If m_rcGraph.Contains(mouseX, mouseY) Then
                 Dim pntData As PointF
                 pntData = DPtoGP(New Point(mouseX, mouseY))
                 If m_graphMode = GRAPH_MODE.Simulation Then
@@ -2381,7 +2381,7 @@ Partial Public Class DC_graph
 
             Dim iPosIndex As Integer = 0
 
-            If m_rcGraph.Contains(CInt(mouseX), CInt(mouseY)) Then
+            If m_rcGraph.Contains(mouseX, mouseY) Then
                 m_Point = Me.DPointToGPoint(New Point(mouseX, mouseY))
                 Dim pnt As PointF = DPtoGP(New Point(mouseX, mouseY))
 
@@ -2485,7 +2485,7 @@ Partial Public Class DC_graph
             RaiseEvent UpdatePGTGraph(Me, pgtArgs)
 
             If m_graphMode = GRAPH_MODE.Log Then
-                If m_rcGraph.Contains(CInt(mouseX), CInt(mouseY)) Then
+                If m_rcGraph.Contains(mouseX, mouseY) Then
                     Dim pnt As PointF
                     pnt = DPtoGP(New Point(mouseX, mouseY))
                     If (m_profileData.Length > pnt.X) Then
@@ -2520,7 +2520,7 @@ Partial Public Class DC_graph
             Dim x As Integer = (e.X - pbGraphArea.Padding.Left)
             Dim y As Integer = (e.Y - pbGraphArea.Padding.Top)
 
-            If (m_rcGraph.Contains(CInt(x), CInt(y))) Then
+            If (m_rcGraph.Contains(x, y)) Then
                 Dim arg As SimulationPlotEventArgs
                 arg = New SimulationPlotEventArgs()
 
@@ -2635,7 +2635,7 @@ Partial Public Class DC_graph
         ' pixels.
         devicePoint.Y = CInt(((graphPoint.Y - (Me.m_currentPageY - 1) * m_depthPage) * (m_spanY * 100) + m_rcGraph.Top))
 
-        Return (devicePoint)
+        Return devicePoint
 
     End Function
 
@@ -2659,7 +2659,7 @@ Partial Public Class DC_graph
         graphPoint.X = Me.DPtoGP(devicePoint).X + (Me.m_currentPageX - 1) * m_countPerPage
         graphPoint.Y = Me.DPtoGP(devicePoint).Y + (Me.m_currentPageY - 1) * m_depthPage
 
-        Return (graphPoint)
+        Return graphPoint
     End Function
 
     Private Sub Draw()
