@@ -1268,8 +1268,7 @@ Partial Public Class DC_graph
             ' Each sample from 1 up to index is fed through GetOLI to advance objCalc's state. The
             ' returned parameters are discarded.
             For idx = 1 To index
-                Dim param As CDCCalcGetOLIParam = GetOLI(objCalc, GetDepth(idx), m_FO2(GetMix(idx)))
-                param = Nothing
+                GetOLI(objCalc, GetDepth(idx), m_FO2(GetMix(idx)))
             Next
             result = True
         End If
