@@ -23,12 +23,10 @@ Public Class DC_bookmark
         End If
     End Sub
     Public Shared Sub WriteBookmarkTmpFile(ByVal BMText As String)
-        Dim BookmarkTmpFile As String = GetBookmarkTmpFileName()
-        My.Computer.FileSystem.WriteAllText(BookmarkTmpFile, BMText, False)
+        My.Computer.FileSystem.WriteAllText(GetBookmarkTmpFileName(), BMText, False)
     End Sub
     Public Shared Function GetBookmarkTmpFileName() As String
-        Dim TmpFileName As String = IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments), m_BookmarkFileName)
-        Return TmpFileName
+        Return IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments), m_BookmarkFileName)
     End Function
 
     ''' <summary>
