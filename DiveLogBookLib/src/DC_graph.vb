@@ -36,7 +36,7 @@ Partial Public Class DC_graph
         Non = 0
         Dive
         Finished
-        WornFinished
+        WarnFinished
     End Enum
     ''' <summary>
     ''' These are the log Mode values.
@@ -93,16 +93,16 @@ Partial Public Class DC_graph
     Const MAX_PAGE_DEPTH As UShort = 5                  ' 深度を分割するページ数
 
     Const FRAME_WIDTH As Integer = 6                    ' 外枠の幅
-    Const GRIDE_WIDTH As Integer = 60                   ' 目盛線の間隔(秒)
-    Const GRIDE_WIDTH_M As Integer = 300                ' 中目盛線の間隔(秒)
-    Const GRIDE_WIDTH_L As Integer = 600                ' 大目盛線の間隔(秒)
-    Const GRIDE_WIDTH_FREE As Integer = 30              ' 目盛線の間隔(秒)
-    Const GRIDE_WIDTH_M_FREE As Integer = 30            ' 中目盛線の間隔(秒)
-    Const GRIDE_WIDTH_L_FREE As Integer = 60            ' 大目盛線の間隔(秒)
-    Const GRIDE_HI_MT_M As Integer = 5                  ' メートル中目盛線の間隔(m)
-    Const GRIDE_HI_MT_L As Integer = 10                 ' メートル大目盛線の間隔(m)
-    Const GRIDE_HI_FT_M As Integer = 10                 ' フィート中目盛線の間隔(feet)
-    Const GRIDE_HI_FT_L As Integer = 20                 ' フィート大目盛線の間隔(feet)
+    Const GRID_WIDTH As Integer = 60                    ' 目盛線の間隔(秒)
+    Const GRID_WIDTH_M As Integer = 300                 ' 中目盛線の間隔(秒)
+    Const GRID_WIDTH_L As Integer = 600                 ' 大目盛線の間隔(秒)
+    Const GRID_WIDTH_FREE As Integer = 30               ' 目盛線の間隔(秒)
+    Const GRID_WIDTH_M_FREE As Integer = 30             ' 中目盛線の間隔(秒)
+    Const GRID_WIDTH_L_FREE As Integer = 60             ' 大目盛線の間隔(秒)
+    Const GRID_HI_MT_M As Integer = 5                   ' メートル中目盛線の間隔(m)
+    Const GRID_HI_MT_L As Integer = 10                  ' メートル大目盛線の間隔(m)
+    Const GRID_HI_FT_M As Integer = 10                  ' フィート中目盛線の間隔(feet)
+    Const GRID_HI_FT_L As Integer = 20                  ' フィート大目盛線の間隔(feet)
     Const MARGIN_LEFT As Integer = 50                   ' 外枠の左側の余白
     Const MARGIN_RIGHT As Integer = 70                  ' 外枠の右側の余白
     Const MARGIN_TOP As Integer = 30                    ' 外枠の上側の余白
@@ -113,12 +113,12 @@ Partial Public Class DC_graph
 
     Const MAX_DEPTH_PAGE As Double = 40.0#              ' 1ページに表示する深度の範囲
 
-    Const DEF_SAMPRING As Integer = 30
+    Const DEF_SAMPLING As Integer = 30
 
     ''' <summary>
     ''' Metres per foot. Its inverse 3.280840971404518 is used inline for metres to feet.
     ''' </summary>
-    Const M_PAR_FEET As Double = 0.3047999#             ' フィートからメートルへの換算値
+    Const M_PER_FEET As Double = 0.3047999#             ' フィートからメートルへの換算値
 
     Const FONT_NAME As String = "@Lucida Sans Unicode"
     Const FONT_SIZE As Single = 9
@@ -128,7 +128,7 @@ Partial Public Class DC_graph
         feet
     End Enum
     Enum UNIT_VOL As Byte
-        litter = 0
+        litre = 0
         cuft
     End Enum
     Enum UNIT_PRESSURE As Byte
@@ -180,9 +180,9 @@ Partial Public Class DC_graph
 
     Dim m_Finished As DIVE_STATUS
     Dim m_PrevWarnFlag As UInt32 = 0
-    Dim m_timeGrideWidth As Integer = GRIDE_WIDTH
-    Dim m_timeGrideWidth_M As Integer = GRIDE_WIDTH_M
-    Dim m_timeGrideWidth_L As Integer = GRIDE_WIDTH_L
+    Dim m_timeGridWidth As Integer = GRID_WIDTH
+    Dim m_timeGridWidth_M As Integer = GRID_WIDTH_M
+    Dim m_timeGridWidth_L As Integer = GRID_WIDTH_L
 
     ' グラフの１回のサンプリングに対する１データ
     Private Structure PAGE_PROFILE
@@ -285,14 +285,14 @@ Partial Public Class DC_graph
         End If
         m_currentPageX = 1
         m_currentPageY = 1
-        m_samplingTime = DEF_SAMPRING
+        m_samplingTime = DEF_SAMPLING
         m_idxLogList = idxLogList
         m_Finished = DIVE_STATUS.Non
 
         m_minutesPage = MINUTES_PAGE
-        m_timeGrideWidth = GRIDE_WIDTH
-        m_timeGrideWidth_M = GRIDE_WIDTH_M
-        m_timeGrideWidth_L = GRIDE_WIDTH_L
+        m_timeGridWidth = GRID_WIDTH
+        m_timeGridWidth_M = GRID_WIDTH_M
+        m_timeGridWidth_L = GRID_WIDTH_L
 
         If Nothing IsNot simdata Then
             m_objSim = simdata
@@ -306,7 +306,7 @@ Partial Public Class DC_graph
             m_samplingTime = GetSamplingTime()
             If 0 < m_samplingTime Then
                 Dim profileCount As Integer = simdata.ProfileCount
-                m_AltRank = GetSurfPformAltRank()
+                m_AltRank = GetSurfPFromAltRank()
             End If
 
             InitFO2(MixMode)
@@ -329,7 +329,7 @@ Partial Public Class DC_graph
         End If
         m_currentPageX = 1
         m_currentPageY = 1
-        m_samplingTime = DEF_SAMPRING
+        m_samplingTime = DEF_SAMPLING
         m_idxLogList = idxLogList
         m_Finished = DIVE_STATUS.Non
         If Nothing IsNot m_objLog Then
@@ -345,15 +345,15 @@ Partial Public Class DC_graph
             ' フリー潜水で表示ページを変更する # 0123
             If m_objLog.mode = DIVE_MODE.free Then
                 m_minutesPage = MINUTES_PAGE_FREE
-                m_timeGrideWidth = GRIDE_WIDTH_FREE
-                m_timeGrideWidth_M = GRIDE_WIDTH_M_FREE
-                m_timeGrideWidth_L = GRIDE_WIDTH_L_FREE
+                m_timeGridWidth = GRID_WIDTH_FREE
+                m_timeGridWidth_M = GRID_WIDTH_M_FREE
+                m_timeGridWidth_L = GRID_WIDTH_L_FREE
                 m_maxPageTime = MAX_PAGE_TIME_FREE
             Else
                 m_minutesPage = MINUTES_PAGE
-                m_timeGrideWidth = GRIDE_WIDTH
-                m_timeGrideWidth_M = GRIDE_WIDTH_M
-                m_timeGrideWidth_L = GRIDE_WIDTH_L
+                m_timeGridWidth = GRID_WIDTH
+                m_timeGridWidth_M = GRID_WIDTH_M
+                m_timeGridWidth_L = GRID_WIDTH_L
                 m_maxPageTime = MAX_PAGE_TIME
             End If
 
@@ -368,9 +368,9 @@ Partial Public Class DC_graph
             ' time calculations.
             If 0 < m_samplingTime Then
                 Dim profileCount As Integer = logdata.ProfileDataCount
-                m_AltRank = GetSurfPformAltRank()
+                m_AltRank = GetSurfPFromAltRank()
             Else
-                m_samplingTime = DEF_SAMPRING
+                m_samplingTime = DEF_SAMPLING
             End If
 
             InitFO2()
@@ -416,13 +416,13 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetVolumeUnit() As UNIT_VOL
-        Dim unit As UNIT_VOL = UNIT_VOL.litter
+        Dim unit As UNIT_VOL = UNIT_VOL.litre
         Dim data As CEnvData
         data = m_objData.GetEnvData
 
         If Nothing IsNot data Then
             If 0 = data.UnitVolume Then
-                unit = UNIT_VOL.litter
+                unit = UNIT_VOL.litre
             Else
                 unit = UNIT_VOL.cuft
             End If
@@ -524,10 +524,10 @@ Partial Public Class DC_graph
         Dim szTime As SizeF
         Dim szPO2 As SizeF
         Dim depthOffset As Double               ' Grid 深度オフセット
-        Dim gridePos As Integer                 ' Grid 座標
-        Dim gridePosY As Integer                ' Grid 深度座標
-        Dim grideHeight As Integer              ' グリッド目盛水平線の長さ
-        Dim grideHeightM As Integer             ' グリッド目盛垂直線の長さ
+        Dim gridPos As Integer                  ' Grid 座標
+        Dim gridPosY As Integer                 ' Grid 深度座標
+        Dim gridHeight As Integer               ' グリッド目盛水平線の長さ
+        Dim gridHeightM As Integer              ' グリッド目盛垂直線の長さ
         Dim sfMinutes As Object                 ' 時間軸グレード更新時間
         Dim sfMinutesM As Object                ' 中時間軸グレード更新時間
         Dim sfMinutesL As Object                ' 大時間軸グレード更新時間
@@ -537,13 +537,13 @@ Partial Public Class DC_graph
         Dim baseDepth As UInteger
         Dim dSpanY As Double
         Dim sPO2 As String
-        Dim brGrideBorder As Brush
+        Dim brGridBorder As Brush
         height = rc.Height
 
         Dim p As New Pen(Color.DarkCyan, 1)         ' ペンオブジェクト
-        sfMinutesM = m_timeGrideWidth_M / m_samplingTime
-        sfMinutesL = m_timeGrideWidth_L / m_samplingTime
-        grideHeightM = CInt(m_spanY * GRIDE_HI_MT_M * 100.0#)
+        sfMinutesM = m_timeGridWidth_M / m_samplingTime
+        sfMinutesL = m_timeGridWidth_L / m_samplingTime
+        gridHeightM = CInt(m_spanY * GRID_HI_MT_M * 100.0#)
 
         Dim fm As New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
         Dim sf As New StringFormat
@@ -552,15 +552,15 @@ Partial Public Class DC_graph
         sf2.Alignment = StringAlignment.Near
         szDepth = g.MeasureString("99.99, 99.99, 99.99", fm)
         If mode = DRAW_MODE.display Then
-            brGrideBorder = Brushes.White
+            brGridBorder = Brushes.White
         Else
-            brGrideBorder = Brushes.Black
+            brGridBorder = Brushes.Black
         End If
         ' This is the absolute sample index at the left edge. Example: page 2 with 120 samples at
         ' 30 s labels sample 20 as (120 + 20) × 30 / 60 = 70 min.
         Dim idxPosStart As Object = ((m_currentPageX - 1) * m_countPerPage)
         '横目盛
-        sfMinutes = m_timeGrideWidth / m_samplingTime
+        sfMinutes = m_timeGridWidth / m_samplingTime
         Dim pOffset As Object = New Pen(Color.Black, 1)      ' ペンオブジェクト OffSet用
 
         ' 1ページの目盛線が多すぎる場合は、目盛の刻みを大きくする
@@ -580,23 +580,23 @@ Partial Public Class DC_graph
         End If
 
         For idxPos As Double = 0 To m_countPerPage Step sfMinutes
-            gridePos = CInt(idxPos * m_spanX)     ' 座標
+            gridPos = CInt(idxPos * m_spanX)     ' 座標
 
             If (0 = (idxPos Mod sfMinutesM)) Or (0 = (idxPos Mod sfMinutesL)) Then
                 ' No interior line is drawn at the page edges, where the frame already is; the
                 ' tick below is still drawn.
                 If (idxPos <> 0) And (idxPos <> m_countPerPage) Then
-                    g.DrawLine(p, gridePos, 0, gridePos, height)
+                    g.DrawLine(p, gridPos, 0, gridPos, height)
                 End If
 
-                g.DrawLine(pOffset, gridePos, height + 1, gridePos, height + 4)
+                g.DrawLine(pOffset, gridPos, height + 1, gridPos, height + 4)
 
                 If 0 = (idxPos Mod sfMinutesL) Then
 
-                    g.DrawString(((idxPosStart + idxPos) * m_samplingTime / 60).ToString, fm, brGrideBorder, New Rectangle(gridePos, height + 8, 0, 0), sf)
+                    g.DrawString(((idxPosStart + idxPos) * m_samplingTime / 60).ToString, fm, brGridBorder, New Rectangle(gridPos, height + 8, 0, 0), sf)
                 End If
             Else
-                g.DrawLine(pOffset, gridePos, height + 1, gridePos, height + 2)
+                g.DrawLine(pOffset, gridPos, height + 1, gridPos, height + 2)
             End If
         Next
 
@@ -613,7 +613,7 @@ Partial Public Class DC_graph
             depth *= 3.280840971404518
             sfDepthM = 10
             sfDepthL = 20
-            dSpanY *= M_PAR_FEET
+            dSpanY *= M_PER_FEET
         End If
         ' Assigning to UInteger rounds, so the first tick is a multiple of sfDepthM near the page
         ' top. Example: page 2 in feet, 131.2 ft / 10 rounds to 13, giving 130.
@@ -646,18 +646,18 @@ Partial Public Class DC_graph
             End If
         End If
         For idxDepth As Double = sfDepth To depth Step sfDepthM
-            gridePosY = CInt(((idxDepth - depthOffset) * 100.0# * dSpanY))
-            gridePos = CInt((gridePosY - szDepth.Height / 2))
-            grideHeight = 2
+            gridPosY = CInt(((idxDepth - depthOffset) * 100.0# * dSpanY))
+            gridPos = CInt((gridPosY - szDepth.Height / 2))
+            gridHeight = 2
 
             If 0 = (idxDepth Mod sfDepthL) Then
-                g.DrawString(idxDepth.ToString, fm, brGrideBorder, New Rectangle(-35, gridePos, 35, 100), sf)
-                grideHeight = 3
+                g.DrawString(idxDepth.ToString, fm, brGridBorder, New Rectangle(-35, gridPos, 35, 100), sf)
+                gridHeight = 3
             End If
 
             If m_depthUnit = UNIT.feet Then
                 ' PO2 is always computed from metres, so feet ticks are converted back first.
-                sPO2 = GetPO2Str(CInt(idxDepth * M_PAR_FEET))
+                sPO2 = GetPO2Str(CInt(idxDepth * M_PER_FEET))
             Else
                 sPO2 = GetPO2Str(CInt(idxDepth))
             End If
@@ -671,18 +671,18 @@ Partial Public Class DC_graph
             If m_objLog IsNot Nothing Then
                 ' Free-dive logs get no PO2 scale.
                 If m_objLog.Mode <> DIVE_MODE.free Then
-                    g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(rc.Width + 10, gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                    g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
                 End If
             Else
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(rc.Width + 10, gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
             End If
             ' 最下段の目盛はDrawしない(ドットのみ印字)
             If idxDepth <> sfDepth Then
                 If idxDepth <> depth Then
-                    g.DrawLine(p, 0, gridePosY, rc.Width, gridePosY)
+                    g.DrawLine(p, 0, gridPosY, rc.Width, gridPosY)
                 End If
-                g.DrawLine(pOffset, -1, gridePosY, -1 - grideHeight, gridePosY)
-                g.DrawLine(pOffset, rc.Width + 1, gridePosY, rc.Width + grideHeight + 1, gridePosY)
+                g.DrawLine(pOffset, -1, gridPosY, -1 - gridHeight, gridPosY)
+                g.DrawLine(pOffset, rc.Width + 1, gridPosY, rc.Width + gridHeight + 1, gridPosY)
             End If
         Next idxDepth
 
@@ -697,12 +697,12 @@ Partial Public Class DC_graph
 
         If m_objLog IsNot Nothing Then
             If m_objLog.Mode <> DIVE_MODE.free Then
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
             Else
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, (rcBack.Width + 15), rcBack.Height, MARGIN_LEFT), sf)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, (rcBack.Width + 15), rcBack.Height, MARGIN_LEFT), sf)
             End If
         Else
-            g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
+            g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
         End If
 
         g.RotateTransform(-270)
@@ -906,7 +906,7 @@ Partial Public Class DC_graph
 
     End Sub
 
-    Private Function GetSurfPformAltRank() As Double
+    Private Function GetSurfPFromAltRank() As Double
         Dim dAlt As Double = 0.0#
         Dim AltRank As Integer
         AltRank = GetAltitudeRank()
@@ -960,7 +960,7 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetSamplingTime() As Integer
-        Dim iSamplingTime As Integer = DEF_SAMPRING
+        Dim iSamplingTime As Integer = DEF_SAMPLING
         If m_graphMode = GRAPH_MODE.Log Then
             If Nothing IsNot m_objLog Then
                 iSamplingTime = m_objLog.Sampling
@@ -1483,7 +1483,7 @@ Partial Public Class DC_graph
     End Sub
 
 
-    Private Function GetEvantMode() As GraphEventArgs.LOG_MODE
+    Private Function GetEventMode() As GraphEventArgs.LOG_MODE
 
         Dim mode As GraphEventArgs.LOG_MODE = GraphEventArgs.LOG_MODE.Unknown
 
@@ -1930,7 +1930,7 @@ Partial Public Class DC_graph
                     Return 0
                 End If
 
-                If UNIT_VOL.litter = GetVolumeUnit() Then
+                If UNIT_VOL.litre = GetVolumeUnit() Then
                     d4 = d1 * d3
                     Dim i As Integer
                     For i = 0 To last
@@ -2333,7 +2333,7 @@ Partial Public Class DC_graph
                     diveswitch = Me.GetDiveStatus
                     ' Once a simulation is finished, clicks to the right of the last sample are
                     ' ignored, just as in log mode.
-                    If (diveswitch = DIVE_STATUS.Finished) Or (diveswitch = DIVE_STATUS.WornFinished) Then
+                    If (diveswitch = DIVE_STATUS.Finished) Or (diveswitch = DIVE_STATUS.WarnFinished) Then
                         If m_profileData Is Nothing Then
                             Exit Sub
                         End If
@@ -2464,7 +2464,7 @@ Partial Public Class DC_graph
 
                             Dim diveswitch As DIVE_STATUS
                             diveswitch = Me.GetDiveStatus
-                            If (diveswitch <> DIVE_STATUS.Finished) AndAlso (diveswitch <> DIVE_STATUS.WornFinished) Then
+                            If (diveswitch <> DIVE_STATUS.Finished) AndAlso (diveswitch <> DIVE_STATUS.WarnFinished) Then
                                 Call SimNewPlot(iPosIndex, ((m_currentPageY - 1) * m_depthPage) + pnt.Y)
                                 Call SetGraphClickEventParam(iPosIndex, args, pgtArgs)
                             End If
@@ -2480,7 +2480,7 @@ Partial Public Class DC_graph
                 no_move_flg = True
             End If
 
-            args.mode = Me.GetEvantMode
+            args.mode = Me.GetEventMode
             RaiseEvent UpdatePGTGraph(Me, pgtArgs)
 
             If m_graphMode = GRAPH_MODE.Log Then
@@ -2690,7 +2690,7 @@ Partial Public Class DC_graph
 
         If m_showMode Then
             m_depthPage = MAX_DEPTH_PAGE
-            If GetEvantMode() = GraphEventArgs.LOG_MODE.Free Then
+            If GetEventMode() = GraphEventArgs.LOG_MODE.Free Then
                 m_minutesPage = MINUTES_PAGE_FREE
             Else
                 m_minutesPage = MINUTES_PAGE
@@ -2698,8 +2698,8 @@ Partial Public Class DC_graph
         Else
             ' Without scrolling the whole dive fits on one page, rounded up to whole large grid
             ' steps. Example: 47 min at 10 min steps gives 50 min, and 23.4 m gives 30 m.
-            m_minutesPage = Max(1, Ceiling(GetMaxTime() / m_timeGrideWidth_L)) * m_timeGrideWidth_L
-            m_depthPage = Max(1, Ceiling(GetCurMaxDepth() / GRIDE_HI_MT_L)) * GRIDE_HI_MT_L
+            m_minutesPage = Max(1, Ceiling(GetMaxTime() / m_timeGridWidth_L)) * m_timeGridWidth_L
+            m_depthPage = Max(1, Ceiling(GetCurMaxDepth() / GRID_HI_MT_L)) * GRID_HI_MT_L
         End If
 
         m_rcGraph = New Rectangle(MARGIN_LEFT, MARGIN_TOP, img.Width - MARGIN_LEFT - MARGIN_RIGHT, img.Height - MARGIN_TOP - MARGIN_BOTTOM)
@@ -2776,7 +2776,7 @@ Partial Public Class DC_graph
             If (1 < iProfileCount) AndAlso (0 = GetDepth(iProfileCount - 1)) Then
                 m_Finished = DIVE_STATUS.Finished
                 If (param IsNot Nothing) AndAlso (9 = param.PGTGrapthsend) Then
-                    m_Finished = DIVE_STATUS.WornFinished
+                    m_Finished = DIVE_STATUS.WarnFinished
                 End If
             End If
         End If
