@@ -170,7 +170,7 @@ Partial Public Class DC_graph
     Dim m_countPerPage As Integer
     Dim m_samplingTime As Integer           ' サンプリング周期(s)
     Dim m_FO2() As Integer = New Integer(3) {}
-    Dim m_AltRank As Double     ' 海抜高度ランク(0.0m 0.0feet～2500m 8200feet)
+    Dim m_altSurfP As Double    ' 海抜高度ランク(0.0m 0.0feet～2500m 8200feet)
     Dim m_rcGraph As Rectangle
     Dim m_compartment As Integer     '組織データのサイズ
     Dim m_desat As Integer           ' 浸水時間(min)
@@ -306,7 +306,7 @@ Partial Public Class DC_graph
             m_samplingTime = GetSamplingTime()
             If 0 < m_samplingTime Then
                 Dim profileCount As Integer = simdata.ProfileCount
-                m_AltRank = GetSurfPFromAltRank()
+                m_altSurfP = GetSurfPFromAltRank()
             End If
 
             InitFO2(MixMode)
@@ -368,7 +368,7 @@ Partial Public Class DC_graph
             ' time calculations.
             If 0 < m_samplingTime Then
                 Dim profileCount As Integer = logdata.ProfileDataCount
-                m_AltRank = GetSurfPFromAltRank()
+                m_altSurfP = GetSurfPFromAltRank()
             Else
                 m_samplingTime = DEF_SAMPLING
             End If
@@ -465,11 +465,11 @@ Partial Public Class DC_graph
         g.FillRectangle(brushGrad2, rcBack)
 
         rcBack = New Rectangle(0, 0, rc.Width + 1, rc.Height + 1)
-        Dim rcMouse As Rectangle = rcBack
+        Dim rcGrad As Rectangle = rcBack
         ' The gradient rectangle is slightly larger than the fill so the gradient does not wrap
         ' and leave a line of the start colour at the edges.
-        rcMouse.Inflate(1, 2)
-        brushGrad = New Drawing2D.LinearGradientBrush(rcMouse, Color.Blue, Color.FromArgb(0, 0, 40), Drawing2D.LinearGradientMode.Vertical)
+        rcGrad.Inflate(1, 2)
+        brushGrad = New Drawing2D.LinearGradientBrush(rcGrad, Color.Blue, Color.FromArgb(0, 0, 40), Drawing2D.LinearGradientMode.Vertical)
         g.FillRectangle(brushGrad, rcBack)
 
 
@@ -521,7 +521,7 @@ Partial Public Class DC_graph
         Dim height As Integer
         Dim depth As Double
         Dim szDepth As SizeF
-        Dim szTime As SizeF
+        Dim szPO2Max As SizeF
         Dim szPO2 As SizeF
         Dim depthOffset As Double               ' Grid 深度オフセット
         Dim gridPos As Integer                  ' Grid 座標
@@ -620,7 +620,7 @@ Partial Public Class DC_graph
         baseDepth = depthOffset / sfDepthM
         sfDepth = baseDepth * sfDepthM
 
-        szTime = New SizeF(0, 0)
+        szPO2Max = New SizeF(0, 0)
         If False = m_showMode Then       ' 画像の時
 
             If m_depthUnit = UNIT.metric Then   '国別メートル法利用ゾーン
@@ -664,17 +664,17 @@ Partial Public Class DC_graph
 
             szPO2 = g.MeasureString(sPO2, fm)
 
-            If szTime.Width < szPO2.Width + 2 Then
-                szTime.Width = szPO2.Width + 2
+            If szPO2Max.Width < szPO2.Width + 2 Then
+                szPO2Max.Width = szPO2.Width + 2
             End If
 
             If m_objLog IsNot Nothing Then
                 ' Free-dive logs get no PO2 scale.
                 If m_objLog.Mode <> DIVE_MODE.free Then
-                    g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                    g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szPO2Max.Width), CInt(szPO2Max.Height)), sf2)
                 End If
             Else
-                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szPO2Max.Width), CInt(szPO2Max.Height)), sf2)
             End If
             ' 最下段の目盛はDrawしない(ドットのみ印字)
             If idxDepth <> sfDepth Then
@@ -697,12 +697,12 @@ Partial Public Class DC_graph
 
         If m_objLog IsNot Nothing Then
             If m_objLog.Mode <> DIVE_MODE.free Then
-                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szPO2Max.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
             Else
                 g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, (rcBack.Width + 15), rcBack.Height, MARGIN_LEFT), sf)
             End If
         Else
-            g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
+            g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szPO2Max.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
         End If
 
         g.RotateTransform(-270)
@@ -886,17 +886,17 @@ Partial Public Class DC_graph
         ' Tank numbers outside m_FO2 are not drawn. Index 3 is within range and gets black.
         If (0 <= mix) And (mix < m_FO2.Length) Then
 
-            Dim rcMouse As Rectangle
-            rcMouse = rc
-            rcMouse.Inflate(1, 1)
+            Dim rcGrad As Rectangle
+            rcGrad = rc
+            rcGrad.Inflate(1, 1)
 
             Select Case mix
                 Case 0
-                    br = New Drawing2D.LinearGradientBrush(rcMouse, Color.ForestGreen, Color.MediumSeaGreen, Drawing2D.LinearGradientMode.Horizontal)
+                    br = New Drawing2D.LinearGradientBrush(rcGrad, Color.ForestGreen, Color.MediumSeaGreen, Drawing2D.LinearGradientMode.Horizontal)
                 Case 1
-                    br = New Drawing2D.LinearGradientBrush(rcMouse, Color.Gold, Color.Khaki, Drawing2D.LinearGradientMode.Horizontal)
+                    br = New Drawing2D.LinearGradientBrush(rcGrad, Color.Gold, Color.Khaki, Drawing2D.LinearGradientMode.Horizontal)
                 Case 2
-                    br = New Drawing2D.LinearGradientBrush(rcMouse, Color.OrangeRed, Color.Salmon, Drawing2D.LinearGradientMode.Horizontal)
+                    br = New Drawing2D.LinearGradientBrush(rcGrad, Color.OrangeRed, Color.Salmon, Drawing2D.LinearGradientMode.Horizontal)
                 Case Else
                     br = Brushes.Black
             End Select
@@ -923,7 +923,7 @@ Partial Public Class DC_graph
         For i = 0 To m_FO2.Length - 1
             If m_FO2(i) <> 0 Then
                 '       US設定を変換#0097
-                po2 = Round(((iDepth + m_AltRank) * m_FO2(i) / 100) / 10 + 0.004, 2)
+                po2 = Round(((iDepth + m_altSurfP) * m_FO2(i) / 100) / 10 + 0.004, 2)
                 strPO2 &= " "
                 ' In log mode an unused tank still adds its leading space, so the columns for
                 ' tanks 1 to 3 stay in order.
@@ -940,9 +940,9 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetPO2Depth(ByVal dPO2 As Double, ByVal mix As Integer)
-        ' This is the inverse of the PO2 formula: depth = PO2 × 1000 / FO2 - m_AltRank. Example:
-        ' 1.4 bar at 32% with rank 10.0 gives 43.75 - 10 = 33.75 m.
-        Return (dPO2 * 100.0# * 10.0#) / m_FO2(mix) - m_AltRank
+        ' This is the inverse of the PO2 formula: depth = PO2 × 1000 / FO2 - m_altSurfP. Example:
+        ' 1.4 bar at 32% with surface value 10.0 gives 43.75 - 10 = 33.75 m.
+        Return (dPO2 * 100.0# * 10.0#) / m_FO2(mix) - m_altSurfP
     End Function
 
     Private Function GetDepthFromPO2(ByVal dPO2 As Double, ByVal tankIndex As Integer) As Integer
@@ -952,7 +952,7 @@ Partial Public Class DC_graph
         If m_FO2(tankIndex) > 0 Then
             ' Like GetPO2Depth, but rounded to whole metres with +0.4 (33.75 becomes 34). It
             ' returns 0 for an empty tank, and callers read 0 as "no limit line".
-            iDepth = CInt((dPO2 / m_FO2(tankIndex) * 100 * 10 - m_AltRank + 0.4))
+            iDepth = CInt((dPO2 / m_FO2(tankIndex) * 100 * 10 - m_altSurfP + 0.4))
         End If
 
         Return iDepth
@@ -1739,8 +1739,8 @@ Partial Public Class DC_graph
                 Dim iOLI As Integer
                 Dim iPGT As Integer
                 Dim iNDL As Double
-                Dim dTime As Integer
-                m_objSim.IObj.GetProfiletValue(index, dTime, mix, iMaxDepth, iOLI, iNDL, iPGT)
+                Dim iDepth As Integer
+                m_objSim.IObj.GetProfiletValue(index, iDepth, mix, iMaxDepth, iOLI, iNDL, iPGT)
             End If
         End If
         ' Log/Sim
@@ -1762,12 +1762,12 @@ Partial Public Class DC_graph
             End If
         Else
             If Nothing IsNot m_objSim Then
+                Dim iTankNo As Integer
                 Dim iMaxDepth As Integer
                 Dim iOLI As Integer
-                Dim iPGT As Integer
                 Dim iNDL As Double
-                Dim dTime As Integer
-                m_objSim.IObj.GetProfiletValue(index, depth, iMaxDepth, iOLI, iPGT, iNDL, dTime)
+                Dim iPGT As Integer
+                m_objSim.IObj.GetProfiletValue(index, depth, iTankNo, iMaxDepth, iOLI, iNDL, iPGT)
             End If
         End If
         ' Log/Sim
@@ -1849,10 +1849,9 @@ Partial Public Class DC_graph
         Return m_Finished
     End Function
 
-    Public Function GetLastMix() As Integer
+    Public Function GetLastFO2() As Integer
         Dim lastFO2 As Integer = 0
-        ' A nonzero ProfileCount counts as True. The result is the last tank's FO2, not its tank
-        ' number.
+        ' A nonzero ProfileCount counts as True.
         If m_objSim.ProfileCount Then
             lastFO2 = m_FO2(GetMix(m_objSim.ProfileCount - 1))
         End If
@@ -2563,23 +2562,23 @@ Partial Public Class DC_graph
                 Dim iMaxDiveTime As Integer = 0
 
 
-                Dim strProductFile As String = ""
-                strProductFile = DC_frame.GetProductIniString("General", "PRODUCT_NUM", "")
+                Dim strProductNum As String = ""
+                strProductNum = DC_frame.GetProductIniString("General", "PRODUCT_NUM", "")
 
                 ' Limits come from the product ini file: PRODUCT_NUM sections named PRODUCT_1 to
                 ' PRODUCT_n, matched on ModelName. If no section matches, both limits stay 0 and
                 ' any nonzero dive time returns True. Convert.ToInt32 throws if PRODUCT_NUM is not
                 ' numeric.
-                If (strProductFile = "") = False Then
+                If (strProductNum = "") = False Then
                     Dim iProductNum As Integer = 0
-                    iProductNum = Convert.ToInt32(strProductFile)
+                    iProductNum = Convert.ToInt32(strProductNum)
                     For i = 1 To iProductNum
                         Dim strProductSect As String
                         strProductSect = "PRODUCT_" & i.ToString()
-                        Dim strProductFileName As String = DC_frame.GetProductIniString(strProductSect, "name", "")
+                        Dim strProductName As String = DC_frame.GetProductIniString(strProductSect, "name", "")
 
-                        If (strProductFileName = "") = False Then
-                            If strProductFileName = m_objSim.SimulationInitialData.ModelName Then
+                        If (strProductName = "") = False Then
+                            If strProductName = m_objSim.SimulationInitialData.ModelName Then
                                 ' An unparsable MaxDepth falls back to 99.9 m, and an unparsable
                                 ' MaxDiveTime to 599 min.
                                 If Not (Double.TryParse(DC_frame.GetProductIniString(strProductSect, "MaxDepth", DEFAULT_MAX_DEPTH.ToString()), dMaxDepth)) Then
