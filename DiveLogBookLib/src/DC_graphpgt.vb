@@ -12,7 +12,7 @@ Partial Public Class DC_graphpgt
     Const PGT_MAX As Integer = 200
     Const INTERVAL As UInt16 = 5
     Const FONT_SIZE As UInt16 = 8
-    Const FONT_SIZE_PTGVAL As UInt16 = 8
+    Const FONT_SIZE_PGTVAL As UInt16 = 8
     Const FONT_NAME As String = "@Lucida Sans Unicode"
 
     Public Enum OUTPUT As Integer
@@ -129,7 +129,7 @@ Partial Public Class DC_graphpgt
         ' PGT_MAX fills the height, e.g. height 150 gives 0.75 px per unit.
         Dim scale_h As Double = m_rcGraph.Height / PGT_MAX    ' pixel/minutes
 
-        Dim fontPGT As New Font(FONT_NAME, 8, FontStyle.Regular)
+        Dim fontPGT As New Font(FONT_NAME, FONT_SIZE_PGTVAL, FontStyle.Regular)
 
         Dim strfmt As New StringFormat
         strfmt.Alignment = StringAlignment.Center
@@ -183,7 +183,7 @@ Partial Public Class DC_graphpgt
             Else
                 tmpstr = m_tissue(i).ToString()
             End If
-            ' PTG
+            ' PGT
             Dim rc As Rectangle
             If 0 <> (i Mod 2) AndAlso ftwodigit Then
                 rc = New Rectangle(pos_x, m_rcGraph.Bottom + 12, bar_w, sizePGT.Height)
