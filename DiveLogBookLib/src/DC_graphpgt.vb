@@ -137,7 +137,7 @@ Partial Public Class DC_graphpgt
 
         ' One full-height gradient shared by all bars; bar_w must round to at least 1 px or the
         ' bitmap cannot be created.
-        Dim imgGrad As Object = CreateGradiationBmp(CInt(bar_w), m_rcGraph.Height)
+        Dim imgGrad As Object = CreateGradationBmp(CInt(bar_w), m_rcGraph.Height)
 
         Dim sizePGT As SizeF = gr.MeasureString("999", fontPGT)
         Dim sizePGTbelow10 As SizeF = gr.MeasureString("99", fontPGT)
@@ -268,12 +268,12 @@ Partial Public Class DC_graphpgt
     End Sub
 
     '----------------------------------------------------------------------------
-    '   Func. Create gradiation bitmap
+    '   Func. Create gradation bitmap
     '   Arg         w           [in]Bitmap width
     '               h           [in]Bitmap height
-    '   Retrun      Created gradiation bitmap
+    '   Retrun      Created gradation bitmap
     '----------------------------------------------------------------------------
-    Private Function CreateGradiationBmp(ByVal w As Integer, ByVal h As Integer) As Bitmap
+    Private Function CreateGradationBmp(ByVal w As Integer, ByVal h As Integer) As Bitmap
         'グラデーションブラシの作成
         Dim half_h As Integer = CInt(h / 2)
         ' CInt rounds half to even, so h = 151 gives 76 rows here and 75 in the lower half.
