@@ -138,14 +138,14 @@ Public Class DC_tankinfo
                     ' Whole litres are shown, and CInt rounds half to even: 1250 → "12", 1350 →
                     ' "14".
                     Me.txTank.Text = CInt(m_TankSize / 100).ToString
-                    Me.txSAC.Text = CStr(CDbl(m_SACRate / 100).ToString("F2"))
+                    Me.txSAC.Text = (m_SACRate / 100).ToString("F2")
                     ' The text is cut to four characters, not rounded again: 1850 → "18.50" →
                     ' "18.5". F2 on a non-negative value always yields at least "0.00", so
                     ' Substring(0, 4) has enough characters.
                     Me.txSAC.Text = txSAC.Text.Substring(0, 4)
                     ' Only a three-digit whole part leaves a trailing point, e.g. "123.45" →
                     ' "123." → "123".
-                    If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "."c.ToString Then
+                    If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "." Then
                         Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
                     End If
 
@@ -159,16 +159,16 @@ Public Class DC_tankinfo
 
                     Me.txTank.MaxLength = 4
                     Me.txTank.Text = CInt(m_TankSize / 100).ToString
-                    tmpSndDepth = CDbl(Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
+                    tmpSndDepth = (Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
                     Me.txTank.Text = tmpSndDepth.ToString("F2")
 
                     Me.txTank.Text = txTank.Text.Substring(0, 4)
-                    If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "."c.ToString Then
+                    If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "." Then
                         Me.txTank.Text = Me.txTank.Text.Substring(0, Me.txTank.Text.Length - 1)
                     End If
-                    Me.txSAC.Text = CStr(CDbl(Me.m_objUnitCnv.litter2cuft(m_SACRate) / 100).ToString("F2"))
+                    Me.txSAC.Text = (Me.m_objUnitCnv.litter2cuft(m_SACRate) / 100).ToString("F2")
                     Me.txSAC.Text = txSAC.Text.Substring(0, 4)
-                    If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "."c.ToString Then
+                    If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "." Then
                         Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
                     End If
                     Me.lbOP.Visible = True
@@ -193,7 +193,7 @@ Public Class DC_tankinfo
                     Me.lbStart.Text = objDCLOC.GetDCString("ID_NEWSIMULATE_STARTP1_2")
 
                     Me.txOP.MaxLength = 4
-                    tmpPsiPress = Me.m_objUnitCnv.bar2psi(CDbl(m_OP.ToString))
+                    tmpPsiPress = Me.m_objUnitCnv.bar2psi(m_OP)
                     Me.txOP.Text = CInt(tmpPsiPress / 100).ToString
                     Me.txStart.MaxLength = 4
                     tmpPsiPress = CInt(Me.m_objUnitCnv.bar2psi(m_StartP) / 100)
@@ -233,7 +233,7 @@ Public Class DC_tankinfo
             If Int32.TryParse(Me.txTank.Text, maxVol) = True And 0 <= maxVol And maxVol <= 99 Then
                 ' Only whole litres from 0 to 99 are accepted. "12.5" fails Int32.TryParse and the
                 ' box reverts to the stored size.
-                If maxVol <> CDbl(m_TankSize / 100) Then m_TankSize = CInt(maxVol * 100)
+                If maxVol <> m_TankSize / 100 Then m_TankSize = CInt(maxVol * 100)
                 Me.txTank.Text = CInt(m_TankSize / 100).ToString
             Else
                 Me.txTank.Text = CInt(m_TankSize / 100).ToString
@@ -243,20 +243,20 @@ Public Class DC_tankinfo
             ' Commas are refused because Double.TryParse uses the current culture, which may read
             ' a comma as a group separator. The 3.49 cu ft cap keeps the input within four
             ' characters.
-            If Me.txTank.Text.Contains(","c.ToString) = False And Double.TryParse(Me.txTank.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
+            If Me.txTank.Text.Contains(",") = False And Double.TryParse(Me.txTank.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
 
                 ' The entered value is scaled by 100 before conversion so it compares with the
                 ' stored litres ×100.
-                If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> CInt(m_TankSize) Then
+                If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> m_TankSize Then
                     m_TankSize = CInt(Me.m_objUnitCnv.cuft2litter(maxVol * 100))
                 End If
 
             End If
             ' The box is always rebuilt from m_TankSize, so rejected input reverts to the last
             ' accepted value.
-            Me.txTank.Text = CDbl(Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
+            Me.txTank.Text = (Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
             Me.txTank.Text = txTank.Text.Substring(0, 4)
-            If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "."c.ToString Then
+            If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "." Then
                 Me.txTank.Text = Me.txTank.Text.Substring(0, Me.txTank.Text.Length - 1)
             End If
         End If
@@ -362,26 +362,26 @@ Public Class DC_tankinfo
         If 0 = objEnv.UnitVolume Then
 
             ' データセット
-            If Me.txSAC.Text.Contains(","c.ToString) = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 99 Then
+            If Me.txSAC.Text.Contains(",") = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 99 Then
                 ' Decimals are allowed here, unlike tank size: 18.5 stores 1850.
-                If maxVol <> CDbl(m_SACRate / 100) Then m_SACRate = (maxVol * 100)
+                If maxVol <> m_SACRate / 100 Then m_SACRate = (maxVol * 100)
             End If
-            Me.txSAC.Text = CDbl(m_SACRate / 100).ToString("F2")
+            Me.txSAC.Text = (m_SACRate / 100).ToString("F2")
             Me.txSAC.Text = txSAC.Text.Substring(0, 4)
-            If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "."c.ToString Then
+            If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "." Then
                 Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
             End If
         Else
-            If Me.txSAC.Text.Contains(","c.ToString) = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
+            If Me.txSAC.Text.Contains(",") = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
 
                 If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> m_SACRate Then
                     m_SACRate = Me.m_objUnitCnv.cuft2litter(maxVol * 100)
                 End If
 
             End If
-            Me.txSAC.Text = CDbl(Me.m_objUnitCnv.litter2cuft(m_SACRate) / 100).ToString("F2")
+            Me.txSAC.Text = (Me.m_objUnitCnv.litter2cuft(m_SACRate) / 100).ToString("F2")
             Me.txSAC.Text = txSAC.Text.Substring(0, 4)
-            If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "."c.ToString Then
+            If Me.txSAC.Text.Substring(Me.txSAC.Text.Length - 1, 1) = "." Then
                 Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
             End If
         End If
