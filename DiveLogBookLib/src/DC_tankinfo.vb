@@ -116,7 +116,7 @@ Public Class DC_tankinfo
     Public Sub UpdateTankInfo()
         Dim objDCLOC As New CDCLocalize(True, False)
         Dim objEnv As CEnvData
-        Dim tmpSndDepth As Double
+        Dim tmpTankCuft As Double
 
         If objDCLOC Is Nothing Then Exit Sub
 
@@ -159,8 +159,8 @@ Public Class DC_tankinfo
 
                     Me.txTank.MaxLength = 4
                     Me.txTank.Text = CInt(m_TankSize / 100).ToString
-                    tmpSndDepth = (Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
-                    Me.txTank.Text = tmpSndDepth.ToString("F2")
+                    tmpTankCuft = (Me.m_objUnitCnv.litter2cuft(m_TankSize) / 100).ToString("F2")
+                    Me.txTank.Text = tmpTankCuft.ToString("F2")
 
                     Me.txTank.Text = txTank.Text.Substring(0, 4)
                     If Me.txTank.Text.Substring(Me.txTank.Text.Length - 1, 1) = "." Then
@@ -219,7 +219,7 @@ Public Class DC_tankinfo
         ' GetEnvData is called on m_objData without a null check, so InitializeDC must have run
         ' before focus can leave this box.
         Dim objEnv As CEnvData
-        Dim maxVol As Double = 0
+        Dim inputVol As Double = 0
 
         ' データベースへのリンクをチェック
         objEnv = Me.m_objData.GetEnvData()
@@ -230,10 +230,10 @@ Public Class DC_tankinfo
         If 0 = objEnv.UnitVolume Then
 
             ' データセット
-            If Int32.TryParse(Me.txTank.Text, maxVol) = True And 0 <= maxVol And maxVol <= 99 Then
+            If Int32.TryParse(Me.txTank.Text, inputVol) = True And 0 <= inputVol And inputVol <= 99 Then
                 ' Only whole litres from 0 to 99 are accepted. "12.5" fails Int32.TryParse and the
                 ' box reverts to the stored size.
-                If maxVol <> m_TankSize / 100 Then m_TankSize = CInt(maxVol * 100)
+                If inputVol <> m_TankSize / 100 Then m_TankSize = CInt(inputVol * 100)
                 Me.txTank.Text = CInt(m_TankSize / 100).ToString
             Else
                 Me.txTank.Text = CInt(m_TankSize / 100).ToString
@@ -243,12 +243,12 @@ Public Class DC_tankinfo
             ' Commas are refused because Double.TryParse uses the current culture, which may read
             ' a comma as a group separator. The 3.49 cu ft cap keeps the input within four
             ' characters.
-            If Me.txTank.Text.Contains(",") = False And Double.TryParse(Me.txTank.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
+            If Me.txTank.Text.Contains(",") = False And Double.TryParse(Me.txTank.Text, inputVol) = True And 0 <= inputVol And inputVol <= 3.49 Then
 
                 ' The entered value is scaled by 100 before conversion so it compares with the
                 ' stored litres ×100.
-                If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> m_TankSize Then
-                    m_TankSize = CInt(Me.m_objUnitCnv.cuft2litter(maxVol * 100))
+                If Me.m_objUnitCnv.cuft2litter(inputVol * 100) <> m_TankSize Then
+                    m_TankSize = CInt(Me.m_objUnitCnv.cuft2litter(inputVol * 100))
                 End If
 
             End If
@@ -268,7 +268,7 @@ Public Class DC_tankinfo
     '******
     Private Sub txOP_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txOP.Leave
         Dim objEnv As CEnvData
-        Dim maxPress As Integer
+        Dim inputPress As Integer
 
         ' データベースへのリンクをチェック
         objEnv = Me.m_objData.GetEnvData()
@@ -278,10 +278,10 @@ Public Class DC_tankinfo
         ' Bar <---> psi
         If 0 = objEnv.UnitPressure Then
             ' データセット
-            If Int32.TryParse(Me.txOP.Text, maxPress) = True And 0 <= maxPress And maxPress <= m_maxBarPress Then
+            If Int32.TryParse(Me.txOP.Text, inputPress) = True And 0 <= inputPress And inputPress <= m_maxBarPress Then
 
                 ' Bar is stored ×100, so entering 200 stores 20000.
-                If maxPress <> CInt(m_OP / 100) Then m_OP = (maxPress * 100)
+                If inputPress <> CInt(m_OP / 100) Then m_OP = (inputPress * 100)
                 Me.txOP.Text = CInt(m_OP / 100).ToString
 
             Else
@@ -290,12 +290,12 @@ Public Class DC_tankinfo
 
         Else
 
-            If Int32.TryParse(Me.txOP.Text, maxPress) = True And 0 <= maxPress And maxPress <= m_maxPsiPress Then
+            If Int32.TryParse(Me.txOP.Text, inputPress) = True And 0 <= inputPress And inputPress <= m_maxPsiPress Then
 
                 ' Psi input is converted back to bar ×100 before it is compared and stored. The
                 ' box is then rebuilt from m_OP.
-                If CInt(Me.m_objUnitCnv.psi2bar(maxPress * 100)) <> m_OP Then
-                    m_OP = Me.m_objUnitCnv.psi2bar(maxPress * 100)
+                If CInt(Me.m_objUnitCnv.psi2bar(inputPress * 100)) <> m_OP Then
+                    m_OP = Me.m_objUnitCnv.psi2bar(inputPress * 100)
                 End If
 
             End If
@@ -311,7 +311,7 @@ Public Class DC_tankinfo
     '******
     Private Sub txStart_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txStart.Leave
         Dim objEnv As CEnvData
-        Dim maxPress As Integer
+        Dim inputPress As Integer
 
         ' データベースへのリンクをチェック
         objEnv = Me.m_objData.GetEnvData()
@@ -321,9 +321,9 @@ Public Class DC_tankinfo
         ' Bar <---> psi
         If 0 = objEnv.UnitPressure Then
             ' データセット
-            If Int32.TryParse(Me.txStart.Text, maxPress) = True And 0 <= maxPress And maxPress <= m_maxBarPress Then
+            If Int32.TryParse(Me.txStart.Text, inputPress) = True And 0 <= inputPress And inputPress <= m_maxBarPress Then
 
-                If maxPress <> CInt(m_StartP / 100) Then m_StartP = (maxPress * 100)
+                If inputPress <> CInt(m_StartP / 100) Then m_StartP = (inputPress * 100)
                 Me.txStart.Text = CStr(CInt(m_StartP / 100))
 
             Else
@@ -332,10 +332,10 @@ Public Class DC_tankinfo
 
         Else
 
-            If Int32.TryParse(Me.txStart.Text, maxPress) = True And 0 <= maxPress And maxPress <= m_maxPsiPress Then
+            If Int32.TryParse(Me.txStart.Text, inputPress) = True And 0 <= inputPress And inputPress <= m_maxPsiPress Then
 
-                If CInt(Me.m_objUnitCnv.psi2bar(maxPress * 100)) <> m_StartP Then
-                    m_StartP = Me.m_objUnitCnv.psi2bar(maxPress * 100)
+                If CInt(Me.m_objUnitCnv.psi2bar(inputPress * 100)) <> m_StartP Then
+                    m_StartP = Me.m_objUnitCnv.psi2bar(inputPress * 100)
                 End If
 
             End If
@@ -351,7 +351,7 @@ Public Class DC_tankinfo
     '******
     Private Sub txSAC_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txSAC.Leave
         Dim objEnv As CEnvData
-        Dim maxVol As Double = 0
+        Dim inputVol As Double = 0
 
         ' データベースへのリンクをチェック
         objEnv = Me.m_objData.GetEnvData()
@@ -362,9 +362,9 @@ Public Class DC_tankinfo
         If 0 = objEnv.UnitVolume Then
 
             ' データセット
-            If Me.txSAC.Text.Contains(",") = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 99 Then
+            If Me.txSAC.Text.Contains(",") = False And Double.TryParse(Me.txSAC.Text, inputVol) = True And 0 <= inputVol And inputVol <= 99 Then
                 ' Decimals are allowed here, unlike tank size: 18.5 stores 1850.
-                If maxVol <> m_SACRate / 100 Then m_SACRate = (maxVol * 100)
+                If inputVol <> m_SACRate / 100 Then m_SACRate = (inputVol * 100)
             End If
             Me.txSAC.Text = (m_SACRate / 100).ToString("F2")
             Me.txSAC.Text = txSAC.Text.Substring(0, 4)
@@ -372,10 +372,10 @@ Public Class DC_tankinfo
                 Me.txSAC.Text = Me.txSAC.Text.Substring(0, Me.txSAC.Text.Length - 1)
             End If
         Else
-            If Me.txSAC.Text.Contains(",") = False And Double.TryParse(Me.txSAC.Text, maxVol) = True And 0 <= maxVol And maxVol <= 3.49 Then
+            If Me.txSAC.Text.Contains(",") = False And Double.TryParse(Me.txSAC.Text, inputVol) = True And 0 <= inputVol And inputVol <= 3.49 Then
 
-                If Me.m_objUnitCnv.cuft2litter(maxVol * 100) <> m_SACRate Then
-                    m_SACRate = Me.m_objUnitCnv.cuft2litter(maxVol * 100)
+                If Me.m_objUnitCnv.cuft2litter(inputVol * 100) <> m_SACRate Then
+                    m_SACRate = Me.m_objUnitCnv.cuft2litter(inputVol * 100)
                 End If
 
             End If
