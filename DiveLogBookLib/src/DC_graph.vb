@@ -927,7 +927,7 @@ Partial Public Class DC_graph
                 strPO2 &= " "
                 ' In log mode an unused tank still adds its leading space, so the columns for
                 ' tanks 1 to 3 stay in order.
-                If m_graphMode = 0 And Nothing IsNot m_objLog Then
+                If m_graphMode = GRAPH_MODE.Log And Nothing IsNot m_objLog Then
                     If DC_loginfo.IsTankUsed(m_objLog, i) = True Then
                         strPO2 &= po2.ToString("f2")
                     End If
