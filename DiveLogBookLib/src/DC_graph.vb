@@ -36,10 +36,10 @@ Partial Public Class DC_graph
         Non = 0
         Dive
         Finished
-        WornFinished
+        WarnFinished
     End Enum
     ''' <summary>
-    ''' These are the log Mode values; 1 and 4 appear as bare numbers elsewhere.
+    ''' These are the log Mode values.
     ''' </summary>
     Enum DIVE_MODE
         dive = &H1
@@ -93,16 +93,16 @@ Partial Public Class DC_graph
     Const MAX_PAGE_DEPTH As UShort = 5                  ' 深度を分割するページ数
 
     Const FRAME_WIDTH As Integer = 6                    ' 外枠の幅
-    Const GRIDE_WIDTH As Integer = 60                   ' 目盛線の間隔(秒)
-    Const GRIDE_WIDTH_M As Integer = 300                ' 中目盛線の間隔(秒)
-    Const GRIDE_WIDTH_L As Integer = 600                ' 大目盛線の間隔(秒)
-    Const GRIDE_WIDTH_FREE As Integer = 30              ' 目盛線の間隔(秒)
-    Const GRIDE_WIDTH_M_FREE As Integer = 30            ' 中目盛線の間隔(秒)
-    Const GRIDE_WIDTH_L_FREE As Integer = 60            ' 大目盛線の間隔(秒)
-    Const GRIDE_HI_MT_M As Integer = 5                  ' メートル中目盛線の間隔(m)
-    Const GRIDE_HI_MT_L As Integer = 10                 ' メートル大目盛線の間隔(m)
-    Const GRIDE_HI_FT_M As Integer = 10                 ' フィート中目盛線の間隔(feet)
-    Const GRIDE_HI_FT_L As Integer = 20                 ' フィート大目盛線の間隔(feet)
+    Const GRID_WIDTH As Integer = 60                    ' 目盛線の間隔(秒)
+    Const GRID_WIDTH_M As Integer = 300                 ' 中目盛線の間隔(秒)
+    Const GRID_WIDTH_L As Integer = 600                 ' 大目盛線の間隔(秒)
+    Const GRID_WIDTH_FREE As Integer = 30               ' 目盛線の間隔(秒)
+    Const GRID_WIDTH_M_FREE As Integer = 30             ' 中目盛線の間隔(秒)
+    Const GRID_WIDTH_L_FREE As Integer = 60             ' 大目盛線の間隔(秒)
+    Const GRID_HI_MT_M As Integer = 5                   ' メートル中目盛線の間隔(m)
+    Const GRID_HI_MT_L As Integer = 10                  ' メートル大目盛線の間隔(m)
+    Const GRID_HI_FT_M As Integer = 10                  ' フィート中目盛線の間隔(feet)
+    Const GRID_HI_FT_L As Integer = 20                  ' フィート大目盛線の間隔(feet)
     Const MARGIN_LEFT As Integer = 50                   ' 外枠の左側の余白
     Const MARGIN_RIGHT As Integer = 70                  ' 外枠の右側の余白
     Const MARGIN_TOP As Integer = 30                    ' 外枠の上側の余白
@@ -113,12 +113,12 @@ Partial Public Class DC_graph
 
     Const MAX_DEPTH_PAGE As Double = 40.0#              ' 1ページに表示する深度の範囲
 
-    Const DEF_SAMPRING As Integer = 30
+    Const DEF_SAMPLING As Integer = 30
 
     ''' <summary>
     ''' Metres per foot. Its inverse 3.280840971404518 is used inline for metres to feet.
     ''' </summary>
-    Const M_PAR_FEET As Double = 0.3047999#             ' フィートからメートルへの換算値
+    Const M_PER_FEET As Double = 0.3047999#             ' フィートからメートルへの換算値
 
     Const FONT_NAME As String = "@Lucida Sans Unicode"
     Const FONT_SIZE As Single = 9
@@ -128,7 +128,7 @@ Partial Public Class DC_graph
         feet
     End Enum
     Enum UNIT_VOL As Byte
-        litter = 0
+        litre = 0
         cuft
     End Enum
     Enum UNIT_PRESSURE As Byte
@@ -170,19 +170,19 @@ Partial Public Class DC_graph
     Dim m_countPerPage As Integer
     Dim m_samplingTime As Integer           ' サンプリング周期(s)
     Dim m_FO2() As Integer = New Integer(3) {}
-    Dim m_AltRank As Double     ' 海抜高度ランク(0.0m 0.0feet～2500m 8200feet)
+    Dim m_altSurfP As Double    ' 海抜高度ランク(0.0m 0.0feet～2500m 8200feet)
     Dim m_rcGraph As Rectangle
     Dim m_compartment As Integer     '組織データのサイズ
     Dim m_desat As Integer           ' 浸水時間(min)
     Dim m_simMixMode As Integer
     Dim m_rgnData As Drawing.Region = Nothing
-    Dim m_maxPageTime As Integer = GRIDE_HI_FT_L
+    Dim m_maxPageTime As Integer = MAX_PAGE_TIME
 
     Dim m_Finished As DIVE_STATUS
     Dim m_PrevWarnFlag As UInt32 = 0
-    Dim m_timeGrideWidth As Integer = GRIDE_WIDTH
-    Dim m_timeGrideWidth_M As Integer = GRIDE_WIDTH_M
-    Dim m_timeGrideWidth_L As Integer = GRIDE_WIDTH_L
+    Dim m_timeGridWidth As Integer = GRID_WIDTH
+    Dim m_timeGridWidth_M As Integer = GRID_WIDTH_M
+    Dim m_timeGridWidth_L As Integer = GRID_WIDTH_L
 
     ' グラフの１回のサンプリングに対する１データ
     Private Structure PAGE_PROFILE
@@ -285,14 +285,14 @@ Partial Public Class DC_graph
         End If
         m_currentPageX = 1
         m_currentPageY = 1
-        m_samplingTime = DEF_SAMPRING
+        m_samplingTime = DEF_SAMPLING
         m_idxLogList = idxLogList
         m_Finished = DIVE_STATUS.Non
 
         m_minutesPage = MINUTES_PAGE
-        m_timeGrideWidth = GRIDE_WIDTH
-        m_timeGrideWidth_M = GRIDE_WIDTH_M
-        m_timeGrideWidth_L = GRIDE_WIDTH_L
+        m_timeGridWidth = GRID_WIDTH
+        m_timeGridWidth_M = GRID_WIDTH_M
+        m_timeGridWidth_L = GRID_WIDTH_L
 
         If Nothing IsNot simdata Then
             m_objSim = simdata
@@ -306,7 +306,7 @@ Partial Public Class DC_graph
             m_samplingTime = GetSamplingTime()
             If 0 < m_samplingTime Then
                 Dim profileCount As Integer = simdata.ProfileCount
-                m_AltRank = GetSurfPformAltRank()
+                m_altSurfP = GetSurfPFromAltRank()
             End If
 
             InitFO2(MixMode)
@@ -329,7 +329,7 @@ Partial Public Class DC_graph
         End If
         m_currentPageX = 1
         m_currentPageY = 1
-        m_samplingTime = DEF_SAMPRING
+        m_samplingTime = DEF_SAMPLING
         m_idxLogList = idxLogList
         m_Finished = DIVE_STATUS.Non
         If Nothing IsNot m_objLog Then
@@ -345,16 +345,16 @@ Partial Public Class DC_graph
             ' フリー潜水で表示ページを変更する # 0123
             If m_objLog.mode = DIVE_MODE.free Then
                 m_minutesPage = MINUTES_PAGE_FREE
-                m_timeGrideWidth = GRIDE_WIDTH_FREE
-                m_timeGrideWidth_M = GRIDE_WIDTH_M_FREE
-                m_timeGrideWidth_L = GRIDE_WIDTH_L_FREE
+                m_timeGridWidth = GRID_WIDTH_FREE
+                m_timeGridWidth_M = GRID_WIDTH_M_FREE
+                m_timeGridWidth_L = GRID_WIDTH_L_FREE
                 m_maxPageTime = MAX_PAGE_TIME_FREE
             Else
                 m_minutesPage = MINUTES_PAGE
-                m_timeGrideWidth = GRIDE_WIDTH
-                m_timeGrideWidth_M = GRIDE_WIDTH_M
-                m_timeGrideWidth_L = GRIDE_WIDTH_L
-                m_maxPageTime = GRIDE_HI_FT_L
+                m_timeGridWidth = GRID_WIDTH
+                m_timeGridWidth_M = GRID_WIDTH_M
+                m_timeGridWidth_L = GRID_WIDTH_L
+                m_maxPageTime = MAX_PAGE_TIME
             End If
 
             ' if check 2011.7.21
@@ -368,9 +368,9 @@ Partial Public Class DC_graph
             ' time calculations.
             If 0 < m_samplingTime Then
                 Dim profileCount As Integer = logdata.ProfileDataCount
-                m_AltRank = GetSurfPformAltRank()
+                m_altSurfP = GetSurfPFromAltRank()
             Else
-                m_samplingTime = DEF_SAMPRING
+                m_samplingTime = DEF_SAMPLING
             End If
 
             InitFO2()
@@ -416,13 +416,13 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetVolumeUnit() As UNIT_VOL
-        Dim unit As UNIT_VOL = UNIT_VOL.litter
+        Dim unit As UNIT_VOL = UNIT_VOL.litre
         Dim data As CEnvData
         data = m_objData.GetEnvData
 
         If Nothing IsNot data Then
             If 0 = data.UnitVolume Then
-                unit = UNIT_VOL.litter
+                unit = UNIT_VOL.litre
             Else
                 unit = UNIT_VOL.cuft
             End If
@@ -460,16 +460,16 @@ Partial Public Class DC_graph
 
 
         g.TranslateTransform(rc.Left, rc.Top)
-        rcBack = New Rectangle(0 - FRAME_WIDTH, 0, rc.Width + 1 + MAX_PAGE_LINE, rc.Height + 1 + FRAME_WIDTH)
+        rcBack = New Rectangle(0 - FRAME_WIDTH, 0, rc.Width + 1 + 2 * FRAME_WIDTH, rc.Height + 1 + FRAME_WIDTH)
         brushGrad2 = New Drawing2D.LinearGradientBrush(rcBack, Color.Yellow, Color.DarkOrange, Drawing2D.LinearGradientMode.ForwardDiagonal)
         g.FillRectangle(brushGrad2, rcBack)
 
         rcBack = New Rectangle(0, 0, rc.Width + 1, rc.Height + 1)
-        Dim rcMouse As Rectangle = rcBack
+        Dim rcGrad As Rectangle = rcBack
         ' The gradient rectangle is slightly larger than the fill so the gradient does not wrap
         ' and leave a line of the start colour at the edges.
-        rcMouse.Inflate(1, 2)
-        brushGrad = New Drawing2D.LinearGradientBrush(rcMouse, Color.Blue, Color.FromArgb(0, 0, 40), Drawing2D.LinearGradientMode.Vertical)
+        rcGrad.Inflate(1, 2)
+        brushGrad = New Drawing2D.LinearGradientBrush(rcGrad, Color.Blue, Color.FromArgb(0, 0, 40), Drawing2D.LinearGradientMode.Vertical)
         g.FillRectangle(brushGrad, rcBack)
 
 
@@ -521,13 +521,13 @@ Partial Public Class DC_graph
         Dim height As Integer
         Dim depth As Double
         Dim szDepth As SizeF
-        Dim szTime As SizeF
+        Dim szPO2Max As SizeF
         Dim szPO2 As SizeF
         Dim depthOffset As Double               ' Grid 深度オフセット
-        Dim gridePos As Integer                 ' Grid 座標
-        Dim gridePosY As Integer                ' Grid 深度座標
-        Dim grideHeight As Integer              ' グリッド目盛水平線の長さ
-        Dim grideHeightM As Integer             ' グリッド目盛垂直線の長さ
+        Dim gridPos As Integer                  ' Grid 座標
+        Dim gridPosY As Integer                 ' Grid 深度座標
+        Dim gridHeight As Integer               ' グリッド目盛水平線の長さ
+        Dim gridHeightM As Integer              ' グリッド目盛垂直線の長さ
         Dim sfMinutes As Object                 ' 時間軸グレード更新時間
         Dim sfMinutesM As Object                ' 中時間軸グレード更新時間
         Dim sfMinutesL As Object                ' 大時間軸グレード更新時間
@@ -537,13 +537,13 @@ Partial Public Class DC_graph
         Dim baseDepth As UInteger
         Dim dSpanY As Double
         Dim sPO2 As String
-        Dim brGrideBorder As Brush
-        height = CInt(Math.Truncate(rc.Height))
+        Dim brGridBorder As Brush
+        height = rc.Height
 
         Dim p As New Pen(Color.DarkCyan, 1)         ' ペンオブジェクト
-        sfMinutesM = m_timeGrideWidth_M / m_samplingTime
-        sfMinutesL = m_timeGrideWidth_L / m_samplingTime
-        grideHeightM = CInt(m_spanY * GRIDE_HI_MT_M * 100.0#)
+        sfMinutesM = m_timeGridWidth_M / m_samplingTime
+        sfMinutesL = m_timeGridWidth_L / m_samplingTime
+        gridHeightM = CInt(m_spanY * GRID_HI_MT_M * 100.0#)
 
         Dim fm As New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
         Dim sf As New StringFormat
@@ -552,15 +552,15 @@ Partial Public Class DC_graph
         sf2.Alignment = StringAlignment.Near
         szDepth = g.MeasureString("99.99, 99.99, 99.99", fm)
         If mode = DRAW_MODE.display Then
-            brGrideBorder = Brushes.White
+            brGridBorder = Brushes.White
         Else
-            brGrideBorder = Brushes.Black
+            brGridBorder = Brushes.Black
         End If
         ' This is the absolute sample index at the left edge. Example: page 2 with 120 samples at
         ' 30 s labels sample 20 as (120 + 20) × 30 / 60 = 70 min.
         Dim idxPosStart As Object = ((m_currentPageX - 1) * m_countPerPage)
         '横目盛
-        sfMinutes = m_timeGrideWidth / m_samplingTime
+        sfMinutes = m_timeGridWidth / m_samplingTime
         Dim pOffset As Object = New Pen(Color.Black, 1)      ' ペンオブジェクト OffSet用
 
         ' 1ページの目盛線が多すぎる場合は、目盛の刻みを大きくする
@@ -580,23 +580,23 @@ Partial Public Class DC_graph
         End If
 
         For idxPos As Double = 0 To m_countPerPage Step sfMinutes
-            gridePos = CInt((CDbl(idxPos) * m_spanX))     ' 座標
+            gridPos = CInt(idxPos * m_spanX)     ' 座標
 
             If (0 = (idxPos Mod sfMinutesM)) Or (0 = (idxPos Mod sfMinutesL)) Then
                 ' No interior line is drawn at the page edges, where the frame already is; the
                 ' tick below is still drawn.
                 If (idxPos <> 0) And (idxPos <> m_countPerPage) Then
-                    g.DrawLine(p, gridePos, 0, gridePos, height)
+                    g.DrawLine(p, gridPos, 0, gridPos, height)
                 End If
 
-                g.DrawLine(pOffset, gridePos, height + 1, gridePos, height + 4)
+                g.DrawLine(pOffset, gridPos, height + 1, gridPos, height + 4)
 
                 If 0 = (idxPos Mod sfMinutesL) Then
 
-                    g.DrawString(((idxPosStart + idxPos) * m_samplingTime / 60).ToString, fm, brGrideBorder, New Rectangle(gridePos, height + 8, 0, 0), sf)
+                    g.DrawString(((idxPosStart + idxPos) * m_samplingTime / 60).ToString, fm, brGridBorder, New Rectangle(gridPos, height + 8, 0, 0), sf)
                 End If
             Else
-                g.DrawLine(pOffset, gridePos, height + 1, gridePos, height + 2)
+                g.DrawLine(pOffset, gridPos, height + 1, gridPos, height + 2)
             End If
         Next
 
@@ -613,14 +613,14 @@ Partial Public Class DC_graph
             depth *= 3.280840971404518
             sfDepthM = 10
             sfDepthL = 20
-            dSpanY *= M_PAR_FEET
+            dSpanY *= M_PER_FEET
         End If
         ' Assigning to UInteger rounds, so the first tick is a multiple of sfDepthM near the page
         ' top. Example: page 2 in feet, 131.2 ft / 10 rounds to 13, giving 130.
         baseDepth = depthOffset / sfDepthM
         sfDepth = baseDepth * sfDepthM
 
-        szTime = New SizeF(0, 0)
+        szPO2Max = New SizeF(0, 0)
         If False = m_showMode Then       ' 画像の時
 
             If m_depthUnit = UNIT.metric Then   '国別メートル法利用ゾーン
@@ -646,43 +646,43 @@ Partial Public Class DC_graph
             End If
         End If
         For idxDepth As Double = sfDepth To depth Step sfDepthM
-            gridePosY = CInt(((idxDepth - depthOffset) * 100.0# * dSpanY))
-            gridePos = CInt((gridePosY - szDepth.Height / 2))
-            grideHeight = 2
+            gridPosY = CInt(((idxDepth - depthOffset) * 100.0# * dSpanY))
+            gridPos = CInt((gridPosY - szDepth.Height / 2))
+            gridHeight = 2
 
             If 0 = (idxDepth Mod sfDepthL) Then
-                g.DrawString(idxDepth.ToString, fm, brGrideBorder, New Rectangle(-35, gridePos, 35, 100), sf)
-                grideHeight = 3
+                g.DrawString(idxDepth.ToString, fm, brGridBorder, New Rectangle(-35, gridPos, 35, 100), sf)
+                gridHeight = 3
             End If
 
             If m_depthUnit = UNIT.feet Then
                 ' PO2 is always computed from metres, so feet ticks are converted back first.
-                sPO2 = GetPO2Str(CInt(idxDepth * M_PAR_FEET))
+                sPO2 = GetPO2Str(CInt(idxDepth * M_PER_FEET))
             Else
                 sPO2 = GetPO2Str(CInt(idxDepth))
             End If
 
             szPO2 = g.MeasureString(sPO2, fm)
 
-            If szTime.Width < szPO2.Width + 2 Then
-                szTime.Width = szPO2.Width + 2
+            If szPO2Max.Width < szPO2.Width + 2 Then
+                szPO2Max.Width = szPO2.Width + 2
             End If
 
             If m_objLog IsNot Nothing Then
-                ' Mode 4 equals DIVE_MODE.free. Free-dive logs get no PO2 scale.
-                If m_objLog.Mode <> 4 Then
-                    g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(CInt(rc.Width + 10), gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                ' Free-dive logs get no PO2 scale.
+                If m_objLog.Mode <> DIVE_MODE.free Then
+                    g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szPO2Max.Width), CInt(szPO2Max.Height)), sf2)
                 End If
             Else
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(CInt(rc.Width + 10), gridePos, CInt(szTime.Width), CInt(szTime.Height)), sf2)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(rc.Width + 10, gridPos, CInt(szPO2Max.Width), CInt(szPO2Max.Height)), sf2)
             End If
             ' 最下段の目盛はDrawしない(ドットのみ印字)
             If idxDepth <> sfDepth Then
                 If idxDepth <> depth Then
-                    g.DrawLine(p, 0, gridePosY, rc.Width, gridePosY)
+                    g.DrawLine(p, 0, gridPosY, rc.Width, gridPosY)
                 End If
-                g.DrawLine(pOffset, -1, gridePosY, -1 - grideHeight, gridePosY)
-                g.DrawLine(pOffset, CInt(rc.Width + 1), gridePosY, CInt(rc.Width + grideHeight + 1), gridePosY)
+                g.DrawLine(pOffset, -1, gridPosY, -1 - gridHeight, gridPosY)
+                g.DrawLine(pOffset, rc.Width + 1, gridPosY, rc.Width + gridHeight + 1, gridPosY)
             End If
         Next idxDepth
 
@@ -696,13 +696,13 @@ Partial Public Class DC_graph
         g.RotateTransform(270)
 
         If m_objLog IsNot Nothing Then
-            If m_objLog.Mode <> 4 Then
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
+            If m_objLog.Mode <> DIVE_MODE.free Then
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szPO2Max.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
             Else
-                g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, (rcBack.Width + 15), rcBack.Height, MARGIN_LEFT), sf)
+                g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, (rcBack.Width + 15), rcBack.Height, MARGIN_LEFT), sf)
             End If
         Else
-            g.DrawString(sPO2, fm, brGrideBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szTime.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
+            g.DrawString(sPO2, fm, brGridBorder, New Rectangle(-1 * rcBack.Height, CInt((rcBack.Width + szPO2Max.Width + 15)), rcBack.Height, MARGIN_LEFT), sf)
         End If
 
         g.RotateTransform(-270)
@@ -731,7 +731,7 @@ Partial Public Class DC_graph
         ' no shift.
         Dim offsetY As Integer = (m_currentPageY - 1) * rc.Height * -1
         If 0 <> offsetY Then
-            g.TranslateTransform(0, (offsetY))
+            g.TranslateTransform(0, offsetY)
         End If
 
         Dim first As UInteger = m_countPerPage * (m_currentPageX - 1)
@@ -751,8 +751,8 @@ Partial Public Class DC_graph
                 Call DrawWarning(g, m_profileData(idxTime), m_profileData(idxTime + 1), False)
             End If
 
-            p0 = New Point(CInt((m_profileData(idxTime).pos.X * m_spanX)), CInt((CDbl(m_profileData(idxTime).pos.Y) * m_spanY)))
-            p1 = New Point(CInt((m_profileData(idxTime + 1).pos.X * m_spanX)), CInt((CDbl(m_profileData(idxTime + 1).pos.Y) * m_spanY)))
+            p0 = New Point(CInt(m_profileData(idxTime).pos.X * m_spanX), CInt(m_profileData(idxTime).pos.Y * m_spanY))
+            p1 = New Point(CInt(m_profileData(idxTime + 1).pos.X * m_spanX), CInt(m_profileData(idxTime + 1).pos.Y * m_spanY))
 
             g.DrawLine(p, p0, p1)
 
@@ -778,7 +778,7 @@ Partial Public Class DC_graph
         ' not stack controls on the form.
         If m_profileData(index).BookMarkFlag <> Nothing Then
             Dim offsetY As Integer = (m_currentPageY - 1) * rc.Height
-            Dim pBmark As Point = New Point(CInt(m_profileData(index).pos.X * m_spanX + rc.Left), CInt(CDbl(m_profileData(index).pos.Y) * m_spanY + rc.Top))
+            Dim pBmark As Point = New Point(CInt(m_profileData(index).pos.X * m_spanX + rc.Left), CInt(m_profileData(index).pos.Y * m_spanY + rc.Top))
             ' Markers are placed only when their point falls inside the depth page being shown.
             If (offsetY + rc.Top <= pBmark.Y) And ((offsetY + rc.Top + rc.Height) >= pBmark.Y) Then
                 Me.SuspendLayout()
@@ -865,7 +865,7 @@ Partial Public Class DC_graph
             ' A band is closed each time the tank changes. The next band starts at the previous
             ' sample so neighbouring bands meet.
             If mix <> GetMix(idx + first) Then
-                FillUseTankRect(g, CInt(x1 * m_spanX), CInt(CInt(idx - 1) * m_spanX), CInt(mix))
+                FillUseTankRect(g, CInt(x1 * m_spanX), CInt((idx - 1) * m_spanX), mix)
                 x1 = (idx - 1)
                 mix = GetMix(idx + first)
             End If
@@ -873,7 +873,7 @@ Partial Public Class DC_graph
 
         ' The final band is extended one pixel to reach the last sample. Zero-length bands are
         ' skipped.
-        If x1 <> idx - 1 Then FillUseTankRect(g, CInt(x1 * m_spanX), CInt((idx - 1) * m_spanX + 1), CInt(mix))
+        If x1 <> idx - 1 Then FillUseTankRect(g, CInt(x1 * m_spanX), CInt((idx - 1) * m_spanX + 1), mix)
         g.ResetTransform()
 
     End Sub
@@ -886,17 +886,17 @@ Partial Public Class DC_graph
         ' Tank numbers outside m_FO2 are not drawn. Index 3 is within range and gets black.
         If (0 <= mix) And (mix < m_FO2.Length) Then
 
-            Dim rcMouse As Rectangle
-            rcMouse = rc
-            rcMouse.Inflate(1, 1)
+            Dim rcGrad As Rectangle
+            rcGrad = rc
+            rcGrad.Inflate(1, 1)
 
             Select Case mix
                 Case 0
-                    br = New Drawing2D.LinearGradientBrush(rcMouse, Color.ForestGreen, Color.MediumSeaGreen, Drawing2D.LinearGradientMode.Horizontal)
+                    br = New Drawing2D.LinearGradientBrush(rcGrad, Color.ForestGreen, Color.MediumSeaGreen, Drawing2D.LinearGradientMode.Horizontal)
                 Case 1
-                    br = New Drawing2D.LinearGradientBrush(rcMouse, Color.Gold, Color.Khaki, Drawing2D.LinearGradientMode.Horizontal)
+                    br = New Drawing2D.LinearGradientBrush(rcGrad, Color.Gold, Color.Khaki, Drawing2D.LinearGradientMode.Horizontal)
                 Case 2
-                    br = New Drawing2D.LinearGradientBrush(rcMouse, Color.OrangeRed, Color.Salmon, Drawing2D.LinearGradientMode.Horizontal)
+                    br = New Drawing2D.LinearGradientBrush(rcGrad, Color.OrangeRed, Color.Salmon, Drawing2D.LinearGradientMode.Horizontal)
                 Case Else
                     br = Brushes.Black
             End Select
@@ -906,7 +906,7 @@ Partial Public Class DC_graph
 
     End Sub
 
-    Private Function GetSurfPformAltRank() As Double
+    Private Function GetSurfPFromAltRank() As Double
         Dim dAlt As Double = 0.0#
         Dim AltRank As Integer
         AltRank = GetAltitudeRank()
@@ -923,11 +923,11 @@ Partial Public Class DC_graph
         For i = 0 To m_FO2.Length - 1
             If m_FO2(i) <> 0 Then
                 '       US設定を変換#0097
-                po2 = Round(((iDepth + m_AltRank) * m_FO2(i) / 100) / 10 + 0.004, 2)
+                po2 = Round(((iDepth + m_altSurfP) * m_FO2(i) / 100) / 10 + 0.004, 2)
                 strPO2 &= " "
                 ' In log mode an unused tank still adds its leading space, so the columns for
                 ' tanks 1 to 3 stay in order.
-                If m_graphMode = 0 And Nothing IsNot m_objLog Then
+                If m_graphMode = GRAPH_MODE.Log And Nothing IsNot m_objLog Then
                     If DC_loginfo.IsTankUsed(m_objLog, i) = True Then
                         strPO2 &= po2.ToString("f2")
                     End If
@@ -940,9 +940,9 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetPO2Depth(ByVal dPO2 As Double, ByVal mix As Integer)
-        ' This is the inverse of the PO2 formula: depth = PO2 × 1000 / FO2 - m_AltRank. Example:
-        ' 1.4 bar at 32% with rank 10.0 gives 43.75 - 10 = 33.75 m.
-        Return (dPO2 * 100.0# * 10.0#) / m_FO2(mix) - m_AltRank
+        ' This is the inverse of the PO2 formula: depth = PO2 × 1000 / FO2 - m_altSurfP. Example:
+        ' 1.4 bar at 32% with surface value 10.0 gives 43.75 - 10 = 33.75 m.
+        Return (dPO2 * 100.0# * 10.0#) / m_FO2(mix) - m_altSurfP
     End Function
 
     Private Function GetDepthFromPO2(ByVal dPO2 As Double, ByVal tankIndex As Integer) As Integer
@@ -952,7 +952,7 @@ Partial Public Class DC_graph
         If m_FO2(tankIndex) > 0 Then
             ' Like GetPO2Depth, but rounded to whole metres with +0.4 (33.75 becomes 34). It
             ' returns 0 for an empty tank, and callers read 0 as "no limit line".
-            iDepth = CInt((dPO2 / m_FO2(tankIndex) * 100 * 10 - m_AltRank + 0.4))
+            iDepth = CInt((dPO2 / m_FO2(tankIndex) * 100 * 10 - m_altSurfP + 0.4))
         End If
 
         Return iDepth
@@ -960,7 +960,7 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetSamplingTime() As Integer
-        Dim iSamplingTime As Integer = DEF_SAMPRING
+        Dim iSamplingTime As Integer = DEF_SAMPLING
         If m_graphMode = GRAPH_MODE.Log Then
             If Nothing IsNot m_objLog Then
                 iSamplingTime = m_objLog.Sampling
@@ -1012,17 +1012,15 @@ Partial Public Class DC_graph
         d1 = (depth1 * 10)
         d2 = (depth2 * 10)
 
-        ' Mode 1 is DIVE_MODE.dive. Gauge and free-dive logs therefore never produce warnings;
-        ' simulations always can.
-        If m_graphMode = GRAPH_MODE.Simulation OrElse m_objLog.Mode = 1 Then
+        ' Gauge and free-dive logs never produce warnings; simulations always can.
+        If m_graphMode = GRAPH_MODE.Simulation OrElse m_objLog.Mode = DIVE_MODE.dive Then
             '警告状態 (上昇速度)
             'if check 2011.04.26
             Dim speed As Integer
             ' d1 and d2 are depths in decimetres. The allowed ascent rate depends on the depth
-            ' reached: 80 above 6 m (the value of MARGIN_BOTTOM), 160 from 18 m down, and 120 in
-            ' between, in dm/min.
+            ' reached: 80 above 6 m, 160 from 18 m down, and 120 in between, in dm/min.
             If d2 < 60.0# Then
-                speed = MARGIN_BOTTOM
+                speed = 8 * 10
             ElseIf d2 >= 180.0# Then
                 speed = 16 * 10
             Else
@@ -1068,7 +1066,7 @@ Partial Public Class DC_graph
 
             ' The deco band is drawn only when the deco flag is set and PGT is 9. DECO_STOP is
             ' added when the next sample is shallower than the stop depth.
-            If DecoFlg <> Nothing And PGT = (9) Then
+            If DecoFlg <> Nothing And PGT = 9 Then
                 Dim y As Integer
                 y = CInt(DecoStopDepth * 100 * m_spanY)
 
@@ -1270,8 +1268,7 @@ Partial Public Class DC_graph
             ' Each sample from 1 up to index is fed through GetOLI to advance objCalc's state. The
             ' returned parameters are discarded.
             For idx = 1 To index
-                Dim param As CDCCalcGetOLIParam = GetOLI(objCalc, GetDepth(idx), m_FO2(GetMix(idx)))
-                param = Nothing
+                GetOLI(objCalc, GetDepth(idx), m_FO2(GetMix(idx)))
             Next
             result = True
         End If
@@ -1486,7 +1483,7 @@ Partial Public Class DC_graph
     End Sub
 
 
-    Private Function GetEvantMode() As GraphEventArgs.LOG_MODE
+    Private Function GetEventMode() As GraphEventArgs.LOG_MODE
 
         Dim mode As GraphEventArgs.LOG_MODE = GraphEventArgs.LOG_MODE.Unknown
 
@@ -1679,7 +1676,7 @@ Partial Public Class DC_graph
             End If
         Else
             If Nothing IsNot m_objSim Then
-                dMaxTime = CInt(m_objSim.ProfileCount * m_samplingTime)
+                dMaxTime = m_objSim.ProfileCount * m_samplingTime
             End If
         End If
         Return dMaxTime
@@ -1742,8 +1739,8 @@ Partial Public Class DC_graph
                 Dim iOLI As Integer
                 Dim iPGT As Integer
                 Dim iNDL As Double
-                Dim dTime As Integer
-                m_objSim.IObj.GetProfileValue(index, dTime, mix, iMaxDepth, iOLI, iNDL, iPGT)
+                Dim iDepth As Integer
+                m_objSim.IObj.GetProfileValue(index, iDepth, mix, iMaxDepth, iOLI, iNDL, iPGT)
             End If
         End If
         ' Log/Sim
@@ -1765,12 +1762,12 @@ Partial Public Class DC_graph
             End If
         Else
             If Nothing IsNot m_objSim Then
+                Dim iTankNo As Integer
                 Dim iMaxDepth As Integer
                 Dim iOLI As Integer
-                Dim iPGT As Integer
                 Dim iNDL As Double
-                Dim dTime As Integer
-                m_objSim.IObj.GetProfileValue(index, depth, iMaxDepth, iOLI, iPGT, iNDL, dTime)
+                Dim iPGT As Integer
+                m_objSim.IObj.GetProfileValue(index, depth, iTankNo, iMaxDepth, iOLI, iNDL, iPGT)
             End If
         End If
         ' Log/Sim
@@ -1829,7 +1826,7 @@ Partial Public Class DC_graph
             Case PAGE_CHG.NextTimePage
                 ' Time pages stop at m_maxPageTime and depth pages at MAX_PAGE_DEPTH (5 × 40 m by
                 ' default). The graph is redrawn only when the page actually changes.
-                If m_currentPageX < (m_maxPageTime) Then
+                If m_currentPageX < m_maxPageTime Then
                     m_currentPageX += 1
                 End If
             Case PAGE_CHG.PrevDepthPage
@@ -1852,12 +1849,11 @@ Partial Public Class DC_graph
         Return m_Finished
     End Function
 
-    Public Function GetLastMix() As Integer
+    Public Function GetLastFO2() As Integer
         Dim lastFO2 As Integer = 0
-        ' A nonzero ProfileCount counts as True. The result is the last tank's FO2, not its tank
-        ' number.
+        ' A nonzero ProfileCount counts as True.
         If m_objSim.ProfileCount Then
-            lastFO2 = m_FO2(GetMix((m_objSim.ProfileCount - 1)))
+            lastFO2 = m_FO2(GetMix(m_objSim.ProfileCount - 1))
         End If
         Return lastFO2
     End Function
@@ -1933,7 +1929,7 @@ Partial Public Class DC_graph
                     Return 0
                 End If
 
-                If UNIT_VOL.litter = GetVolumeUnit() Then
+                If UNIT_VOL.litre = GetVolumeUnit() Then
                     d4 = d1 * d3
                     Dim i As Integer
                     For i = 0 To last
@@ -2145,9 +2141,8 @@ Partial Public Class DC_graph
 
         If m_graphMode = GRAPH_MODE.Log Then
             If m_objLog IsNot Nothing Then
-                ' Mode 4 is DIVE_MODE.free. For free-dive logs Tissue is returned as Nothing
-                ' rather than empty.
-                If (m_objLog.Mode() = 4) Then           ' #0093
+                ' For free-dive logs Tissue is returned as Nothing rather than empty.
+                If (m_objLog.Mode() = DIVE_MODE.free) Then           ' #0093
                     Tissue = Nothing
                     Exit Sub
                 End If
@@ -2306,7 +2301,7 @@ Partial Public Class DC_graph
             Dim mouseY As Integer = (e.Y - pbGraphArea.Padding.Top)
 
 
-            If Not (m_rcGraph.Contains(CInt(mouseX), CInt(mouseY))) Then
+            If Not (m_rcGraph.Contains(mouseX, mouseY)) Then
                 If m_graphMode = GRAPH_MODE.Log Then
                     Exit Sub
                 ElseIf m_graphMode = GRAPH_MODE.Simulation Then
@@ -2329,7 +2324,7 @@ Partial Public Class DC_graph
             End If
 
 
-            If m_rcGraph.Contains(CInt(mouseX), CInt(mouseY)) Then
+            If m_rcGraph.Contains(mouseX, mouseY) Then
                 Dim pntData As PointF
                 pntData = DPtoGP(New Point(mouseX, mouseY))
                 If m_graphMode = GRAPH_MODE.Simulation Then
@@ -2337,7 +2332,7 @@ Partial Public Class DC_graph
                     diveswitch = Me.GetDiveStatus
                     ' Once a simulation is finished, clicks to the right of the last sample are
                     ' ignored, just as in log mode.
-                    If (diveswitch = DIVE_STATUS.Finished) Or (diveswitch = DIVE_STATUS.WornFinished) Then
+                    If (diveswitch = DIVE_STATUS.Finished) Or (diveswitch = DIVE_STATUS.WarnFinished) Then
                         If m_profileData Is Nothing Then
                             Exit Sub
                         End If
@@ -2384,7 +2379,7 @@ Partial Public Class DC_graph
 
             Dim iPosIndex As Integer = 0
 
-            If m_rcGraph.Contains(CInt(mouseX), CInt(mouseY)) Then
+            If m_rcGraph.Contains(mouseX, mouseY) Then
                 m_Point = Me.DPointToGPoint(New Point(mouseX, mouseY))
                 Dim pnt As PointF = DPtoGP(New Point(mouseX, mouseY))
 
@@ -2468,7 +2463,7 @@ Partial Public Class DC_graph
 
                             Dim diveswitch As DIVE_STATUS
                             diveswitch = Me.GetDiveStatus
-                            If (diveswitch <> DIVE_STATUS.Finished) AndAlso (diveswitch <> DIVE_STATUS.WornFinished) Then
+                            If (diveswitch <> DIVE_STATUS.Finished) AndAlso (diveswitch <> DIVE_STATUS.WarnFinished) Then
                                 Call SimNewPlot(iPosIndex, ((m_currentPageY - 1) * m_depthPage) + pnt.Y)
                                 Call SetGraphClickEventParam(iPosIndex, args, pgtArgs)
                             End If
@@ -2484,11 +2479,11 @@ Partial Public Class DC_graph
                 no_move_flg = True
             End If
 
-            args.mode = Me.GetEvantMode
+            args.mode = Me.GetEventMode
             RaiseEvent UpdatePGTGraph(Me, pgtArgs)
 
             If m_graphMode = GRAPH_MODE.Log Then
-                If m_rcGraph.Contains(CInt(mouseX), CInt(mouseY)) Then
+                If m_rcGraph.Contains(mouseX, mouseY) Then
                     Dim pnt As PointF
                     pnt = DPtoGP(New Point(mouseX, mouseY))
                     If (m_profileData.Length > pnt.X) Then
@@ -2523,7 +2518,7 @@ Partial Public Class DC_graph
             Dim x As Integer = (e.X - pbGraphArea.Padding.Left)
             Dim y As Integer = (e.Y - pbGraphArea.Padding.Top)
 
-            If (m_rcGraph.Contains(CInt(x), CInt(y))) Then
+            If (m_rcGraph.Contains(x, y)) Then
                 Dim arg As SimulationPlotEventArgs
                 arg = New SimulationPlotEventArgs()
 
@@ -2567,23 +2562,23 @@ Partial Public Class DC_graph
                 Dim iMaxDiveTime As Integer = 0
 
 
-                Dim strProductFile As String = ""
-                strProductFile = DC_frame.GetProductIniString("General", "PRODUCT_NUM", "")
+                Dim strProductNum As String = ""
+                strProductNum = DC_frame.GetProductIniString("General", "PRODUCT_NUM", "")
 
                 ' Limits come from the product ini file: PRODUCT_NUM sections named PRODUCT_1 to
                 ' PRODUCT_n, matched on ModelName. If no section matches, both limits stay 0 and
                 ' any nonzero dive time returns True. Convert.ToInt32 throws if PRODUCT_NUM is not
                 ' numeric.
-                If (strProductFile = "") = False Then
+                If (strProductNum = "") = False Then
                     Dim iProductNum As Integer = 0
-                    iProductNum = Convert.ToInt32(strProductFile)
+                    iProductNum = Convert.ToInt32(strProductNum)
                     For i = 1 To iProductNum
                         Dim strProductSect As String
                         strProductSect = "PRODUCT_" & i.ToString()
-                        Dim strProductFileName As String = DC_frame.GetProductIniString(strProductSect, "name", "")
+                        Dim strProductName As String = DC_frame.GetProductIniString(strProductSect, "name", "")
 
-                        If (strProductFileName = "") = False Then
-                            If strProductFileName = m_objSim.SimulationInitialData.ModelName Then
+                        If (strProductName = "") = False Then
+                            If strProductName = m_objSim.SimulationInitialData.ModelName Then
                                 ' An unparsable MaxDepth falls back to 99.9 m, and an unparsable
                                 ' MaxDiveTime to 599 min.
                                 If Not (Double.TryParse(DC_frame.GetProductIniString(strProductSect, "MaxDepth", DEFAULT_MAX_DEPTH.ToString()), dMaxDepth)) Then
@@ -2638,7 +2633,7 @@ Partial Public Class DC_graph
         ' pixels.
         devicePoint.Y = CInt(((graphPoint.Y - (Me.m_currentPageY - 1) * m_depthPage) * (m_spanY * 100) + m_rcGraph.Top))
 
-        Return (devicePoint)
+        Return devicePoint
 
     End Function
 
@@ -2662,7 +2657,7 @@ Partial Public Class DC_graph
         graphPoint.X = Me.DPtoGP(devicePoint).X + (Me.m_currentPageX - 1) * m_countPerPage
         graphPoint.Y = Me.DPtoGP(devicePoint).Y + (Me.m_currentPageY - 1) * m_depthPage
 
-        Return (graphPoint)
+        Return graphPoint
     End Function
 
     Private Sub Draw()
@@ -2694,7 +2689,7 @@ Partial Public Class DC_graph
 
         If m_showMode Then
             m_depthPage = MAX_DEPTH_PAGE
-            If GetEvantMode() = GraphEventArgs.LOG_MODE.Free Then
+            If GetEventMode() = GraphEventArgs.LOG_MODE.Free Then
                 m_minutesPage = MINUTES_PAGE_FREE
             Else
                 m_minutesPage = MINUTES_PAGE
@@ -2702,8 +2697,8 @@ Partial Public Class DC_graph
         Else
             ' Without scrolling the whole dive fits on one page, rounded up to whole large grid
             ' steps. Example: 47 min at 10 min steps gives 50 min, and 23.4 m gives 30 m.
-            m_minutesPage = Max(1, Ceiling(GetMaxTime() / m_timeGrideWidth_L)) * m_timeGrideWidth_L
-            m_depthPage = Max(1, Ceiling(GetCurMaxDepth() / GRIDE_HI_MT_L)) * GRIDE_HI_MT_L
+            m_minutesPage = Max(1, Ceiling(GetMaxTime() / m_timeGridWidth_L)) * m_timeGridWidth_L
+            m_depthPage = Max(1, Ceiling(GetCurMaxDepth() / GRID_HI_MT_L)) * GRID_HI_MT_L
         End If
 
         m_rcGraph = New Rectangle(MARGIN_LEFT, MARGIN_TOP, img.Width - MARGIN_LEFT - MARGIN_RIGHT, img.Height - MARGIN_TOP - MARGIN_BOTTOM)
@@ -2780,7 +2775,7 @@ Partial Public Class DC_graph
             If (1 < iProfileCount) AndAlso (0 = GetDepth(iProfileCount - 1)) Then
                 m_Finished = DIVE_STATUS.Finished
                 If (param IsNot Nothing) AndAlso (9 = param.PGTGrapthsend) Then
-                    m_Finished = DIVE_STATUS.WornFinished
+                    m_Finished = DIVE_STATUS.WarnFinished
                 End If
             End If
         End If

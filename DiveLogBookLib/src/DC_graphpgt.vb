@@ -12,7 +12,7 @@ Partial Public Class DC_graphpgt
     Const PGT_MAX As Integer = 200
     Const INTERVAL As UInt16 = 5
     Const FONT_SIZE As UInt16 = 8
-    Const FONT_SIZE_PTGVAL As UInt16 = 8
+    Const FONT_SIZE_PGTVAL As UInt16 = 8
     Const FONT_NAME As String = "@Lucida Sans Unicode"
 
     Public Enum OUTPUT As Integer
@@ -129,7 +129,7 @@ Partial Public Class DC_graphpgt
         ' PGT_MAX fills the height, e.g. height 150 gives 0.75 px per unit.
         Dim scale_h As Double = m_rcGraph.Height / PGT_MAX    ' pixel/minutes
 
-        Dim fontPGT As New Font(FONT_NAME, 8, FontStyle.Regular)
+        Dim fontPGT As New Font(FONT_NAME, FONT_SIZE_PGTVAL, FontStyle.Regular)
 
         Dim strfmt As New StringFormat
         strfmt.Alignment = StringAlignment.Center
@@ -137,7 +137,7 @@ Partial Public Class DC_graphpgt
 
         ' One full-height gradient shared by all bars; bar_w must round to at least 1 px or the
         ' bitmap cannot be created.
-        Dim imgGrad As Object = CreateGradiationBmp(CInt(bar_w), m_rcGraph.Height)
+        Dim imgGrad As Object = CreateGradationBmp(CInt(bar_w), m_rcGraph.Height)
 
         Dim sizePGT As SizeF = gr.MeasureString("999", fontPGT)
         Dim sizePGTbelow10 As SizeF = gr.MeasureString("99", fontPGT)
@@ -183,7 +183,7 @@ Partial Public Class DC_graphpgt
             Else
                 tmpstr = m_tissue(i).ToString()
             End If
-            ' PTG
+            ' PGT
             Dim rc As Rectangle
             If 0 <> (i Mod 2) AndAlso ftwodigit Then
                 rc = New Rectangle(pos_x, m_rcGraph.Bottom + 12, bar_w, sizePGT.Height)
@@ -268,12 +268,12 @@ Partial Public Class DC_graphpgt
     End Sub
 
     '----------------------------------------------------------------------------
-    '   Func. Create gradiation bitmap
+    '   Func. Create gradation bitmap
     '   Arg         w           [in]Bitmap width
     '               h           [in]Bitmap height
-    '   Retrun      Created gradiation bitmap
+    '   Retrun      Created gradation bitmap
     '----------------------------------------------------------------------------
-    Private Function CreateGradiationBmp(ByVal w As Integer, ByVal h As Integer) As Bitmap
+    Private Function CreateGradationBmp(ByVal w As Integer, ByVal h As Integer) As Bitmap
         'グラデーションブラシの作成
         Dim half_h As Integer = CInt(h / 2)
         ' CInt rounds half to even, so h = 151 gives 76 rows here and 75 in the lower half.
