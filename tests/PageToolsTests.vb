@@ -320,13 +320,13 @@ Public Class PageToolsTests
 
     <Fact>
     Public Sub EnvironmentUnitsReachTheDetailsPanelAndAreSaved()
-        Answer("TDlg_Env", "OK_Button", "rbft", Nothing, "rbFahreneit", Nothing, "DiveNo", "100")
+        Answer("TDlg_Env", "OK_Button", "rbft", Nothing, "rbFahrenheit", Nothing, "DiveNo", "100")
         Start()
         Item("tmnEnvironment").PerformClick()
         Assert.Contains("ft", Find(Of Label)(Page, "lbMaxDepth").Text)
         Store().Terminate()
         Dim env As CEnvData = New CDCData(True).GetEnvData()
-        Assert.Equal({CEnvData.Unit.FT, CEnvData.Unit.FAHRENEIT, 100}, {env.UnitLength, env.UnitTemp, env.OffsetDiveNO})
+        Assert.Equal({CEnvData.Unit.FT, CEnvData.Unit.FAHRENHEIT, 100}, {env.UnitLength, env.UnitTemp, env.OffsetDiveNO})
     End Sub
 
     <Fact>

@@ -18,8 +18,8 @@ Public Class CEnvData
         BAR = 0
         PSI = 1
         CENTIGRADE = 0
-        FAHRENEIT = 1
-        LITTER = 0
+        FAHRENHEIT = 1
+        LITER = 0
         CUFT = 1
         KG = 0
         POUND = 1

@@ -128,7 +128,7 @@ Partial Public Class DC_graph
         feet
     End Enum
     Enum UNIT_VOL As Byte
-        litre = 0
+        liter = 0
         cuft
     End Enum
     Enum UNIT_PRESSURE As Byte
@@ -416,13 +416,13 @@ Partial Public Class DC_graph
     End Function
 
     Private Function GetVolumeUnit() As UNIT_VOL
-        Dim unit As UNIT_VOL = UNIT_VOL.litre
+        Dim unit As UNIT_VOL = UNIT_VOL.liter
         Dim data As CEnvData
         data = m_objData.GetEnvData
 
         If Nothing IsNot data Then
             If 0 = data.UnitVolume Then
-                unit = UNIT_VOL.litre
+                unit = UNIT_VOL.liter
             Else
                 unit = UNIT_VOL.cuft
             End If
@@ -1929,7 +1929,7 @@ Partial Public Class DC_graph
                     Return 0
                 End If
 
-                If UNIT_VOL.litre = GetVolumeUnit() Then
+                If UNIT_VOL.liter = GetVolumeUnit() Then
                     d4 = d1 * d3
                     Dim i As Integer
                     For i = 0 To last

@@ -36,11 +36,11 @@ Partial Public Class DC_pagelog
                 If CEnvData.Unit.CENTIGRADE = environmentData.UnitTemp Then
                     TDlg_Env.rbCentigrade.Checked = True
                 Else
-                    TDlg_Env.rbFahreneit.Checked = True
+                    TDlg_Env.rbFahrenheit.Checked = True
                 End If
 
-                If CEnvData.Unit.LITTER = environmentData.UnitVolume Then
-                    TDlg_Env.rblitter.Checked = True
+                If CEnvData.Unit.LITER = environmentData.UnitVolume Then
+                    TDlg_Env.rbliter.Checked = True
                 Else
                     TDlg_Env.rbcuft.Checked = True
                 End If
@@ -72,10 +72,10 @@ Partial Public Class DC_pagelog
                     If True = TDlg_Env.rbCentigrade.Checked Then
                         environmentData.UnitTemp = CEnvData.Unit.CENTIGRADE
                     Else
-                        environmentData.UnitTemp = CEnvData.Unit.FAHRENEIT
+                        environmentData.UnitTemp = CEnvData.Unit.FAHRENHEIT
                     End If
-                    If True = TDlg_Env.rblitter.Checked Then
-                        environmentData.UnitVolume = CEnvData.Unit.LITTER
+                    If True = TDlg_Env.rbliter.Checked Then
+                        environmentData.UnitVolume = CEnvData.Unit.LITER
                     Else
                         environmentData.UnitVolume = CEnvData.Unit.CUFT
                     End If

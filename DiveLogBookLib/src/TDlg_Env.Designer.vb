@@ -36,9 +36,9 @@ Partial Class TDlg_Env
         Me.tbUnit = New System.Windows.Forms.TabPage
         Me.gbCapaCity = New System.Windows.Forms.GroupBox
         Me.rbcuft = New System.Windows.Forms.RadioButton
-        Me.rblitter = New System.Windows.Forms.RadioButton
+        Me.rbliter = New System.Windows.Forms.RadioButton
         Me.gbTemp = New System.Windows.Forms.GroupBox
-        Me.rbFahreneit = New System.Windows.Forms.RadioButton
+        Me.rbFahrenheit = New System.Windows.Forms.RadioButton
         Me.rbCentigrade = New System.Windows.Forms.RadioButton
         Me.gbWeight = New System.Windows.Forms.GroupBox
         Me.rbpound = New System.Windows.Forms.RadioButton
@@ -233,7 +233,7 @@ Partial Class TDlg_Env
         'gbCapaCity
         '
         Me.gbCapaCity.Controls.Add(Me.rbcuft)
-        Me.gbCapaCity.Controls.Add(Me.rblitter)
+        Me.gbCapaCity.Controls.Add(Me.rbliter)
         Me.gbCapaCity.Location = New System.Drawing.Point(124, 86)
         Me.gbCapaCity.Name = "gbCapaCity"
         Me.gbCapaCity.Size = New System.Drawing.Size(112, 74)
@@ -252,20 +252,20 @@ Partial Class TDlg_Env
         Me.rbcuft.Text = "cu ft"
         Me.rbcuft.UseVisualStyleBackColor = True
         '
-        'rblitter
+        'rbliter
         '
-        Me.rblitter.AutoSize = True
-        Me.rblitter.Location = New System.Drawing.Point(17, 18)
-        Me.rblitter.Name = "rblitter"
-        Me.rblitter.Size = New System.Drawing.Size(52, 20)
-        Me.rblitter.TabIndex = 9
-        Me.rblitter.TabStop = True
-        Me.rblitter.Text = "litter"
-        Me.rblitter.UseVisualStyleBackColor = True
+        Me.rbliter.AutoSize = True
+        Me.rbliter.Location = New System.Drawing.Point(17, 18)
+        Me.rbliter.Name = "rbliter"
+        Me.rbliter.Size = New System.Drawing.Size(52, 20)
+        Me.rbliter.TabIndex = 9
+        Me.rbliter.TabStop = True
+        Me.rbliter.Text = "litter"
+        Me.rbliter.UseVisualStyleBackColor = True
         '
         'gbTemp
         '
-        Me.gbTemp.Controls.Add(Me.rbFahreneit)
+        Me.gbTemp.Controls.Add(Me.rbFahrenheit)
         Me.gbTemp.Controls.Add(Me.rbCentigrade)
         Me.gbTemp.Location = New System.Drawing.Point(6, 86)
         Me.gbTemp.Name = "gbTemp"
@@ -274,16 +274,16 @@ Partial Class TDlg_Env
         Me.gbTemp.TabStop = False
         Me.gbTemp.Text = "Temp"
         '
-        'rbFahreneit
+        'rbFahrenheit
         '
-        Me.rbFahreneit.AutoSize = True
-        Me.rbFahreneit.Location = New System.Drawing.Point(18, 40)
-        Me.rbFahreneit.Name = "rbFahreneit"
-        Me.rbFahreneit.Size = New System.Drawing.Size(77, 20)
-        Me.rbFahreneit.TabIndex = 8
-        Me.rbFahreneit.TabStop = True
-        Me.rbFahreneit.Text = "fahreneit"
-        Me.rbFahreneit.UseVisualStyleBackColor = True
+        Me.rbFahrenheit.AutoSize = True
+        Me.rbFahrenheit.Location = New System.Drawing.Point(18, 40)
+        Me.rbFahrenheit.Name = "rbFahrenheit"
+        Me.rbFahrenheit.Size = New System.Drawing.Size(77, 20)
+        Me.rbFahrenheit.TabIndex = 8
+        Me.rbFahrenheit.TabStop = True
+        Me.rbFahrenheit.Text = "fahreneit"
+        Me.rbFahrenheit.UseVisualStyleBackColor = True
         '
         'rbCentigrade
         '
@@ -457,8 +457,8 @@ Partial Class TDlg_Env
     Friend WithEvents gbPressure As System.Windows.Forms.GroupBox
     Friend WithEvents gbDepth As System.Windows.Forms.GroupBox
     Friend WithEvents rbcuft As System.Windows.Forms.RadioButton
-    Friend WithEvents rblitter As System.Windows.Forms.RadioButton
-    Friend WithEvents rbFahreneit As System.Windows.Forms.RadioButton
+    Friend WithEvents rbliter As System.Windows.Forms.RadioButton
+    Friend WithEvents rbFahrenheit As System.Windows.Forms.RadioButton
     Friend WithEvents rbCentigrade As System.Windows.Forms.RadioButton
     Friend WithEvents rbpound As System.Windows.Forms.RadioButton
     Friend WithEvents rbkg As System.Windows.Forms.RadioButton

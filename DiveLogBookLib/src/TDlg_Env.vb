@@ -75,10 +75,10 @@ Public Class TDlg_Env
 
             gbTemp.Text = .GetDCString("ID_ENVSET_TEMP_G")
             rbCentigrade.Text = .GetDCString("ID_ENVSET_TEMP_0")
-            rbFahreneit.Text = .GetDCString("ID_ENVSET_TEMP_1")
+            rbFahrenheit.Text = .GetDCString("ID_ENVSET_TEMP_1")
 
             gbCapaCity.Text = .GetDCString("ID_ENVSET_CAPACITY_G")
-            rblitter.Text = .GetDCString("ID_ENVSET_CAPACITY_0")
+            rbliter.Text = .GetDCString("ID_ENVSET_CAPACITY_0")
             rbcuft.Text = .GetDCString("ID_ENVSET_CAPACITY_1")
 
             OK_Button.Text = .GetDCString("ID_ENVSET_OK")
