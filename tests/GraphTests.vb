@@ -96,7 +96,7 @@ Public Class GraphTests
         m_graph.ExecCalc(calc, 39)
         Dim param As CDCCalcGetOLIParam = calc.GetOLI(0, False, 18.0, 100 - log.FO2(0), log.FO2(0), False)
         Assert.Equal(param.NDLSend, m_sel.NDL)
-        Assert.Equal(param.PGTGrapthsend, m_sel.PGT)
+        Assert.Equal(param.PGTGraphsend, m_sel.PGT)
         Assert.Equal(m_graph.Compartment, m_tissue.Length)
         Assert.Contains(m_tissue, Function(t) t > 0)
         ' The crosshair runs through the sample.

@@ -231,12 +231,12 @@ Public Class CDCCalcGetOLIParam
     End Set
   End Property
 
-  Public Property OLIGrapthsend() As Integer
+  Public Property OLIGraphsend() As Integer
     Get
-      OLIGrapthsend = 0
+      OLIGraphsend = 0
       If dcObj Is Nothing Then Exit Property
       Try
-        OLIGrapthsend = Me.IObj.iOLIGraphSend
+        OLIGraphsend = Me.IObj.iOLIGraphSend
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLIParam_get_OLIGrapthsend", ex)
       End Try
@@ -251,12 +251,12 @@ Public Class CDCCalcGetOLIParam
     End Set
   End Property
 
-  Public Property PGTGrapthsend() As Integer
+  Public Property PGTGraphsend() As Integer
     Get
-      PGTGrapthsend = 0
+      PGTGraphsend = 0
       If dcObj Is Nothing Then Exit Property
       Try
-        PGTGrapthsend = Me.IObj.iPGTGraphSend
+        PGTGraphsend = Me.IObj.iPGTGraphSend
       Catch ex As System.Runtime.InteropServices.COMException
         Call Me.raise("ICalcGetOLIParam_get_PGTGrapthsend", ex)
       End Try

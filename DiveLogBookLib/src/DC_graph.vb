@@ -2214,7 +2214,7 @@ Partial Public Class DC_graph
 
             oliParam = GetOLI(objCalc, iDepth1, m_FO2(iFO2Index))
 
-            newWarning = CheckWarning(iDepth1, iDepth2, oliParam.OLIGrapthsend, iFO2Index, oliParam.DecoFlag, oliParam.DecoStopDepthSend, oliParam.PGTGrapthsend)
+            newWarning = CheckWarning(iDepth1, iDepth2, oliParam.OLIGraphsend, iFO2Index, oliParam.DecoFlag, oliParam.DecoStopDepthSend, oliParam.PGTGraphsend)
 
             ' Warnings are ORed over every sample pair, so one offending segment is enough to set
             ' a flag.
@@ -2752,9 +2752,9 @@ Partial Public Class DC_graph
                     .pos = New Point(idx - first, CInt(.depth * 100))
                     .MIX = GetMix(idx)
                     If param IsNot Nothing Then
-                        .OLI = param.OLIGrapthsend
+                        .OLI = param.OLIGraphsend
                         .NDL = param.NDLSend
-                        .PGT = param.PGTGrapthsend
+                        .PGT = param.PGTGraphsend
                         .DecoFlag = CInt(param.DecoFlag)
                         .DecoStopDepth = param.DecoStopDepthSend
                     End If
@@ -2774,7 +2774,7 @@ Partial Public Class DC_graph
             m_Finished = DIVE_STATUS.Non
             If (1 < iProfileCount) AndAlso (0 = GetDepth(iProfileCount - 1)) Then
                 m_Finished = DIVE_STATUS.Finished
-                If (param IsNot Nothing) AndAlso (9 = param.PGTGrapthsend) Then
+                If (param IsNot Nothing) AndAlso (9 = param.PGTGraphsend) Then
                     m_Finished = DIVE_STATUS.WarnFinished
                 End If
             End If
