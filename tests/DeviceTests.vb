@@ -91,12 +91,12 @@ Public Class DeviceTests
     <Fact>
     Public Sub SetTimeMovesTheUnitClock()
         Dim dev = OpenDevice()
-        dev.SetDataTimeInfo(Date.Now.AddHours(2).ToString("yyyy\/MM\/dd HH:mm:ss"), False)
+        dev.SetDateTimeInfo(Date.Now.AddHours(2).ToString("yyyy\/MM\/dd HH:mm:ss"), False)
         Dim offset As Long = CLng(File.ReadAllLines(m_unit).First(Function(l) l.StartsWith("ClockOffset=")).Substring(12))
         Assert.InRange(offset, 7190, 7200)
-        dev.SetDataTimeInfo("", True)
+        dev.SetDateTimeInfo("", True)
         Assert.Contains("ClockOffset=0", File.ReadAllLines(m_unit))
-        AssertCode(-2004, Sub() dev.SetDataTimeInfo("2026/02/30 10:00:00", False))
+        AssertCode(-2004, Sub() dev.SetDateTimeInfo("2026/02/30 10:00:00", False))
     End Sub
 
     <Fact>

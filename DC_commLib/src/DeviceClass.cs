@@ -142,7 +142,7 @@ namespace DC_commLib
         /// "yyyy/MM/dd HH:mm:ss".
         /// </summary>
         [DispId(10)]
-        public virtual void SetDataTimeInfo([In, MarshalAs(UnmanagedType.BStr)] string DateTimeInfo, [In] bool SyncTime)
+        public virtual void SetDateTimeInfo([In, MarshalAs(UnmanagedType.BStr)] string DateTimeInfo, [In] bool SyncTime)
         {
             Talk(memory =>
             {

@@ -35,7 +35,7 @@ namespace DC_commLib
         [MethodImpl(MethodImplOptions.InternalCall), DispId(8)]
         void RequestDownload();
         [MethodImpl(MethodImplOptions.InternalCall), DispId(10)]
-        void SetDataTimeInfo([In, MarshalAs(UnmanagedType.BStr)] string DateTimeInfo, [In] bool SyncTime);
+        void SetDateTimeInfo([In, MarshalAs(UnmanagedType.BStr)] string DateTimeInfo, [In] bool SyncTime);
         [MethodImpl(MethodImplOptions.InternalCall), DispId(14)][return: MarshalAs(UnmanagedType.IDispatch)]
         object GetWorldTimes();
         /// <summary>

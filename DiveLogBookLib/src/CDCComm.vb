@@ -221,11 +221,11 @@ Public Class CDCComm
 
     End Function
 
-    Public Function SetDataTimeInfo(ByVal DateTimeInfo As String, ByVal SyncTime As Boolean)
+    Public Function SetDateTimeInfo(ByVal DateTimeInfo As String, ByVal SyncTime As Boolean)
         If dcObj IsNot Nothing Then
             Try
                 If lastException IsNot Nothing Then Call ClearLastException()
-                Call IObj.SetDataTimeInfo(DateTimeInfo, SyncTime)
+                Call IObj.SetDateTimeInfo(DateTimeInfo, SyncTime)
             Catch ex As System.Runtime.InteropServices.COMException
                 raise("IDevice_SetDataTimeInfo", ex)
             Finally

@@ -198,7 +198,7 @@ Partial Public Class DC_pagelog
                                             strTimeInfo = strTimeInfo & ":" & (Convert.ToInt32(TDlg_SetTime.nuMinute.Value)).ToString("D2")
                                             strTimeInfo = strTimeInfo & ":" & (Convert.ToInt32(TDlg_SetTime.nuSecond.Value)).ToString("D2")
                                         End If
-                                        m_objComm.SetDataTimeInfo(strTimeInfo, bSetByPCTime)
+                                        m_objComm.SetDateTimeInfo(strTimeInfo, bSetByPCTime)
 
                                         If (Nothing IsNot m_objComm) Then
                                             If (Nothing IsNot m_objComm.lastException) AndAlso (0 <> m_objComm.lastException.ErrorCode) Then
