@@ -546,9 +546,9 @@ Partial Public Class DC_pagelog
                                                 bGoDownload = False
                                                 Exit For
                                             End If
-                                            Dim _TmpPGTNum As Integer = 0
-                                            Dim _TmpPGTNew As Integer = 0
-                                            m_objData.UpdatePGTList(_uiLogId, _TmpPGTNum, _TmpPGTNew)
+                                            Dim nSurfaceHour As Integer = 0
+                                            Dim nSurfaceMinute As Integer = 0
+                                            m_objData.UpdatePGTList(_uiLogId, nSurfaceHour, nSurfaceMinute)
                                         Else
                                             'Save error
                                             TransferStatus = m_objData.lastException.ErrorCode

@@ -251,7 +251,7 @@ Partial Public Class DC_pagelog
         Dim nMode As Integer
         Dim objLog As CLogData
         Dim objLogIdx As Object
-        Dim nPgtStart, nPgtEnd As Integer
+        Dim nSurfaceHour, nSurfaceMinute As Integer
 
         ' The bounds are inclusive, and the upper bound is midnight at the start of 31 Dec 2099.
         If Not (Now >= New Date(2002, 1, 1) AndAlso Now <= New Date(2099, 12, 31)) Then
@@ -283,9 +283,9 @@ Partial Public Class DC_pagelog
                 If objLogIdx = -1 Then
                     m_objData.AlertLocalizeMessage()
                 Else
-                    nPgtStart = 0
-                    nPgtEnd = 0
-                    m_objData.UpdatePGTList(CInt(objLogIdx), nPgtStart, nPgtEnd)
+                    nSurfaceHour = 0
+                    nSurfaceMinute = 0
+                    m_objData.UpdatePGTList(CInt(objLogIdx), nSurfaceHour, nSurfaceMinute)
                     dcDiveList.Set_Update_List_FLG(False)
                     dcDiveList.UpdateDiveLogList(False)
                     dcDiveList.Set_Update_List_FLG(True)
@@ -317,7 +317,7 @@ Partial Public Class DC_pagelog
             Dim nSelIdx As Integer = dcDiveList.lvLogList.SelectedItems(0).Index
             arrLogIdx = System.Array.CreateInstance(GetType(Integer), dcDiveList.lvLogList.SelectedItems.Count)
             Dim lvItem As ListViewItem
-            Dim nLogIdx, nPgtStart, nPgtEnd, i, nPrevIdx, k As Integer
+            Dim nLogIdx, nSurfaceHour, nSurfaceMinute, i, nPrevIdx, k As Integer
             For i = 0 To dcDiveList.lvLogList.SelectedItems.Count - 1
                 lvItem = dcDiveList.lvLogList.SelectedItems(i)
                 ' The last subitem carries the log index. Val turns non-numeric text into 0.
@@ -325,8 +325,8 @@ Partial Public Class DC_pagelog
                 arrLogIdx.SetValue(nLogIdx, i)
             Next
             nNextIdx = -1
-            nPgtStart = 0
-            nPgtEnd = 0
+            nSurfaceHour = 0
+            nSurfaceMinute = 0
             ' Indices are removed from highest to lowest. Removing one shifts every later entry
             ' down by one, so removing in ascending order would make the stored indices point at
             ' the wrong dives.
@@ -345,12 +345,12 @@ Partial Public Class DC_pagelog
                     If nNextIdx >= arrLogIdx.GetValue(k) Then
                         nNextIdx = nNextIdx - 1
                     End If
-                    m_objData.UpdatePGTList(nNextIdx, nPgtStart, nPgtEnd)
+                    m_objData.UpdatePGTList(nNextIdx, nSurfaceHour, nSurfaceMinute)
                 ElseIf nPrevIdx > -1 Then
                     If nPrevIdx >= arrLogIdx.GetValue(k) Then
                         nPrevIdx = nPrevIdx - 1
                     End If
-                    m_objData.UpdatePGTList(nPrevIdx, nPgtStart, nPgtEnd)
+                    m_objData.UpdatePGTList(nPrevIdx, nSurfaceHour, nSurfaceMinute)
                 End If
             Next
             dcDiveList.Set_Update_List_FLG(False)
